@@ -1,0 +1,24 @@
+Module Constantes
+    ''' <summary>
+    ''' Values equal the Keys members, so a cast compares directly with KeyEventArgs.KeyCode.
+    ''' </summary>
+    Public Enum KeyCode
+        [Enter] = Keys.Enter
+        F9 = Keys.F9
+        F10 = Keys.F10
+        F11 = Keys.F11
+    End Enum
+
+
+    'Colores para el menu
+    Public colorBarraMenu As Color = Color.Gray
+    Public colorCabeceraGrid As Color = Color.White
+
+    'Fuente negrita para el grid de turnos
+    Public boldTurnosMod As New Font("Calibri", 8.5, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
+    ''' <summary>
+    ''' These fonts are created once and shared by every grid that uses them.
+    ''' </summary>
+    Public regularTurnosMod As New Font("Calibri", 8.5, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+
+End Module

@@ -1,0 +1,68 @@
+Imports System.Windows.Forms.DataGridView
+
+Public Class frmMaestro
+
+    ''' <summary>
+    ''' Shared results the caller reads after the form closes; Load resets them, so pkMaestro stays
+    ''' empty unless a row is double-clicked.
+    ''' </summary>
+    Public Shared pkMaestro As String
+    Public Shared rowMaestro As String
+
+    Dim Datos As DataTable
+    Dim sQueryName As String
+
+    Public Sub New(ByVal psQueryName As String)
+
+        ' Llamada necesaria para el diseñador.
+        InitializeComponent()
+        sQueryName = psQueryName
+
+    End Sub
+
+    Public Sub New(ByVal Nombre As String, ByRef dt As DataTable)
+        InitializeComponent()
+        sQueryName = Nombre
+        Datos = dt
+    End Sub
+
+    Private Sub frmMaestro_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        pkMaestro = ""
+        rowMaestro = -1
+        Me.Text = sQueryName
+        cargarGrid()
+        estiloGrid()
+    End Sub
+
+    Private Sub cargarGrid()
+        dgv.DataSource = Datos
+    End Sub
+
+    Private Sub estiloGrid()
+        ' The bound table needs at least two columns.
+        dgv.Columns(0).DefaultCellStyle.BackColor = Color.LightGray
+        dgv.Columns(1).DefaultCellStyle.BackColor = SystemColors.Info
+    End Sub
+
+    Private Sub dgv_CellDoubleClick1(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv.CellDoubleClick
+        ' Double-clicking a column header gives row index -1 and is ignored.
+        If e.RowIndex < 0 Then
+            Exit Sub
+        End If
+        rowMaestro = e.RowIndex
+        ' Item(0) is the table's first column, whatever order the user drags the grid columns
+        ' into.
+        pkMaestro = Datos.Rows(e.RowIndex).Item(0).ToString
+        Me.Close()
+    End Sub
+
+    Private Sub frmMaestro_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+        Dim sKeyCode As String
+        sKeyCode = e.KeyCode.ToString
+        If sKeyCode = "Escape" Then
+            Me.Close()
+        End If
+    End Sub
+
+
+End Class

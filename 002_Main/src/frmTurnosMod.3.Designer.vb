@@ -1,0 +1,4 @@
+Partial Class frmTurnosMod
+    Inherits Main.frmLinkTableBase
+
+End Class
