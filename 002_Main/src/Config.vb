@@ -78,6 +78,48 @@ Module Config
     End Sub
 
     ''' <summary>
+    ''' SaveConfig's other half. A missing, unreadable or undecryptable file gives the defaults of
+    ''' a first run: Cloud mode with the public demo account.
+    ''' </summary>
+    Public Sub LoadConfig()
+        Dim doc As New XmlDocument
+        Try
+            doc.LoadXml(New Crypt().FileDecrypt(XmlFileEncrypt, pass))
+        Catch ex As Exception
+        End Try
+
+        ConfigApp.PrimeraEjecucion = CBool(readXmlElement(doc, "PrimeraEjecucion", "True"))
+        ConfigApp.ModoEjecucion = CInt(readXmlElement(doc, "ModoEjecucion", ConfigApp.ModosEjecucion.Cloud))
+        ConfigApp.LANG = readXmlElement(doc, "LANG", "ES")
+        ConfigApp.Sponsorizado = CBool(readXmlElement(doc, "Sponsorizado", "False"))
+        ConfigApp.SponsorNombre = readXmlElement(doc, "SponsorNombre", "")
+        ConfigApp.SponsorLogo = readXmlElement(doc, "SponsorLogo", "")
+        ConfigApp.SponsorLink = readXmlElement(doc, "SponsorLink", "")
+
+        ConfigApp.VacacionesTipo = CInt(readXmlElement(doc, "VacacionesTipo", "0"))
+        ConfigApp.AñoDefault = CInt(readXmlElement(doc, "AñoDefault", Date.Today.Year))
+
+        ConfigApp.AbrirCalendarioAuto = CBool(readXmlElement(doc, "AbrirCalendarioAuto", "False"))
+        ConfigApp.AbrirAppMaximizada = CBool(readXmlElement(doc, "AbrirAppMaximizada", "False"))
+        ConfigApp.OmitirMensajeNuevaVersionAlIniciar = CBool(readXmlElement(doc, "OmitirMensajeNuevaVersionAlIniciar", "False"))
+
+        ConfigApp.CodCliente = readXmlElement(doc, "CodCliente", "DEMO")
+        ConfigApp.PasswordCliente = readXmlElement(doc, "PasswordCliente", "DEMO")
+        ConfigApp.FechaNuevaVersion = CDate(readXmlElement(doc, "FechaNuevaVersion", Date.MinValue))
+        ConfigApp.ImpresionesCalendarioVeces = CInt(readXmlElement(doc, "ImpresionesCalendarioVeces", "0"))
+        ConfigApp.ImpresionesCalendarioMax = CInt(readXmlElement(doc, "ImpresionesCalendarioMax", "10"))
+
+        ConfigApp.NumeroEjecuciones = CInt(readXmlElement(doc, "NumeroEjecuciones", "0"))
+
+        ConfigBD.BDConfig = CBool(readXmlElement(doc, "BDConfig", "False"))
+        ConfigBD.Autenticacion = CInt(readXmlElement(doc, "Autenticacion", ConfigBD.tipoAutenticacion.SQL))
+        ConfigBD.RutaBD = readXmlElement(doc, "RutaBD", "")
+        ConfigBD.NombreBD = "TeltaVik"
+        ConfigBD.Usuario = readXmlElement(doc, "Usuario", "")
+        ConfigBD.Password = readXmlElement(doc, "Password", "")
+    End Sub
+
+    ''' <summary>
     ''' Returns the default only when the tag is missing. A present but empty tag gives "". With
     ''' duplicate tags, the first one wins.
     ''' </summary>

@@ -20,7 +20,7 @@ Module ConfigBD
             strSql = "SELECT TOP 1 Version FROM VERSION"
             strSql &= " ORDER BY Id DESC"
 
-            tbl = getSQL(strSql)
+            tbl = myADO.getSQL(strSql)
 
             If tbl Is Nothing OrElse tbl.Rows.Count = 0 Then
                 Return ""

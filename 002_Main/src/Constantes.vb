@@ -10,6 +10,23 @@ Module Constantes
     End Enum
 
 
+    ''' <summary>
+    ''' Calendar level, as stored in CALENDARIO_TURNO.nivel.
+    ''' </summary>
+    Public Enum eNivelOrg
+        GENERAL = 0
+        DEPT = 1
+        USER = 2
+    End Enum
+
+    ''' <summary>
+    ''' Passed to frmConfigMailTemplate as its mode: Calendarios opens it read-only, Vacaciones to edit.
+    ''' </summary>
+    Public Enum TipoInforme
+        Calendarios = BDInterfazLink.Modo.Consulta
+        Vacaciones = BDInterfazLink.Modo.Edicion
+    End Enum
+
     'Colores para el menu
     Public colorBarraMenu As Color = Color.Gray
     Public colorCabeceraGrid As Color = Color.White

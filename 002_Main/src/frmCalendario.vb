@@ -105,11 +105,11 @@ Public Class frmCalendario
         If idUsuario = -1 Then idUsuario = Aplicacion.IdUsuario
 
         Select Case Aplicacion.Rol
-            Case eRoles.NORMAL
+            Case Aplicacion.roles.empleado
                 cargarGrid(anyo, IdDept, idUsuario)
                 ' This replaces the sFiltroGrid filter that cargarGrid has just applied.
                 dvGrid.RowFilter = "PK1=" & idUsuario
-            Case eRoles.CONSULTA_CARGO
+            Case Aplicacion.roles.jefeDept
                 cargarGrid(anyo, IdDept)
             Case Else
                 cargarGrid(anyo)
@@ -176,9 +176,9 @@ Public Class frmCalendario
         cmsGrid.Items(itemsCmsGrid.Borrar).Text = LANG.GetTextoLang("tsmiBorrar")
         ' For these two roles the whole strip is disabled. Other roles keep it enabled.
         Select Case Aplicacion.Rol
-            Case eRoles.NORMAL
+            Case Aplicacion.roles.empleado
                 cmsGrid.Enabled = False
-            Case eRoles.CONSULTA_CARGO
+            Case Aplicacion.roles.jefeDept
                 cmsGrid.Enabled = False
         End Select
     End Sub
@@ -189,7 +189,7 @@ Public Class frmCalendario
     ''' </summary>
     Private Sub habilitarBotonesMenuContextual()
         'añadir'
-        If Aplicacion.Rol = eRoles.NORMAL Then
+        If Aplicacion.Rol = Aplicacion.roles.empleado Then
             cmsGrid.Items(0).Enabled = False
         Else
             cmsGrid.Items(0).Enabled = True
@@ -199,7 +199,7 @@ Public Class frmCalendario
         cmsGrid.Items(1).Enabled = True
 
         'Borrar'
-        If Aplicacion.Rol = eRoles.NORMAL Then
+        If Aplicacion.Rol = Aplicacion.roles.empleado Then
             cmsGrid.Items(2).Enabled = False
         Else
             cmsGrid.Items(2).Enabled = True
@@ -275,13 +275,13 @@ Public Class frmCalendario
         If PK1 <> "" And PK2 <> "" Then
             'verificar si existe calendario para poder crear vacaciones personales
             If PK2 = -1 Then
-                If Aplicacion.Rol = eRoles.NORMAL Then
+                If Aplicacion.Rol = Aplicacion.roles.empleado Then
                     frm = New frmCalendarioMod(0, PK1, dgvCalendario.Tag.ToString.Split("|")(1), IdNivel)
                 Else
                     frm = New frmCalendarioMod(2, PK1, dgvCalendario.Tag.ToString.Split("|")(1), IdNivel)
                 End If
             Else
-                If Aplicacion.Rol = eRoles.NORMAL Then
+                If Aplicacion.Rol = Aplicacion.roles.empleado Then
                     frm = New frmCalendarioMod(0, PK1, PK2, IdNivel)
                 Else
                     frm = New frmCalendarioMod(1, PK1, PK2, IdNivel)
@@ -398,7 +398,7 @@ Public Class frmCalendario
         Dim IdNivel As String = dgvCalendario.Rows(e.RowIndex).Cells(gCols.Nivel).Value
 
         ' NORMAL may open only rows whose PK1 equals its own user id.
-        If Aplicacion.Rol = eRoles.NORMAL And PK1 <> Aplicacion.IdUsuario Then
+        If Aplicacion.Rol = Aplicacion.roles.empleado And PK1 <> Aplicacion.IdUsuario Then
             MsgBox("Solo puede visualizar su calendario.", MsgBoxStyle.Information, Aplicacion.APPName)
             Exit Sub
         End If
@@ -409,7 +409,7 @@ Public Class frmCalendario
                 ' Only roles other than NORMAL and CONSULTA_CARGO may create a missing calendar
                 ' from here.
                 Select Case Aplicacion.Rol
-                    Case eRoles.NORMAL, eRoles.CONSULTA_CARGO
+                    Case Aplicacion.roles.empleado, Aplicacion.roles.jefeDept
                         MsgBox("No puede visualizar su calendario, el administrador debe crearlo antes.", MsgBoxStyle.Information, Aplicacion.APPName)
                         Exit Sub
                     Case Else
@@ -419,7 +419,7 @@ Public Class frmCalendario
                 ' NORMAL and CONSULTA_CARGO open an existing calendar in mode 0, and other roles
                 ' in mode 1.
                 Select Case Aplicacion.Rol
-                    Case eRoles.NORMAL, eRoles.CONSULTA_CARGO
+                    Case Aplicacion.roles.empleado, Aplicacion.roles.jefeDept
                         frm = New frmCalendarioMod(0, PK1, PK2, IdNivel)
                     Case Else
                         frm = New frmCalendarioMod(1, PK1, PK2, IdNivel)
@@ -517,10 +517,10 @@ Public Class frmCalendario
             ' NORMAL may add only on its own user row, and CONSULTA_CARGO only on user rows of its
             ' own department. Neither may delete.
             Select Case Aplicacion.Rol
-                Case eRoles.NORMAL
+                Case Aplicacion.roles.empleado
                     If (IdNivel <> "2") Or (PK1 <> Aplicacion.IdUsuario) Then cmsGrid.Items(itemsCmsGrid.Añadir).Enabled = False
                     cmsGrid.Items(itemsCmsGrid.Borrar).Enabled = False
-                Case eRoles.CONSULTA_CARGO
+                Case Aplicacion.roles.jefeDept
                     If (IdNivel <> "2") Or (Usuarios.ObtenerDepartamentoUsuario(PK1) <> Aplicacion.IdDepartamento) Then cmsGrid.Items(itemsCmsGrid.Añadir).Enabled = False
                     cmsGrid.Items(itemsCmsGrid.Borrar).Enabled = False
             End Select

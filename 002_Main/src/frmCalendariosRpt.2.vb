@@ -230,13 +230,13 @@ Partial Public Class frmCalendariosRpt
     Private Function filtradoCorrecto() As Boolean
         'Comprueba que si se filtra por un año, ese tenga calendario creado
 
-        If Not ExisteCalendarioAño(Convert.ToInt32(nudAnyo.Text)) Then
+        If Not Calendarios.ExisteCalendarioAño(Convert.ToInt32(nudAnyo.Text)) Then
             MessageBox.Show(GetTextoLang("sMsgFalloCal"), APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
 
         Else
 
-            Dim dtCalendarioGeneral As DataTable = cargarCalendarioGeneralPorPK(Convert.ToInt32(nudAnyo.Text))
+            Dim dtCalendarioGeneral As DataTable = Calendarios.cargarCalendarioGeneralPorPK(Convert.ToInt32(nudAnyo.Text))
             ' A calendar row may exist while column 1 is still empty; that case is treated like a
             ' missing calendar.
             If TypeOf (dtCalendarioGeneral.Rows(0)(1)) Is DBNull Then

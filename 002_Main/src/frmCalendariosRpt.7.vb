@@ -419,7 +419,7 @@ Partial Public Class frmCalendariosRpt
         End If
     End Sub
 
-    Private Sub chkCalendarioGeneral_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCalendarioGeneral.CheckedChanged
+    Private Sub chkCalendarioGeneral_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCalendarioGeneral.CheckedChanged, chkCalendarioDepartamento.CheckedChanged
         'Activamos o desactivamos los combos si marcamos la casilla
         cmbDepartamento.Enabled = Not chkCalendarioGeneral.Checked
         chkCalendarioDepartamento.Enabled = Not chkCalendarioGeneral.Checked

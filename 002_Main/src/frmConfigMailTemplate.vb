@@ -39,9 +39,9 @@ Public Class frmConfigMailTemplate
 
     Private Sub cargarDatosControles()
         Select Case Me.modoForm
-            Case ModoApertura.Edicion
+            Case BDInterfazLink.Modo.Edicion
                 BDInterfazLink.ShowRegistroBD(Me, Me.ObtenerRegistroPorPK(Nothing), Nothing)
-            Case ModoApertura.Lectura
+            Case BDInterfazLink.Modo.Consulta
                 BDInterfazLink.ShowRegistroBD(Me, Me.ObtenerRegistroPorPK(Nothing), Nothing)
                 BDInterfazLink.ControlesReadOnly(Me, True, Nothing)
                 ' In read-only mode the save button is off, but the close prompt can still call
@@ -52,7 +52,7 @@ Public Class frmConfigMailTemplate
 
     Private Sub Guardar()
         Select Case modoForm
-            Case ModoApertura.Edicion
+            Case BDInterfazLink.Modo.Edicion
                 'UPDATE
                 ActualizarRegistroPorPK(Nothing)
                 'Información al usuario de registro modificado

@@ -26,12 +26,12 @@ Public Class frmConfiguracion
 
     Private Sub frmConfiguracion_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         BDInterfazLink.CargarTextoControles(Me, LANG.diccLANG, Nothing)
-        seccionAyuda = AyudaApp.Configuracion
+        seccionAyuda = seccionesAyuda.configuracion
         Me.Text = LANG.GetTextoLang("titConfiguracion")
         bIdioma = False
         cargarIdiomaTabPages()
 
-        seccionAyuda = AyudaApp.Configuracion
+        seccionAyuda = seccionesAyuda.configuracion
         If EsDemo Then
             MessageBox.Show("Algunas opciones de configuración estan deshabilitadas en la Demo", APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
@@ -51,7 +51,7 @@ Public Class frmConfiguracion
     End Sub
     Private Sub loadGeneral()
         BDInterfazLink.CargarTextoControles(Me, LANG.diccLANG, Nothing)
-        subSeccionAyuda = AyudaSubApp.General
+        subSeccionAyuda = subSeccionesAyuda.configuracion_general
         cargarIdiomaInicial()
         ' Each change handler below writes straight to the global setting, so this load fires them
         ' too. Apart from the year clamp, the values written are the ones just read.
@@ -141,10 +141,10 @@ Public Class frmConfiguracion
 
     Private Sub loadCuentasAdmin()
         BDInterfazLink.CargarTextoControles(Me, LANG.diccLANG, Nothing)
-        subSeccionAyuda = AyudaSubApp.CuentasAdministracion
+        subSeccionAyuda = subSeccionesAyuda.configuracion_administracion
         ' Users with the Administrador role, and demo users, get the list without add, modify or
         ' delete.
-        If Rol = Privilegios.Administrador Then
+        If Rol = Aplicacion.roles.operador Then
             btAnyadir.Enabled = False
             btModificar.Enabled = False
             btBorrar.Enabled = False
@@ -234,7 +234,7 @@ Public Class frmConfiguracion
     End Sub
     Private Sub loadCorreo()
         BDInterfazLink.CargarTextoControles(Me, LANG.diccLANG, Nothing)
-        subSeccionAyuda = AyudaSubApp.ConfigurarCorreo
+        subSeccionAyuda = subSeccionesAyuda.configuracion_correo
         ' The mail settings are a single row, id 1 of ConfigMAIL. ObtenerRegistroPorPK and
         ' ActualizarRegistroPorPK use these values.
         valorPK = "1"
@@ -253,7 +253,7 @@ Public Class frmConfiguracion
     End Sub
     Private Sub cargarDatos() 'Carga los datos del cliente para modificar
         ' Users with the Administrador role see the mail data read-only and cannot save it.
-        If Rol = Privilegios.Administrador Then
+        If Rol = Aplicacion.roles.operador Then
             BDInterfazLink.ShowRegistroBD(Me, ObtenerRegistroPorPK(tbpCorreo), tbpCorreo)
             BDInterfazLink.ControlesReadOnly(Me, True, Nothing)
             btGuardar.Enabled = False

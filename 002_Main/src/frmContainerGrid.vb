@@ -40,13 +40,13 @@ Public Class frmContainerGrid
 
             Select Case clave.Value.TipoCampo
 
-                Case myADO.tBDTipo.dtNumero
+                Case myADO.tBDTipo.Numérico
                     sFiltro &= clave.Value.NombreCampo & " LIKE " & sTextoFiltro
 
-                Case myADO.tBDTipo.dtFecha
+                Case myADO.tBDTipo.Fecha
                     sFiltro &= clave.Value.NombreCampo & " LIKE '*" & sTextoFiltro & "*'"
 
-                Case myADO.tBDTipo.dtTexto
+                Case myADO.tBDTipo.Texto
                     sFiltro &= clave.Value.NombreCampo & " LIKE '*" & sTextoFiltro & "*'"
 
             End Select

@@ -22,7 +22,7 @@ Public Class frmDepartamento
         Me.Text = LANG.GetTextoLang("frmDepartamento")
 
         'tratamos roles
-        If Rol = Aplicacion.enumRoles.Invitado Then
+        If Rol = Aplicacion.roles.empleado Then
             ' Guests can only view the list.
             btAnyadirDept.Enabled = False
             btModificarDept.Enabled = False
@@ -59,7 +59,7 @@ Public Class frmDepartamento
     Private Sub btAnyadir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAnyadirDept.Click
 
         'establecemos parámetros de operación
-        Dim frmDeptMod As New frmDepartamentoMod(DBControlIng.Operaciones.Add)
+        Dim frmDeptMod As New frmDepartamentoMod(BDInterfazLink.Modo.Insercion)
 
         frmDeptMod.ShowDialog()
 
@@ -71,7 +71,7 @@ Public Class frmDepartamento
     Private Sub btModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btModificarDept.Click
 
         'establecemos parámetros de operación
-        Dim frmDeptMod As New frmDepartamentoMod(DBControlIng.Operaciones.Edit, sPK)
+        Dim frmDeptMod As New frmDepartamentoMod(BDInterfazLink.Modo.Edicion, sPK)
 
         frmDeptMod.ShowDialog()
 
@@ -82,7 +82,7 @@ Public Class frmDepartamento
     Private Sub btBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btBorrarDept.Click
 
         'establecemos parámetros de operación
-        Dim frmDeptMod As New frmDepartamentoMod(DBControlIng.Operaciones.Edit, sPK)
+        Dim frmDeptMod As New frmDepartamentoMod(BDInterfazLink.Modo.Edicion, sPK)
         Dim dtDepartamento As DataTable
         Dim sNombreDept As String
 

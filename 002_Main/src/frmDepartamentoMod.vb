@@ -91,13 +91,13 @@ Public Class frmDepartamentoMod
                     ' choosing the same user again still leaves them as manager.
                     idUser = Departamentos.ObtenerResposableDepartamento(tbPK.Text)
                     If idUser <> "" Then
-                        Usuarios.asignarRolUsuario(CInt(idUser), Aplicacion.rolUsuario.USUARIO)
+                        Usuarios.asignarRolUsuario(CInt(idUser), Aplicacion.roles.empleado)
                     End If
                     ' A selected value of 0 assigns nobody, and the previous manager has already
                     ' been demoted, so the department is left without a manager.
                     If cmbResponsableDept.SelectedValue <> 0 Then
                         Usuarios.asignarDepartamentoUsuario(CInt(cmbResponsableDept.SelectedValue), CInt(Val(tbPK.Text)))
-                        Usuarios.asignarRolUsuario(CInt(cmbResponsableDept.SelectedValue), Aplicacion.rolUsuario.RESPONSABLE_DEPARTAMENTO)
+                        Usuarios.asignarRolUsuario(CInt(cmbResponsableDept.SelectedValue), Aplicacion.roles.jefeDept)
                     End If
                     Me.ActualizarRegistroPorPK(Nothing)
                     MessageBox.Show(LANG.GetTextoLang("sMsgRegAct"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -109,7 +109,7 @@ Public Class frmDepartamentoMod
                     idDepartment = CInt(Val(Departamentos.ObtenerPKPorNombre(tbNombre.Text)))
                     If cmbResponsableDept.SelectedValue <> 0 Then
                         Usuarios.asignarDepartamentoUsuario(CInt(cmbResponsableDept.SelectedValue), idDepartment)
-                        Usuarios.asignarRolUsuario(CInt(cmbResponsableDept.SelectedValue), Aplicacion.rolUsuario.RESPONSABLE_DEPARTAMENTO)
+                        Usuarios.asignarRolUsuario(CInt(cmbResponsableDept.SelectedValue), Aplicacion.roles.jefeDept)
                     End If
                     MessageBox.Show(LANG.GetTextoLang("sMsgRegAdd"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me.Close()

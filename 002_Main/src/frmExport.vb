@@ -726,11 +726,11 @@ Public Class frmExport
                 For Each columna In TablaDatos.Columns
                     If TextoLinea = "" Then
                         ' La primera columna no lleva carácter separador
-                        TextoLinea = Me.convertirCSV(tbSeparador.Text, IfNull(fila.Item(columna.ColumnName), ""))
+                        TextoLinea = Me.convertirCSV(tbSeparador.Text, NZ(fila.Item(columna.ColumnName), ""))
                     Else
                         ' Values are read by column name in TablaDatos column order, which follows
                         ' the SELECT list built from lbxDerecha.
-                        TextoLinea &= tbSeparador.Text & Me.convertirCSV(tbSeparador.Text, IfNull(fila.Item(columna.ColumnName), ""))
+                        TextoLinea &= tbSeparador.Text & Me.convertirCSV(tbSeparador.Text, NZ(fila.Item(columna.ColumnName), ""))
                     End If
                 Next
 
@@ -753,4 +753,7 @@ Public Class frmExport
 
     End Sub
 
+    Private Sub AllowEvents(ByVal bPermitir As Boolean)
+        Me.Enabled = bPermitir
+    End Sub
 End Class

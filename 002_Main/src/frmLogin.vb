@@ -42,7 +42,7 @@ Public Class frmLogin
                         End If
                         'Si es la Demo, repongo las credenciales.
                         If ConfigApp.EsDemo Then
-                            Dim frm As New frmConfigUsuario
+                            Dim frm As New frmConfigCloud
                             frm.ShowDialog()
                             Me.tbIdUsuario.Text = "admin"
                             Me.tbPassword.Text = "admin"
@@ -98,7 +98,7 @@ Public Class frmLogin
 
         Select Case ConfigApp.ModoEjecucion
             Case ConfigApp.ModosEjecucion.Cloud
-                Dim frm As New frmConfigUsuario()
+                Dim frm As New frmConfigCloud()
                 frm.ShowDialog()
                 tbEstado.Text = "Conectado a " + ConfigApp.CodCliente.Substring(0, 4) + ".."
                 btnLogin.Enabled = True

@@ -19,7 +19,6 @@ Public Class frmMain
     Dim FormActivo As String
 
     'Inicio Secciones
-    Public fWebApp As frmWebApp
     Public fTurnos As frmTurnos
     Public fUsuarios As frmUsuarios
     Public fCalendario As frmCalendario
@@ -192,7 +191,7 @@ Public Class frmMain
     Public Sub ini()
 
         Select Case ConfigApp.ModoEjecucion
-            Case ConfigApp.ModosEjecucion.Cliente
+            Case ConfigApp.ModosEjecucion.Cloud
                 Dim pv As New TeltaVik.TeltaVik
                 ConfigApp.MaxEmpleados = pv.GetMaxEmpleados(ConfigApp.CodCliente)
             Case ConfigApp.ModosEjecucion.Local
@@ -210,7 +209,7 @@ Public Class frmMain
         Text = Aplicacion.APPName + " - " + Aplicacion.APPVersion.Split(".")(0) & "." & Aplicacion.APPVersion.Split(".")(1)
         Me.Text = Text + " - " + LANG.GetTextoLang("lbUsuario") + ": " + Admin.ObtenerUserId(Aplicacion.IdUsuario)
         Select Case ConfigApp.ModoEjecucion
-            Case ConfigApp.ModosEjecucion.Cliente
+            Case ConfigApp.ModosEjecucion.Cloud
                 ' Only the first four characters of CodCliente are shown. A code shorter than
                 ' four characters makes Substring throw.
                 Me.Text += " (" + ConfigApp.CodCliente.Substring(0, 4) + "..)"

@@ -147,10 +147,10 @@ Public Class frmTurnos
         IdTurno = dgvTurnos.Rows(e.RowIndex).Cells(gCols.IdTurno).Value
         If IdTurno <> "" Then
             ' Employees get the same dialog in view-only mode.
-            If Aplicacion.Rol = Constantes.rol.Empleado Then
-                frm = New frmTurnosMod(accionesMod.consultar, IdTurno)
+            If Aplicacion.Rol = Aplicacion.roles.empleado Then
+                frm = New frmTurnosMod(BDInterfazLink.Modo.Consulta, IdTurno)
             Else
-                frm = New frmTurnosMod(accionesMod.editar, IdTurno)
+                frm = New frmTurnosMod(BDInterfazLink.Modo.Edicion, IdTurno)
             End If
             Me.Cursor = Cursors.WaitCursor : frm.ShowDialog() : Me.Cursor = Cursors.Default
             ' The grid reloads only when the dialog was not cancelled.
@@ -177,7 +177,7 @@ Public Class frmTurnos
         If e.Button = Windows.Forms.MouseButtons.Right Then dgvTurnos.Rows(e.RowIndex).Selected = True
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Select Case Aplicacion.Rol
-                Case Constantes.rol.Empleado
+                Case Aplicacion.roles.empleado
                     cmsGrid.Items(itemsCmsGrid.Añadir).Enabled = False : cmsGrid.Items(itemsCmsGrid.Borrar).Enabled = False
             End Select
         End If
@@ -194,7 +194,7 @@ Public Class frmTurnos
     Private Sub tsmiAñadirGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAñadirGrid.Click, tsbNuevo.Click
         Dim frmTurnosMod As frmTurnosMod
         Dim frmM As Main.frmMain
-        frmTurnosMod = New frmTurnosMod(accionesMod.añadir)
+        frmTurnosMod = New frmTurnosMod(BDInterfazLink.Modo.Insercion)
         frmTurnosMod.ShowDialog()
         cargarGrid()
         frmM = CType(Me.ParentForm, frmMain)
@@ -208,10 +208,10 @@ Public Class frmTurnos
         If selectedRow >= dgvTurnos.Rows.Count Then Exit Sub
         IdTurno = dgvTurnos.Rows(selectedRow).Cells(gCols.IdTurno).Value
         If IdTurno <> "" Then
-            If Aplicacion.Rol = Constantes.rol.Empleado Then
-                frmTurnosMod = New frmTurnosMod(accionesMod.consultar, IdTurno)
+            If Aplicacion.Rol = Aplicacion.roles.empleado Then
+                frmTurnosMod = New frmTurnosMod(BDInterfazLink.Modo.Consulta, IdTurno)
             Else
-                frmTurnosMod = New frmTurnosMod(accionesMod.editar, IdTurno)
+                frmTurnosMod = New frmTurnosMod(BDInterfazLink.Modo.Edicion, IdTurno)
             End If
             Me.Cursor = Cursors.WaitCursor : frmTurnosMod.ShowDialog() : Me.Cursor = Cursors.Default
             If frmTurnosMod.DialogResult <> Windows.Forms.DialogResult.Cancel Then
@@ -239,7 +239,7 @@ Public Class frmTurnos
         id = dgvTurnos.Rows(selectedRow).Cells(gCols.IdTurno).Value.ToString
         nombre = dgvTurnos.Rows(selectedRow).Cells(gCols.Nombre).Value.ToString
         ' This instance is only used to reach BorrarRegistroPorPK and is never shown.
-        frmTurnosMod = New frmTurnosMod(accionesMod.añadir)
+        frmTurnosMod = New frmTurnosMod(BDInterfazLink.Modo.Insercion)
         ' The id must convert to Integer, or CType throws. When puedoBorrarTurno returns False the
         ' record is not deleted.
         If Turnos.puedoBorrarTurno(CType(id, Integer)) Then

@@ -39,18 +39,18 @@ Partial Public Class frmTurnosMod
             MessageBox.Show(sMensaje, APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
             Select Case modoForm
-                Case OpcionMenu.iOpcNuevo
+                Case BDInterfazLink.Modo.Insercion
                     Me.Close()
                     Exit Sub
-                Case OpcionMenu.iOpcEditar
-                    modoForm = OpcionMenu.iOpcVer
+                Case BDInterfazLink.Modo.Edicion
+                    modoForm = BDInterfazLink.Modo.Consulta
                 Case Else
             End Select
         End If
 
         Dim sKeyTituloVentana As String = Nothing
         Select Case modoForm
-            Case OpcionMenu.iOpcEditar
+            Case BDInterfazLink.Modo.Edicion
                 ' The loaders after this Select parse tbColor, tbHoras, tbTramos and the segment
                 ' boxes, so the record must be shown first in edit and view modes.
                 BDInterfazLink.ShowRegistroBD(Me, Me.ObtenerRegistroPorPK(Nothing), Nothing)
@@ -60,7 +60,7 @@ Partial Public Class frmTurnosMod
                 Me.tbCodigo.Enabled = Not Turnos.esTurnoEspecial(CInt(Me.tbPK.Text))
                 Me.chkVacaciones.Enabled = Me.tbCodigo.Enabled
 
-            Case OpcionMenu.iOpcVer
+            Case BDInterfazLink.Modo.Consulta
                 BDInterfazLink.ShowRegistroBD(Me, Me.ObtenerRegistroPorPK(Nothing), Nothing)
                 BDInterfazLink.ControlesReadOnly(Me, True, Nothing)
                 Me.nudNTramos.Enabled = False
@@ -71,7 +71,7 @@ Partial Public Class frmTurnosMod
                 Me.btColor.Enabled = False
                 sKeyTituloVentana = "sMsgTitTurnoVis"
 
-            Case OpcionMenu.iOpcNuevo
+            Case BDInterfazLink.Modo.Insercion
                 sKeyTituloVentana = "sMsgTitTurnoNew"
             Case Else
         End Select
@@ -141,13 +141,13 @@ Partial Public Class frmTurnosMod
         Dim V As Integer
         Dim A As Integer
         Select Case modoForm
-            Case OpcionMenu.iOpcEditar, OpcionMenu.iOpcVer
+            Case BDInterfazLink.Modo.Edicion, BDInterfazLink.Modo.Consulta
                 ' tbColor must hold three integers joined by "|", as in "200|200|255". Fewer parts
                 ' throw IndexOutOfRangeException, and non-numeric parts throw FormatException.
                 R = Integer.Parse(Me.tbColor.Text.Split("|"c)(0))
                 V = Integer.Parse(Me.tbColor.Text.Split("|"c)(1))
                 A = Integer.Parse(Me.tbColor.Text.Split("|"c)(2))
-            Case OpcionMenu.iOpcNuevo
+            Case BDInterfazLink.Modo.Insercion
                 ' With tag True, a new shift keeps the colour already in tbColor instead of
                 ' resetting it to the default.
                 If tag Then
@@ -169,12 +169,12 @@ Partial Public Class frmTurnosMod
     '----------------------------------------------------------------------------
     Private Sub cargaNumericUD()
         Select Case modoForm
-            Case OpcionMenu.iOpcEditar, OpcionMenu.iOpcVer
+            Case BDInterfazLink.Modo.Edicion, BDInterfazLink.Modo.Consulta
                 cargaHoras()
                 ' If tbTramos is empty, the segment count keeps the designer value.
                 If Me.tbTramos.Text <> "" Then Me.nudNTramos.Text = Me.tbTramos.Text
 
-            Case OpcionMenu.iOpcNuevo
+            Case BDInterfazLink.Modo.Insercion
                 'Value por defecto
                 nudHorasHora.Text = CStr(8)
                 nudHorasMin.Text = CStr(0)
@@ -198,10 +198,10 @@ Partial Public Class frmTurnosMod
     '----------------------------------------------------------------------------
     Private Sub cargaTramos()
         Select Case modoForm
-            Case OpcionMenu.iOpcEditar, OpcionMenu.iOpcVer
+            Case BDInterfazLink.Modo.Edicion, BDInterfazLink.Modo.Consulta
                 cargaTramo1()
                 cargaTramo2()
-            Case OpcionMenu.iOpcNuevo
+            Case BDInterfazLink.Modo.Insercion
                 ' Defaults for a new shift: segment 1 enters 8:00 to 9:00 and leaves 13:30 to
                 ' 14:30. Segment 2 enters 15:00 to 16:00 and leaves 18:00 to 19:00.
                 nudT1HoraEHora.Text = CStr(8)

@@ -179,7 +179,7 @@ Public Class frmUsuarios
 
     Private Sub tsmiAñadirGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAñadirGrid.Click, tsbNuevo.Click
         Dim frmprin As frmMain
-        Dim frmUs As New frmUsuariosMod(frmUsuariosMod.ModalidadPantalla.Alta)
+        Dim frmUs As New frmUsuariosMod(BDInterfazLink.Modo.Insercion)
         frmUs.ShowDialog()
         cargarGrid(0)
         frmprin = CType(Me.ParentForm, frmMain)
@@ -193,12 +193,12 @@ Public Class frmUsuarios
         sIDUser = CStr(dgvUsuarios.Rows(selectedRow).Cells(0).Value)
         If sIDUser = "" Then Exit Sub
 
-        ' Roles 3 and 4 open the editor in Modificar mode. All other roles open it in
-        ' ModificarPrefLang mode.
+        ' Roles 3 and 4 open the editor in view mode. All other roles open it in
+        ' edit mode.
         If Aplicacion.Rol = 3 Or Aplicacion.Rol = 4 Then
-            frmUs = New frmUsuariosMod(frmUsuariosMod.ModalidadPantalla.Modificar, sIDUser)
+            frmUs = New frmUsuariosMod(BDInterfazLink.Modo.Consulta, sIDUser)
         Else
-            frmUs = New frmUsuariosMod(frmUsuariosMod.ModalidadPantalla.ModificarPrefLang, sIDUser)
+            frmUs = New frmUsuariosMod(BDInterfazLink.Modo.Edicion, sIDUser)
         End If
         Me.Cursor = Cursors.WaitCursor
         frmUs.ShowDialog()
@@ -222,7 +222,7 @@ Public Class frmUsuarios
             If dgvUsuarios.Rows.Count = 0 Then Exit Sub
             sIDUser = dgvUsuarios.Rows(selectedRow).Cells(0).Value.ToString
             sNameUser = dgvUsuarios.Rows(selectedRow).Cells(1).Value.ToString
-            frmUs = New frmUsuariosMod(frmUsuariosMod.ModalidadPantalla.Alta)
+            frmUs = New frmUsuariosMod(BDInterfazLink.Modo.Insercion)
             ' The record, then its language entry, then the user are removed, and only after the
             ' user answers Yes. The grid is reloaded either way.
             If MessageBox.Show("Borrar " & sNameUser & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then

@@ -270,6 +270,10 @@ Friend Module tools
         If value Is Nothing Then value = ""
         Return value
     End Function
+    Public Function checkFinalSlash(ByVal sRuta As String) As String
+        If sRuta.EndsWith("\") Then Return sRuta
+        Return sRuta & "\"
+    End Function
     Public Function NZERO(ByVal value As Object, _
                          Optional valueIfNull As Integer = 0)
 
