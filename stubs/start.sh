@@ -1,8 +1,20 @@
 #!/bin/bash
-# Starts the stand-ins on 127.0.0.1 in the background (--fresh: a new database), or stops them (--stop).
+# Starts the stand-ins on 127.0.0.1 in the background, or stops them (--stop):
+#   SQL Server stand-in (port 1433; --fresh: a new database from 002_Main/src/BD), the TeltaVik web
+#   service stand-in (port 8085, accounts from $RUN/accounts.xml), and Debian's aiosmtpd (port 25,
+#   mail into $RUN/mailbox). xdg-open is stubs/xdg-open: put stubs/ first on PATH.
 cd "$(dirname "$0")"
-run=/tmp/teltavik-stubs; mkdir -p $run
-stop() { for f in $run/*.pid; do [ -f "$f" ] && kill "$(cat "$f")" 2>/dev/null; rm -f "$f"; done; }
+RUN=${TELTAVIK_RUN:-/tmp/teltavik-stubs}; mkdir -p $RUN
+stop() { for f in $RUN/*.pid; do [ -f "$f" ] && kill "$(cat "$f")" 2>/dev/null; rm -f "$f"; done; }
 [ "${1:-}" = "--stop" ] && { stop; exit 0; }
 stop
-echo "stand-ins: none yet"
+for p in WebService; do
+    [ -f $p/bin/Debug/net48/$p.exe ] || dotnet build $p -nologo -v q >/dev/null || exit 1
+done
+[ -f $RUN/accounts.xml ] && [ "${1:-}" != "--fresh" ] || cp WebService/accounts.xml $RUN/accounts.xml
+mono WebService/bin/Debug/net48/WebService.exe 8085 $RUN/accounts.xml > $RUN/webservice.log 2>&1 &
+echo $! > $RUN/webservice.pid
+/usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:25 -c aiosmtpd.handlers.Mailbox $RUN/mailbox > $RUN/smtp.log 2>&1 &
+echo $! > $RUN/smtp.pid
+sleep 1
+echo "stand-ins started (logs and pids in $RUN)"

@@ -35,11 +35,11 @@ Public Class frmAcercaDe
     End Sub
 
     Private Sub lklbSoporteRemoto_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        Process.Start("http://www.soporte-remoto.example/ISL_Light_Client.exe")
+        AbrirConSistema("http://www.soporte-remoto.example/ISL_Light_Client.exe")
     End Sub
 
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Process.Start("http://www.soporte-remoto.example/ISL_Light_Client.exe")
+        AbrirConSistema("http://www.soporte-remoto.example/ISL_Light_Client.exe")
     End Sub
 
 
@@ -53,7 +53,7 @@ Public Class frmAcercaDe
 
     Private Sub lnkVacacional_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkVacacional.LinkClicked
         ' The URL opens through the shell in the default browser.
-        Process.Start("http://www.club-reservas.example")
+        AbrirConSistema("http://www.club-reservas.example")
     End Sub
 
 #End Region

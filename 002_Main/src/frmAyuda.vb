@@ -32,7 +32,7 @@ Public Class frmAyuda
 
     Private Sub frmAyuda_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Opens the online help in the default browser and closes this form at once.
-        Process.Start("http://www.help-portal.example/ayuda.aspx")
+        AbrirConSistema("http://www.help-portal.example/ayuda.aspx")
         Me.Close()
     End Sub
 

@@ -122,7 +122,7 @@ Public Class frmBootStrap
         ' Only absolute http or https URLs are opened. Anything else is ignored without a message.
         If System.Uri.TryCreate(url, System.UriKind.Absolute, destino) AndAlso
             (destino.Scheme = System.Uri.UriSchemeHttp OrElse destino.Scheme = System.Uri.UriSchemeHttps) Then
-            Process.Start(destino.AbsoluteUri)
+            AbrirConSistema(destino.AbsoluteUri)
         End If
     End Sub
 

@@ -6,7 +6,7 @@ Partial Public Class frmCalendariosRpt
     Inherits System.Windows.Forms.Form
 
     Private Sub tsbAbrir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbAbrir.Click
-        Process.Start(Aplicacion.CarpetaEjecutable & "\InformesExcel")
+        AbrirConSistema(Aplicacion.CarpetaEjecutable & "\InformesExcel")
     End Sub
     Private Sub tsbPlantilla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbPlantilla.Click
         Dim frmConfigMailTemplateCal As frmConfigMailTemplate
@@ -51,7 +51,7 @@ Partial Public Class frmCalendariosRpt
                 MessageBox.Show(info, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 ' Any exception from the export lands here, so the help page opens whatever the
                 ' cause.
-                Process.Start("http://www.soporte-aplicacion.example/FAQ.aspx#ComplementoExcel")
+                AbrirConSistema("http://www.soporte-aplicacion.example/FAQ.aspx#ComplementoExcel")
             End Try
         End If
 

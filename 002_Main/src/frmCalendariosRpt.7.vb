@@ -385,7 +385,7 @@ Partial Public Class frmCalendariosRpt
             Excel.Workbooks.Open(Aplicacion.CarpetaEjecutable & "\InformesExcel\" & nudAnyo.Text & " - " & nombreEmpl & ".xls")
             Excel.Visible = True
         Else
-            Process.Start(Aplicacion.CarpetaEjecutable & "\InformesExcel")
+            AbrirConSistema(Aplicacion.CarpetaEjecutable & "\InformesExcel")
             Excel.Workbooks.Close()
             ' Excel is quit, the reference dropped and a collection forced so the COM wrapper is
             ' released and the Excel process can end.

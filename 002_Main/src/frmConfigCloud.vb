@@ -17,7 +17,7 @@ Public Class frmConfigCloud
     End Sub
 
     Private Sub lnkRegistro_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkRegistro.LinkClicked
-        Process.Start("http://www.registro-clientes.example/Registro.aspx")
+        AbrirConSistema("http://www.registro-clientes.example/Registro.aspx")
     End Sub
 
     Private Sub rb_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbPublico.CheckedChanged, rbPrivado.CheckedChanged

@@ -822,14 +822,14 @@ Public Class frmGraficoTurnos
                 Dim sMsg As String = "No se ha podido crear el informe de Excel. Asegurese de que tiene instalado Microsoft Excel 2007 o superior."
                 sMsg = sMsg & vbCrLf & vbCrLf & "A continuación se le abrirá un enlace para intentar solucionar esta incidencia"
                 MessageBox.Show(sMsg, APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Process.Start("http://www.soporte-turnos.example/FAQ.aspx#ComplementoExcel")
+                AbrirConSistema("http://www.soporte-turnos.example/FAQ.aspx#ComplementoExcel")
             End Try
         End If
     End Sub
 
     Private Sub tsbAbrir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbAbrir.Click
         ' Opens the folder the reports are saved to.
-        Process.Start(CarpetaEjecutable & "\InformesExcel\Turnos")
+        AbrirConSistema(CarpetaEjecutable & "\InformesExcel\Turnos")
     End Sub
 #End Region
 

@@ -558,6 +558,6 @@ Public Class frmImport
     End Function
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Process.Start("http://www.ayuda-reservas.example//AyudaImportacion.aspx")
+        AbrirConSistema("http://www.ayuda-reservas.example//AyudaImportacion.aspx")
     End Sub
 End Class

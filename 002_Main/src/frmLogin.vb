@@ -151,7 +151,7 @@ Public Class frmLogin
 
         Else
             MessageBox.Show(LANG.GetTextoLang(strMsg), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Process.Start("http://www.soporte-app.example/ConfigurarBD.aspx")
+            AbrirConSistema("http://www.soporte-app.example/ConfigurarBD.aspx")
         End If
 
     End Sub

@@ -372,8 +372,8 @@ Public Class frmMain
             showDemoCloudApp()
         Else
             Dim url As String = pv.GetURLApp(ConfigApp.CodCliente)
-            ' Process.Start with a URL hands it to the shell, which opens the default browser.
-            Process.Start(url)
+            ' AbrirConSistema hands the URL to the desktop, which opens the default browser.
+            AbrirConSistema(url)
         End If
 
     End Sub

@@ -395,7 +395,7 @@ Partial Public Class frmTurnosMod
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        System.Diagnostics.Process.Start("http://www.ayuda-turnos.example//AyudaTurnos.aspx")
+        AbrirConSistema("http://www.ayuda-turnos.example//AyudaTurnos.aspx")
     End Sub
 
 

@@ -270,6 +270,17 @@ Friend Module tools
         If value Is Nothing Then value = ""
         Return value
     End Function
+    ''' <summary>
+    ''' Opens a URL or a folder with the desktop. Mono's shell execute does not reach xdg-open, so
+    ''' on Unix it is called directly.
+    ''' </summary>
+    Public Sub AbrirConSistema(ByVal destino As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & destino.Replace("\", "/") & """")
+        Else
+            Process.Start(destino)
+        End If
+    End Sub
     Public Function checkFinalSlash(ByVal sRuta As String) As String
         If sRuta.EndsWith("\") Then Return sRuta
         Return sRuta & "\"
