@@ -726,11 +726,11 @@ Public Class frmExport
                 For Each columna In TablaDatos.Columns
                     If TextoLinea = "" Then
                         ' La primera columna no lleva carácter separador
-                        TextoLinea = Me.convertirCSV(tbSeparador.Text, NZ(fila.Item(columna.ColumnName), ""))
+                        TextoLinea = Me.convertirCSV(tbSeparador.Text, NZ(fila.Item(columna.ColumnName)))
                     Else
                         ' Values are read by column name in TablaDatos column order, which follows
                         ' the SELECT list built from lbxDerecha.
-                        TextoLinea &= tbSeparador.Text & Me.convertirCSV(tbSeparador.Text, NZ(fila.Item(columna.ColumnName), ""))
+                        TextoLinea &= tbSeparador.Text & Me.convertirCSV(tbSeparador.Text, NZ(fila.Item(columna.ColumnName)))
                     End If
                 Next
 

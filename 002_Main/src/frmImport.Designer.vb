@@ -127,7 +127,6 @@ Partial Class frmImport
         Me.cmbConfiguracion.Name = "cmbConfiguracion"
         Me.cmbConfiguracion.Size = New System.Drawing.Size(254, 21)
         Me.cmbConfiguracion.TabIndex = 0
-        Me.cmbConfiguracion.Visible = False
         '
         'lbConfiguracion
         '
@@ -137,7 +136,6 @@ Partial Class frmImport
         Me.lbConfiguracion.Size = New System.Drawing.Size(72, 13)
         Me.lbConfiguracion.TabIndex = 111
         Me.lbConfiguracion.Text = "Configuración"
-        Me.lbConfiguracion.Visible = False
         '
         'btnSiguienteTbp1
         '
@@ -268,7 +266,6 @@ Partial Class frmImport
         Me.btnGuardarTbp2.TabIndex = 1
         Me.btnGuardarTbp2.Text = "Guardar Configuración"
         Me.btnGuardarTbp2.UseVisualStyleBackColor = True
-        Me.btnGuardarTbp2.Visible = False
         '
         'dgvCampos
         '

@@ -77,6 +77,29 @@ Public Class frmImport
         bLoadConfiguracion = True
     End Sub
 
+    Private Sub cargarGridTbp1()
+        bLoadCorrecto = False
+        dgvImport.DataSource = Nothing
+        If Not validaForm() Then Exit Sub
+        Try
+            Dim dtTable As New DataTable
+            For Each sLinea As String In IO.File.ReadAllLines(tbRutaCSV.Text)
+                If sLinea.Trim() = "" Then Continue For
+                Dim sCampos As String() = LineaCsvToArray(tbSeparador.Text(0), sLinea)
+                If dtTable.Columns.Count = 0 Then
+                    For i As Integer = 0 To sCampos.Length - 1
+                        dtTable.Columns.Add(If(chkCampos.Checked, sCampos(i), "Columna" & (i + 1)), GetType(String)).DefaultValue = ""
+                    Next
+                    If chkCampos.Checked Then Continue For
+                End If
+                dtTable.Rows.Add(sCampos)
+            Next
+            If dtTable.Rows.Count > 0 Then dgvImport.DataSource = dtTable : bLoadCorrecto = True
+        Catch ex As Exception
+            MessageBox.Show("Error:" & ex.Message, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
     Private Sub cargarGridTbp2()
         If validaForm() Then
 
@@ -149,25 +172,25 @@ Public Class frmImport
 
     Private Sub btSiguienteTbp1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSiguienteTbp1.Click
         TabPage2.Parent = tbcImport
+        tbcImport.SelectedTab = TabPage2
         TabPage1.Parent = Nothing
-        tbcImport.SelectedIndex = 1
     End Sub
     Private Sub btSiguienteTbp2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSiguienteTbp2.Click
         If validaImport() Then
             TabPage3.Parent = tbcImport
+            tbcImport.SelectedTab = TabPage3
             TabPage2.Parent = Nothing
-            tbcImport.SelectedIndex = 2
         End If
     End Sub
     Private Sub btAtrasTbp2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAtrasTbp2.Click
         TabPage1.Parent = tbcImport
+        tbcImport.SelectedTab = TabPage1
         TabPage2.Parent = Nothing
-        tbcImport.SelectedIndex = 0
     End Sub
     Private Sub btnAtrasTbp3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAtrasTbp3.Click
         TabPage2.Parent = tbcImport
+        tbcImport.SelectedTab = TabPage2
         TabPage3.Parent = Nothing
-        tbcImport.SelectedIndex = 1
     End Sub
 
     Private Sub dgvCampos_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvCampos.CellClick
@@ -373,6 +396,8 @@ Public Class frmImport
             dcImpCampos.Add(sSplit2(0), sSplit2(1))
         Next
 
+        cargarGridTbp1()
+        If bLoadCorrecto Then cargarGridTbp2()
         Dim dtTable2 As DataTable = New DataTable
         Dim row As DataRow
         Dim iColumnasCampos As Integer
@@ -406,8 +431,6 @@ Public Class frmImport
 
         Dim dvGridCampos As DataView = dtTable2.DefaultView
         dgvCampos.DataSource = dvGridCampos
-        cargarGridTbp1()
-        If bLoadCorrecto Then cargarGridTbp2()
         actualizarBotones()
 
     End Sub
@@ -535,6 +558,7 @@ Public Class frmImport
 
     Private Function obtenerValorSQL(ByVal dato As String, ByVal tipo As String) As String
         dato = dato.Replace("'", "''")
+        If dato.Trim() = "" AndAlso tipo.EndsWith("datetime") Then Return "NULL"
         Select Case tipo
             Case "nvarchar"
                 Return "'" & dato & "'"

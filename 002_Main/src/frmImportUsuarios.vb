@@ -98,6 +98,29 @@ Public Class frmImportUsuarios
 
     End Sub
 
+    Private Sub cargarGridTbp1()
+        bLoadCorrecto = False
+        dgvImport.DataSource = Nothing
+        If Not validaForm() Then Exit Sub
+        Try
+            Dim dtTable As New DataTable
+            For Each sLinea As String In IO.File.ReadAllLines(tbRutaCSV.Text)
+                If sLinea.Trim() = "" Then Continue For
+                Dim sCampos As String() = LineaCsvToArray(tbSeparador.Text(0), sLinea)
+                If dtTable.Columns.Count = 0 Then
+                    For i As Integer = 0 To sCampos.Length - 1
+                        dtTable.Columns.Add(If(chkCampos.Checked, sCampos(i), "Columna" & (i + 1)), GetType(String)).DefaultValue = ""
+                    Next
+                    If chkCampos.Checked Then Continue For
+                End If
+                dtTable.Rows.Add(sCampos)
+            Next
+            If dtTable.Rows.Count > 0 Then dgvImport.DataSource = dtTable : bLoadCorrecto = True
+        Catch ex As Exception
+            MessageBox.Show("Error:" & ex.Message, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
     Private Sub cargarGridTbp2()
 
         Dim bCorrecto As Boolean

@@ -41,6 +41,7 @@ Class Engine
     Shared Sub Prepare(db As String, fresh As Boolean)
         SqliteFunction.RegisterFunction(GetType(FnDate))
         SqliteFunction.RegisterFunction(GetType(FnFormat))
+        SqliteFunction.RegisterFunction(GetType(CollCI))
         If fresh AndAlso Exists(db) Then File.Delete(FileOf(db))
         If Exists(db) Then Return
         Using e As New Engine(db)
@@ -382,7 +383,7 @@ Class Engine
                 If ty.Contains("date") Then dates.Add(cname)
                 ord += 1
                 defs.Add("""" & cname & """ " & If(isId, "INTEGER PRIMARY KEY AUTOINCREMENT", ty.ToUpperInvariant() &
-                    If(a1 <> "" AndAlso a1.ToUpper() <> "MAX", "(" & a1 & If(k.Groups(4).Success, "," & k.Groups(4).Value, "") & ")", "")) & " " & rest & If(txt, " COLLATE NOCASE", ""))
+                    If(a1 <> "" AndAlso a1.ToUpper() <> "MAX", "(" & a1 & If(k.Groups(4).Success, "," & k.Groups(4).Value, "") & ")", "")) & " " & rest & If(txt, " COLLATE CI", ""))
                 Exec("INSERT INTO INFORMATION_SCHEMA_COLUMNS VALUES (@0, @1, @2, @3, @4, @5, @6, @7)", tn, cname, ord, If(nn, "NO", "YES"), ty,
                      If(txt, CObj(If(ty.Contains("text"), 1073741823, If(IsNumeric(a1), CInt(Val(a1)), -1))), DBNull.Value),
                      If(ty = "decimal" OrElse ty = "numeric", CObj(If(IsNumeric(a1), CInt(Val(a1)), 18)), DBNull.Value),
@@ -425,5 +426,14 @@ Class FnFormat
             Return Convert.ToString(a(0), CultureInfo.InvariantCulture)
         End If
         Return d.Value.ToString(f, CultureInfo.InvariantCulture)
+    End Function
+End Class
+
+' Text compares without case (accented letters too), as SQL Server's default collation does (NOCASE folds only ASCII).
+<SqliteFunction(Name:="CI", FuncType:=FunctionType.Collation)>
+Class CollCI
+    Inherits SqliteFunction
+    Public Overrides Function Compare(a As String, b As String) As Integer
+        Return String.Compare(a, b, CultureInfo.InvariantCulture, CompareOptions.IgnoreCase)
     End Function
 End Class
