@@ -6,6 +6,7 @@ cd "$(dirname "$0")"
 dotnet build TeltaVik.slnx -nologo -v q || exit 1
 export MONO_IOMAP=all
 [ -n "${DISPLAY:-}" ] || { Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & export DISPLAY=:99; sleep 1; }
+export PATH="$PWD/stubs:$PATH" XDG_OPEN_LOG=/tmp/teltavik-stubs/xdg-open.log
 bash stubs/start.sh --fresh || exit 1
 trap 'bash stubs/start.sh --stop' EXIT
 out=$(mktemp)

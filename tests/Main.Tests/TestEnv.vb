@@ -11,12 +11,12 @@ Friend Module TestEnv
     ''' web service address of Main's App.config is set here.
     ''' </summary>
     Public Sub ConectarWS()
-        Main.My.MySettings.Default("IxbeRen_TeltaVik_TeltaVik") = "http://127.0.0.1:8085/WebService/Service.asmx"
+        Main.My.MySettings.Default("IxbeRen_TeltaVik_TeltaVik") = If(Environment.GetEnvironmentVariable("TELTAVIK_WS"), "http://127.0.0.1:8085/WebService/Service.asmx")
     End Sub
 
     Public Sub ConectarBD()
         ConfigBD.Autenticacion = ConfigBD.tipoAutenticacion.SQL
-        ConfigBD.RutaBD = "127.0.0.1"
+        ConfigBD.RutaBD = If(Environment.GetEnvironmentVariable("TELTAVIK_SQL"), "127.0.0.1")
         ConfigBD.NombreBD = "TeltaVik"
         ConfigBD.Usuario = "sa"
         ConfigBD.Password = "TeltaVik.1433"
