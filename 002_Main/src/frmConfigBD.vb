@@ -168,7 +168,11 @@ Public Class frmConfigBD
 
         Dim serversInstances As SqlDataSourceEnumerator = SqlDataSourceEnumerator.Instance
         Dim svTable As DataTable = New DataTable()
-        svTable = serversInstances.GetDataSources()
+        ' Mono has no SQL Server browser lookup; the list then stays empty and the server is typed.
+        Try
+            svTable = serversInstances.GetDataSources()
+        Catch ex As NotImplementedException
+        End Try
         cmbServidores.Items.Clear()
 
         For Each row As DataRow In svTable.Rows
