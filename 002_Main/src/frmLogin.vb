@@ -190,7 +190,8 @@ Public Class frmLogin
 
     End Sub
 
-    Private Sub frmLogin_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    ' FormClosing, not FormClosed: Mono's Application.Exit (Cerrar, Restart) raises only FormClosing.
+    Private Sub frmLogin_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Config.SaveConfig()
     End Sub
 
