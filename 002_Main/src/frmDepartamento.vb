@@ -41,6 +41,8 @@ Public Class frmDepartamento
         Dim dtDepartamento As DataTable = Departamentos.CargarNombreDepartamentos()
 
         Me.dgvDepartamento.DataSource = dtDepartamento
+        ' Rebinding regenerates the columns, so their headers are set again.
+        estiloGridDept()
 
     End Sub
 

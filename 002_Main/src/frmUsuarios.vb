@@ -78,6 +78,8 @@ Public Class frmUsuarios
         ' The current filter is reapplied on every reload, so reloading after add, edit or delete
         ' keeps it.
         Me.dvGrid.RowFilter = sFiltroGrid
+        ' Rebinding regenerates the columns, so their headers and formats are set again.
+        estiloGrid()
     End Sub
 
     Public Sub AddEntradasDiccFiltro()

@@ -77,6 +77,9 @@ Public Class frmUsuariosMod
                     Me.dtpFechaBaja.Enabled = False
                     Me.tbSUserId.ReadOnly = True 'el usuario no se puede editar
                     Me.pbAddDept.Enabled = False
+                    'Fechas del empleado, como en la edición
+                    If Not Me.tbStartDate.Text = "" Then Me.dtpFechaAlta.Value = CDate(Me.tbStartDate.Text)
+                    If Not Me.tbEndDate.Text = "" Then Me.dtpFechaBaja.Value = CDate(Me.tbEndDate.Text) : Me.dtpFechaBaja.Checked = True
                     Me.Text = LANG.GetTextoLang("titUsuariosModVista")
                     Me.cargarUserAdmin()
                 Case 1
@@ -86,6 +89,7 @@ Public Class frmUsuariosMod
                     'Si la fecha de baja es vacia, entonces no tiene
                     If Not Me.tbEndDate.Text = "" Then
                         Me.dtpFechaBaja.Value = CDate(Me.tbEndDate.Text)
+                        Me.dtpFechaBaja.Checked = True 'Mono no marca la casilla al asignar Value
                     End If
                     Me.Text = LANG.GetTextoLang("titUsuariosModEdicion")
                     'Cargar usuario administrador asociado a este usuario

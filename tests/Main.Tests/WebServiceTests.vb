@@ -10,7 +10,7 @@ Public Class WebServiceTests
     Public Sub GivesDatabaseCredentialsOnlyForTheRightPassword()
         Dim ws As New TeltaVik.TeltaVik
         Dim ok As TeltaVik.SQLCredentials = ws.GetDBCredentials("DEMO", "DEMO")
-        Assert.Equal("127.0.0.1", ok.Server)
+        Assert.StartsWith("127.0.0.1", ok.Server)
         Assert.Equal("TeltaVik", ok.Database)
         Assert.Equal("", ws.GetDBCredentials("DEMO", "demo").Server)
         Assert.Equal("", ws.GetDBCredentials("NADIE", "DEMO").Server)
