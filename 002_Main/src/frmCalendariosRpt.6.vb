@@ -10,7 +10,7 @@ Partial Public Class frmCalendariosRpt
     End Sub
     Private Sub tsbPlantilla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbPlantilla.Click
         Dim frmConfigMailTemplateCal As frmConfigMailTemplate
-        ' Role 3 edits the calendar mail template; every other role edits the holiday one.
+        ' Role 3 (employee) gets the mail template read-only (Calendarios); every other role edits it (Vacaciones).
         Select Case Aplicacion.Rol
             Case 3
                 frmConfigMailTemplateCal = New frmConfigMailTemplate(TipoInforme.Calendarios)

@@ -182,7 +182,7 @@ Partial Public Class frmCalendariosRpt
                 'Con 10 o menos turnos, borramos la segunda hoja
                 dtTurnos = Turnos.CargarTodoTurnos
                 If dtTurnos.Rows.Count <= 10 Then
-                    If Excel.Sheets.Count > 1 Then
+                    If Excel.Sheets.Count > If(chkIncluirTurnos.Checked, 2, 1) Then ' from the 2nd calendar on, sheet 2 is the kept timetable
                         Excel.Sheets(2).Delete()
                     End If
                 End If
@@ -294,7 +294,7 @@ Partial Public Class frmCalendariosRpt
                 'Con 10 o menos turnos, borramos la segunda hoja
                 dtTurnos = Turnos.CargarTodoTurnos
                 If dtTurnos.Rows.Count <= 10 Then
-                    If Excel.Sheets.Count > 1 Then
+                    If Excel.Sheets.Count > If(chkIncluirTurnos.Checked, 2, 1) Then ' from the 2nd calendar on, sheet 2 is the kept timetable
                         Excel.Sheets(2).Delete()
                     End If
                 End If

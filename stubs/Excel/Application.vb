@@ -18,7 +18,7 @@ Public Class Application
         End Get
     End Property
 
-    ''' <summary>Showing Excel shows its open workbooks: each file goes to the desktop's opener.</summary>
+    ''' <summary>Showing Excel shows its open workbooks: each file goes to the desktop's opener (xdg-open).</summary>
     Public Property Visible As Boolean
         Get
             Return _visible
@@ -28,7 +28,7 @@ Public Class Application
             If Not value Then Return
             For Each f In Workbooks.List.Select(Function(w) w.FullName).Distinct()
                 Try
-                    Process.Start(f)
+                    Process.Start("xdg-open", """" & f & """")
                 Catch ex As ComponentModel.Win32Exception ' no opener on this desktop
                 End Try
             Next
