@@ -11,7 +11,7 @@ bash stubs/start.sh --fresh || exit 1
 trap 'bash stubs/start.sh --stop' EXIT
 out=$(mktemp)
 mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe \
-    tests/Main.Tests/bin/Debug/net48/Main.Tests.dll -parallel none "$@" 2>&1 | tee "$out"
+    tests/Main.Tests/bin/Debug/net48/Main.Tests.dll -parallel none -noappdomain "$@" 2>&1 | tee "$out"
 summary=$(grep -E "Total: [0-9]+" "$out" | tail -1)
 [ -n "$summary" ] || { echo "0 passed, 1 failed"; exit 1; }
 total=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$summary")

@@ -27,7 +27,7 @@ Public Class ReportTests
         Directory.CreateDirectory(Path.Combine(Informes, "Turnos"))
         ' The runner shadow-copies Main.exe, so its folder gets the templates that sit beside it in the build.
         Dim plantillas = Directory.CreateDirectory(Path.Combine(Aplicacion.CarpetaEjecutable, "Plantillas")).FullName
-        For Each f In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Plantillas"))
+        For Each f In Directory.GetFiles(Path.Combine(Path.GetDirectoryName(GetType(ReportTests).Assembly.Location), "Plantillas"))
             File.Copy(f, Path.Combine(plantillas, Path.GetFileName(f)), True)
         Next
         Sql("INSERT INTO TB_USER_DEPT (sName) VALUES (@p0)", Dept)

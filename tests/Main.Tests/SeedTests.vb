@@ -9,7 +9,7 @@ Public Class SeedTests
 
     <Fact>
     Public Sub EveryLiteralKeyTheCodeAsksForIsInLang()
-        Dim src As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim src As String = Path.GetDirectoryName(GetType(SeedTests).Assembly.Location)
         Do Until Directory.Exists(Path.Combine(src, "002_Main"))
             src = Path.GetDirectoryName(src.TrimEnd("/"c))
         Loop
