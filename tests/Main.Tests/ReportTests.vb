@@ -25,7 +25,7 @@ Public Class ReportTests
         Pantalla.Ejecutar(Sub() Ventana.Show())
         frmMain.PlanContratado = 0
         Directory.CreateDirectory(Path.Combine(Informes, "Turnos"))
-        ' The runner shadow-copies Main.exe, so its folder gets the templates that sit beside it in the build.
+        ' Under the test runner the program's folder is the runner's, so it gets the templates built beside the tests.
         Dim plantillas = Directory.CreateDirectory(Path.Combine(Aplicacion.CarpetaEjecutable, "Plantillas")).FullName
         For Each f In Directory.GetFiles(Path.Combine(Path.GetDirectoryName(GetType(ReportTests).Assembly.Location), "Plantillas"))
             File.Copy(f, Path.Combine(plantillas, Path.GetFileName(f)), True)
