@@ -194,6 +194,7 @@ Public Class Calendarios
         sSQL &= " WHERE nUserIdn = " & userId
         tablaRes = myADO.getSQL(sSQL)
 
+        If IsDBNull(tablaRes.Rows(0)("nStartDate")) Then tablaRes.Rows(0)("nStartDate") = fechaInicioAnyo
         fechaInicio = Convert.ToDateTime(tablaRes.Rows(0)("nStartDate"))
         If fechaInicio.Year > anyo Then
             Return 0

@@ -1,0 +1,130 @@
+Imports System.Data.SqlClient
+Imports System.Globalization
+Imports System.Reflection
+Imports System.Threading
+Imports Main
+
+' Job 10: importing employees from a CSV file through frmImport, as Employees' "Importar" opens it.
+' The wizard reads dates with the current culture (CDate), so the tests run under es-ES and write 15/03/2024.
+Public Class ImportTests
+    Implements IDisposable
+    Private ReadOnly Id As String = Guid.NewGuid().ToString("N").Substring(0, 6)
+    Private ReadOnly Csv As String = Path.Combine(Path.GetTempPath(), "import" & Id & ".csv")
+    Private ReadOnly Cultura As CultureInfo = Thread.CurrentThread.CurrentCulture
+
+    Public Sub New()
+        TestEnv.ConectarWS()
+        TestEnv.ConectarBD()
+        ConfigApp.ModoEjecucion = ConfigApp.ModosEjecucion.Local
+        ConfigApp.CodCliente = "IMPORTAR" : ConfigApp.NumeroEjecuciones = 3
+        Aplicacion.Rol = Aplicacion.roles.administrador
+        Pantalla.Respuesta = DialogResult.Yes
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("es-ES")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Thread.CurrentThread.CurrentCulture = Cultura
+        File.Delete(Csv)
+    End Sub
+
+    <Fact>
+    Public Sub ACsvOfEmployeesArrivesInTheEmployeesGridAndItsSavedMappingLoadsBack()
+        File.WriteAllLines(Csv, {"Nombre;sEmail;nStartDate", Id & " Ana Ruiz;ana" & Id & "@example.com;15/03/2024",
+                                 Id & " José Peña;jose" & Id & "@example.com;", Id & " Luis Gil;luis" & Id & "@example.com;"})
+        Dim main = Empleados()
+        Dim previa = 0
+        Pantalla.Mensajes.Clear()
+        Pantalla.Ejecutar(Sub() main.fUsuarios.ToolStripButton2.PerformClick(),
+                          Sub(f)
+                              If TypeOf f Is frmImportSelectColumna Then
+                                  Dim s = CType(f, frmImportSelectColumna)
+                                  s.cmbCampos.SelectedItem = "Nombre"
+                                  s.btnOk.PerformClick()
+                              ElseIf TypeOf f Is frmImportGuardarConfig Then
+                                  Dim g = CType(f, frmImportGuardarConfig)
+                                  g.tbNombre.Text = "Empleados " & Id
+                                  g.btnOK.PerformClick()
+                              Else
+                                  Dim imp = CType(f, frmImport)
+                                  imp.tbRutaCSV.Text = Csv
+                                  imp.chkCampos.Checked = True
+                                  previa = imp.dgvImport.Rows.Count
+                                  imp.btnSiguienteTbp1.PerformClick()
+                                  GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(imp.dgvCampos, {New DataGridViewCellEventArgs(2, 0)})
+                                  imp.btnGuardarTbp2.PerformClick()
+                                  imp.btnSiguienteTbp2.PerformClick()
+                                  imp.btnImportarTbp3.PerformClick()
+                                  imp.btnCancelarTbp3.PerformClick()
+                              End If
+                          End Sub)
+        Assert.Equal(3, previa)
+        Assert.Equal({LANG.GetTextoLang("sMsgGuardarOK"), LANG.GetTextoLang("sMsgImportOK")}, Pantalla.Mensajes)
+        Dim ana = Fila("SELECT sEmail, nStartDate FROM TB_USER WHERE sUserName = @p0", Id & " Ana Ruiz")
+        Assert.Equal({"ana" & Id & "@example.com", "15/03/2024"}, {CStr(ana(0)), CDate(ana(1)).ToString("dd/MM/yyyy")})
+        Dim jose = Fila("SELECT sEmail, nStartDate FROM TB_USER WHERE sUserName = @p0", Id & " José Peña")
+        Assert.Equal("jose" & Id & "@example.com", jose(0))
+        Assert.True(IsDBNull(jose(1)))
+        Assert.Equal({Id & " Ana Ruiz", Id & " José Peña", Id & " Luis Gil"},
+                     main.fUsuarios.dgvUsuarios.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)).OrderBy(Function(x) x))
+
+        Dim cargada As String() = Nothing
+        Pantalla.Ejecutar(Sub() main.fUsuarios.ToolStripButton2.PerformClick(),
+                          Sub(f)
+                              Dim imp = CType(f, frmImport)
+                              imp.cmbConfiguracion.SelectedValue = "Empleados " & Id
+                              cargada = {imp.tbRutaCSV.Text, CStr(imp.chkCampos.Checked), CStr(imp.dgvImport.Rows.Count)}.Concat(
+                                        imp.dgvCampos.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(2).Value))).ToArray()
+                              imp.btnCancelarTbp1.PerformClick()
+                          End Sub)
+        Assert.Equal({Csv, "True", "3", "Nombre", "sEmail", "nStartDate"}, cargada)
+        main.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheEmployeeLimitStopsTheImportAndAFullPlanRefusesIt()
+        File.WriteAllLines(Csv, {"sUserName;sEmail", Id & " Uno;u@example.com", Id & " Dos;d@example.com", Id & " Tres;t@example.com"})
+        Dim main = Empleados()
+        ConfigApp.MaxEmpleados = 2
+        Pantalla.Ejecutar(Sub() main.fUsuarios.ToolStripButton2.PerformClick(),
+                          Sub(f)
+                              Dim imp = CType(f, frmImport)
+                              imp.tbRutaCSV.Text = Csv
+                              imp.chkCampos.Checked = True
+                              imp.btnSiguienteTbp1.PerformClick()
+                              imp.btnSiguienteTbp2.PerformClick()
+                              imp.btnImportarTbp3.PerformClick()
+                              imp.btnCancelarTbp3.PerformClick()
+                          End Sub)
+        Assert.Equal(2, main.fUsuarios.dgvUsuarios.Rows.Count)
+        Assert.Null(Fila("SELECT 1 FROM TB_USER WHERE sUserName = @p0", Id & " Tres"))
+
+        Dim abierto = False
+        Pantalla.Mensajes.Clear()
+        Pantalla.Ejecutar(Sub() main.fUsuarios.ToolStripButton2.PerformClick(),
+                          Sub(f)
+                              abierto = True
+                              f.Close()
+                          End Sub)
+        Assert.False(abierto)
+        Assert.StartsWith("No puede importar más empleados", Pantalla.UltimoMensaje())
+        main.Dispose()
+    End Sub
+
+    ''' <summary>The main window's Employees screen, its grid narrowed to this test's employees.</summary>
+    Private Function Empleados() As frmMain
+        Dim main As New frmMain
+        Pantalla.Ejecutar(Sub() main.Show())
+        main.fUsuarios.tbFiltro.Text = Id
+        Return main
+    End Function
+
+    Private Function Fila(sql As String, ParamArray valores As Object()) As DataRow
+        Using cn As New SqlConnection(ConfigBD.StringConexionBD), cmd As New SqlCommand(sql, cn)
+            For i = 0 To valores.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, valores(i)) : Next
+            Dim dt As New DataTable
+            cn.Open()
+            dt.Load(cmd.ExecuteReader())
+            Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0))
+        End Using
+    End Function
+End Class
