@@ -13,6 +13,7 @@ Public Class LoginTests
     <Fact>
     Public Sub AdminLogsInAndTheMainWindowOpensWithTheExpiryWarning()
         Dim login As New frmLogin
+        Dim antes = Application.OpenForms.OfType(Of frmMain)().ToList()
         Pantalla.Mensajes.Clear()
         Pantalla.Ejecutar(Sub()
                               login.Show()
@@ -20,7 +21,7 @@ Public Class LoginTests
                               login.tbPassword.Text = "admin"
                               login.btnLogin.PerformClick()
                           End Sub)
-        Dim main As frmMain = Application.OpenForms.OfType(Of frmMain)().Single()
+        Dim main As frmMain = Application.OpenForms.OfType(Of frmMain)().Except(antes).Single()
         Assert.Equal(Aplicacion.roles.administrador, CType(Aplicacion.Rol, Aplicacion.roles))
         Assert.Equal("admin", Aplicacion.usuarioSesion)
         Assert.Contains("admin", main.Text)
@@ -34,6 +35,7 @@ Public Class LoginTests
     <Fact>
     Public Sub AWrongPasswordGivesAMessageAndNoMainWindow()
         Dim login As New frmLogin
+        Dim antes = Application.OpenForms.OfType(Of frmMain)().ToList()
         Pantalla.Mensajes.Clear()
         Pantalla.Ejecutar(Sub()
                               login.Show()
@@ -42,7 +44,7 @@ Public Class LoginTests
                               login.btnLogin.PerformClick()
                           End Sub)
         Assert.Equal(LANG.GetTextoLang("sMsgLogin"), Pantalla.UltimoMensaje())
-        Assert.Empty(Application.OpenForms.OfType(Of frmMain)())
+        Assert.Empty(Application.OpenForms.OfType(Of frmMain)().Except(antes))
         Assert.True(login.Visible)
         login.Dispose()
     End Sub
