@@ -134,7 +134,8 @@ Public Class frmConfiguracion
     End Sub
 
 #Region "CUENTAS DE ADMINISTRACIÓN"
-    Private Sub tbpCuentasAdmin_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbpCuentasAdmin.Enter
+    ' Loaded on a tab change: Mono raises the page's Enter on focus moves inside it, which reloaded the grid under the user's row choice.
+    Private Sub tbpCuentasAdmin_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbcConfig.SelectedIndexChanged
         loadCuentasAdmin()
 
     End Sub
@@ -229,7 +230,8 @@ Public Class frmConfiguracion
 
 #Region "CONFIGURAR CORREO"
 
-    Private Sub tbpCorreo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbpCorreo.Enter
+    ' Loaded on a tab change: Mono raises the page's Enter on focus moves inside it, which reloaded the record over the user's typing.
+    Private Sub tbpCorreo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbcConfig.SelectedIndexChanged
         loadCorreo()
     End Sub
     Private Sub loadCorreo()

@@ -247,7 +247,7 @@ Public Class frmTurnos
                 frmTurnosMod.BorrarRegistroPorPK(id, Nothing)
             End If
         Else
-            MessageBox.Show("¿Borrar turno, está seguro?", Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+            MessageBox.Show(LANG.GetTextoLang("sMsgNoBorrarTurno"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End If
         frmM = CType(Me.ParentForm, frmMain)
         cargarGrid()

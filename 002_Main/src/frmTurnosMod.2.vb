@@ -277,7 +277,7 @@ Partial Public Class frmTurnosMod
         lbTramo2.Font = regularTurnosMod
     End Sub
 
-    Private Sub nudNTramos_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudNTramos.Click
+    Private Sub nudNTramos_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudNTramos.Click, nudNTramos.ValueChanged
         Dim nud As NumericUpDown
         nud = CType(sender, NumericUpDown)
         ' Tag holds the last count applied. Clicking without changing the value must not rerun

@@ -172,7 +172,7 @@ Partial Public Class frmTurnosMod
             Case BDInterfazLink.Modo.Edicion, BDInterfazLink.Modo.Consulta
                 cargaHoras()
                 ' If tbTramos is empty, the segment count keeps the designer value.
-                If Me.tbTramos.Text <> "" Then Me.nudNTramos.Text = Me.tbTramos.Text
+                If Me.tbTramos.Text <> "" Then Me.nudNTramos.Value = CDec(Me.tbTramos.Text)
 
             Case BDInterfazLink.Modo.Insercion
                 'Value por defecto
@@ -180,7 +180,7 @@ Partial Public Class frmTurnosMod
                 nudHorasMin.Text = CStr(0)
                 Me.tbHoras.Text = "8:0"
 
-                nudNTramos.Text = CStr(2)
+                nudNTramos.Value = 2
                 Me.tbTramos.Text = CStr(2)
 
             Case Else
