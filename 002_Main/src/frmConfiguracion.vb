@@ -136,7 +136,7 @@ Public Class frmConfiguracion
 #Region "CUENTAS DE ADMINISTRACIÓN"
     ' Loaded on a tab change: Mono raises the page's Enter on focus moves inside it, which reloaded the grid under the user's row choice.
     Private Sub tbpCuentasAdmin_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbcConfig.SelectedIndexChanged
-        loadCuentasAdmin()
+        If tbcConfig.SelectedTab Is tbpCuentasAdmin Then loadCuentasAdmin()
 
     End Sub
 
@@ -232,7 +232,7 @@ Public Class frmConfiguracion
 
     ' Loaded on a tab change: Mono raises the page's Enter on focus moves inside it, which reloaded the record over the user's typing.
     Private Sub tbpCorreo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbcConfig.SelectedIndexChanged
-        loadCorreo()
+        If tbcConfig.SelectedTab Is tbpCorreo Then loadCorreo()
     End Sub
     Private Sub loadCorreo()
         BDInterfazLink.CargarTextoControles(Me, LANG.diccLANG, Nothing)
