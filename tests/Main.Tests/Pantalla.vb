@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Drives the program's forms as a user does: runs a step and answers the modal dialogs it opens.
-''' Message boxes are answered with Respuesta (or their only button) and their texts kept in
+''' Message boxes are answered with Respuesta (by result or caption; else their first button) and their texts kept in
 ''' Mensajes; any other modal form is handed once to the step's dialog handler.
 ''' </summary>
 Friend Module Pantalla
@@ -30,7 +30,7 @@ Friend Module Pantalla
                 vistos.Add(f)
                 Mensajes.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 Dim botones = f.Controls.OfType(Of Button)().ToList()
-                Dim b = botones.FirstOrDefault(Function(x) x.DialogResult = Respuesta)
+                Dim b = botones.FirstOrDefault(Function(x) x.DialogResult = Respuesta OrElse x.Text.Replace("&", "") = Respuesta.ToString())
                 If b Is Nothing Then b = botones.First()
                 f.BeginInvoke(New Action(AddressOf b.PerformClick))
             ElseIf f.Modal AndAlso dialogo IsNot Nothing Then
