@@ -149,4 +149,8 @@ Public Class frmAdministracionMod
         fAyuda.Show()
     End Sub
 
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        Return AyudaConF1(Me, keyData, AddressOf OnHelpRequested) OrElse MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
 End Class

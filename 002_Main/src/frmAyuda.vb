@@ -34,6 +34,8 @@ Public Class frmAyuda
         ' Opens the online help in the default browser and closes this form at once.
         AbrirConSistema("http://www.help-portal.example/ayuda.aspx")
         Me.Close()
+        ' Mono refuses Close while another form is modal (F1 in the admin-account editor).
+        If Not IsDisposed Then Dispose()
     End Sub
 
 #Region " METODOS PRIVADOS"

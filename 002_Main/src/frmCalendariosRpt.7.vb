@@ -428,8 +428,9 @@ Partial Public Class frmCalendariosRpt
         ' Mail can be enabled only when neither the general nor the department calendar is
         ' selected.
         chkEnviarMail.Enabled = Not chkCalendarioGeneral.Checked And Not chkCalendarioDepartamento.Checked
-        ' Clearing the check stops a stale mail choice from applying to the general calendar.
-        If chkCalendarioGeneral.Checked = True Then chkEnviarMail.Checked = False
+        ' Clearing the check stops a stale mail choice from applying to the general or department
+        ' calendar, which write no employee files to attach.
+        If Not chkEnviarMail.Enabled Then chkEnviarMail.Checked = False
     End Sub
 
 #End Region

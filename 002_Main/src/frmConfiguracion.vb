@@ -162,6 +162,8 @@ Public Class frmConfiguracion
         Dim dt As DataTable
         dt = Admin.CargarGridAdmin()
         dgvAdmin.DataSource = dt
+        ' Rebinding regenerates the columns, so their headers and hidden columns are set again.
+        estiloGridAdmin()
     End Sub
     Private Sub estiloGridAdmin()
         ' Column indexes follow the gridAdmin order.
@@ -227,6 +229,10 @@ Public Class frmConfiguracion
         Dim frmAyuda As New frmAyuda ' Instantiate your Help Form
         frmAyuda.Show() 'Display your Help Form
     End Sub
+
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        Return AyudaConF1(Me, keyData, AddressOf OnHelpRequested) OrElse MyBase.ProcessCmdKey(msg, keyData)
+    End Function
 
 #Region "CONFIGURAR CORREO"
 

@@ -314,14 +314,14 @@ Public Class frmMain
         FormActivo = FORM_OTRO
 
         ' One instance per screen: the first click creates and docks the child, and later
-        ' clicks only focus it.
+        ' clicks bring it to the front (Mono's Focus leaves it behind the others).
         If fConfiguracion Is Nothing Then
             fConfiguracion = New frmConfiguracion
             fConfiguracion.MdiParent = Me
             fConfiguracion.Dock = DockStyle.Fill
             fConfiguracion.Show()
         Else
-            fConfiguracion.Focus()
+            fConfiguracion.Activate()
         End If
 
     End Sub
@@ -354,7 +354,7 @@ Public Class frmMain
                 fGraficoTurnos.Dock = DockStyle.Fill
                 fGraficoTurnos.Show()
             Else
-                fGraficoTurnos.Focus()
+                fGraficoTurnos.Activate()
             End If
         End If
 
@@ -542,6 +542,10 @@ Public Class frmMain
 
     End Sub
 
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        Return AyudaConF1(Me, keyData, AddressOf OnHelpRequested) OrElse MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
     Private Sub frmMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' When cierreOblitagorio is True, the window closes without the confirmation prompt.
         If cierreOblitagorio Then
@@ -662,7 +666,7 @@ Public Class frmMain
             fUsuarios.WindowState = FormWindowState.Normal
             fUsuarios.Show()
         Else
-            fUsuarios.Focus()
+            fUsuarios.Activate()
         End If
 
     End Sub
@@ -677,7 +681,7 @@ Public Class frmMain
             fTurnos.Dock = DockStyle.Fill
             fTurnos.Show()
         Else
-            fTurnos.Focus()
+            fTurnos.Activate()
         End If
     End Sub
 
@@ -699,7 +703,7 @@ Public Class frmMain
                 fCalendariosRpt.Dock = DockStyle.Fill
                 fCalendariosRpt.Show()
             Else
-                fCalendariosRpt.Focus()
+                fCalendariosRpt.Activate()
             End If
         End If
 

@@ -61,6 +61,8 @@ Public Class frmTurnos
         dgvTurnos.DataSource = dvGrid
         ' The active filter is applied again after each rebind, so reloads keep the user's filter.
         dvGrid.RowFilter = sFiltroGrid
+        ' Rebinding regenerates the columns, so their headers and formats are set again.
+        estiloGrid()
     End Sub
 
     Sub AddEntradasDiccFiltro()

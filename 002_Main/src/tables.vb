@@ -281,6 +281,17 @@ Friend Module tools
             Process.Start(destino)
         End If
     End Sub
+    ''' <summary>
+    ''' F1 for a form whose HelpRequested opens the help, called from its ProcessCmdKey. Mono raises
+    ''' HelpRequested on the focused control only and never hands it up to the form, so the form's
+    ''' is raised here. True when it was, which keeps .NET from raising it again; a form that holds
+    ''' the focus itself gets HelpRequested from the system.
+    ''' </summary>
+    Public Function AyudaConF1(ByVal f As Form, ByVal keyData As Keys, ByVal ayuda As Action(Of HelpEventArgs)) As Boolean
+        If keyData <> Keys.F1 OrElse f.Focused Then Return False
+        ayuda(New HelpEventArgs(Control.MousePosition))
+        Return True
+    End Function
     Public Function checkFinalSlash(ByVal sRuta As String) As String
         If sRuta.EndsWith("\") Then Return sRuta
         Return sRuta & "\"

@@ -46,6 +46,8 @@ Public Class ConfigurationTests
         Cuenta(Sub() Pulsar(conf.btAnyadir), id, 1, "clave1")
         Assert.Equal({"2", Admin.getMD5("clave1"), "ES"}, Datos(id))
         Assert.Contains(conf.dgvAdmin.Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells(0).Value) = id)
+        ' The list keeps its layout after the reload: password hash hidden, headers set.
+        Assert.False(conf.dgvAdmin.Columns(1).Visible) : Assert.Equal(LANG.GetTextoLang("gvcIdAdmin"), conf.dgvAdmin.Columns(0).HeaderText)
         Elegir(id)
         Dim visto = ""
         Cuenta(Sub() Pulsar(conf.btModificar), id, 0, "clave2", Sub(m) visto = m.tbPK.Text & " " & m.tbPK.ReadOnly & " " & m.cmbNivelAdmin.Text)

@@ -83,6 +83,9 @@ Public Class ReportTests
             Assert.Contains("Subject: Calendario laboral " & Anyo & " - " & e, correo)
             Assert.Contains(Anyo & " - " & e & ".xls", correo)
         Next
+        ' The department calendar writes no employee files to mail: the mail tick goes with its box.
+        rpt.chkCalendarioDepartamento.Checked = True
+        Assert.False(rpt.chkEnviarMail.Checked)
         Pantalla.Ejecutar(Sub() rpt.btCrearInforme.PerformClick())
         Assert.StartsWith("Cómo usuario en periodo de pruebas, ha superado", Pantalla.UltimoMensaje())
     End Sub

@@ -19,6 +19,11 @@ Public Class ShiftTests
     Public Sub AShiftIsAddedAndEditedFromTheTurnosButton()
         Dim main As frmMain = AbrirTurnos()
         Dim turnos = main.fTurnos
+        ' A screen already open comes back to the front from its button.
+        Pantalla.Ejecutar(Sub() main.tsbEmpleados.PerformClick())
+        Assert.Same(main.fUsuarios, main.ActiveMdiChild)
+        Pantalla.Ejecutar(Sub() main.tsbTurnos.PerformClick())
+        Assert.Same(turnos, main.ActiveMdiChild)
         Dim fes = turnos.dgvTurnos.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(1).Value) = "FES")
         Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), fes.Cells(4).Style.BackColor.ToArgb())
 
@@ -42,6 +47,8 @@ Public Class ShiftTests
                               End If
                           End Sub)
         Dim t = Turno(codigo)
+        ' The grid keeps its layout after the reload: id hidden, headers set.
+        Assert.False(turnos.dgvTurnos.Columns(0).Visible) : Assert.Equal("Código", turnos.dgvTurnos.Columns(1).HeaderText)
         Assert.Equal(1, CInt(t("nTramos"))) : Assert.Equal("8:0", t("horas")) : Assert.Equal("10|20|30", t("color"))
         Assert.Equal("7:30", t("tramo1HoraE")) : Assert.Equal("16:30", t("tramo1HoraS")) : Assert.Equal("turno de mañana", t("Comentarios"))
 

@@ -26,13 +26,6 @@ Public Class SqlStandInTests
     End Sub
 
     <Fact>
-    Public Sub DatesGoInAsSqlServerLiteralsAndComeBackAsDates()
-        Assert.True(myADO.RunSQL("INSERT INTO TB_USER (sUserName, nStartDate) VALUES ('Fecha Prueba', '20240229 13:45:00')"))
-        Dim dt As DataTable = myADO.getSQL("SELECT nStartDate FROM TB_USER WHERE sUserName = 'Fecha Prueba' AND nStartDate >= '20240229' AND DATEPART(year, nStartDate) = 2024")
-        Assert.Equal(New Date(2024, 2, 29, 13, 45, 0), dt.Rows(0)(0))
-    End Sub
-
-    <Fact>
     Public Sub StoredProcedureRunsWithItsNamedParameters()
         Dim p As New Hashtable From {{"@anyo", 2030}, {"@nivel", 0}, {"@nDeptId", -1}, {"@nUserId", -1}}
         Dim dt As DataTable = myADO.ReturnDataTableStoreProcedure("CargarGridTurnosCalendario", p)

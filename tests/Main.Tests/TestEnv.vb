@@ -24,6 +24,23 @@ Friend Module TestEnv
         LANG.LangApp = "ES"
     End Sub
 
+    ''' <summary>
+    ''' What the xdg-open stand-in was asked to open since the last call: waits until there are at least
+    ''' n entries (5 s at the most), then a little longer, so that a repeat shows too.
+    ''' </summary>
+    Public Function Abiertos(Optional n As Integer = 0) As String()
+        Dim log = Environment.GetEnvironmentVariable("XDG_OPEN_LOG")
+        Dim leer = Function() If(File.Exists(log), File.ReadAllLines(log), New String() {})
+        For i = 1 To 100
+            If leer().Length >= n Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
+        Threading.Thread.Sleep(300)
+        Dim lineas = leer()
+        File.WriteAllText(log, "")
+        Return lineas
+    End Function
+
     ''' <summary>The stand-in's accounts file, which the web service re-reads on every call.</summary>
     Public Function Cuentas() As String
         Return IO.Path.Combine(If(Carpeta, "/tmp/teltavik-stubs"), "accounts.xml")
