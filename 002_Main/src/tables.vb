@@ -65,10 +65,12 @@ Public Class myADO
         adap.SelectCommand.Connection = sqlConex
         ds = New DataSet()
 
-        adap.Fill(ds, "TABLA")     'Bring the table to a DATASET
-        dt = ds.Tables("TABLA")
-
-        If bConexionPermanente = False Then CerrarConexion()
+        Try
+            adap.Fill(ds, "TABLA")     'Bring the table to a DATASET
+            dt = ds.Tables("TABLA")
+        Finally
+            If bConexionPermanente = False Then CerrarConexion()
+        End Try
         Return dt
     End Function
 
@@ -87,10 +89,12 @@ Public Class myADO
         ds = New DataSet()
 
         'Bring the table to a DATASET
-        adap.Fill(ds, "TABLA")
-        dt = ds.Tables("TABLA")
-
-        If bConexionPermanente = False Then CerrarConexion()
+        Try
+            adap.Fill(ds, "TABLA")
+            dt = ds.Tables("TABLA")
+        Finally
+            If bConexionPermanente = False Then CerrarConexion()
+        End Try
         Return dt
     End Function
 
@@ -109,6 +113,7 @@ Public Class myADO
             RunSQL = True
         Catch ex As Exception
             sMsgError = ex.Message
+            If bConexionPermanente = False Then CerrarConexion()
             Return False
         End Try
 
@@ -137,9 +142,11 @@ Public Class myADO
 
         'Returns DataTable
         adapter = New SqlDataAdapter(cmd)
-        adapter.Fill(ds, "TABLA")
-
-        If bConexionPermanente = False Then CerrarConexion()
+        Try
+            adapter.Fill(ds, "TABLA")
+        Finally
+            If bConexionPermanente = False Then CerrarConexion()
+        End Try
         Return ds.Tables("TABLA")
 
     End Function
@@ -159,6 +166,8 @@ Public Class myADO
             If bConexionPermanente = False Then CerrarConexion()
             Return sRet
         Catch ex As Exception
+            sMsgError = ex.Message
+            If bConexionPermanente = False Then CerrarConexion()
             Return CStr(-1)
         End Try
     End Function
@@ -178,6 +187,8 @@ Public Class myADO
             If bConexionPermanente = False Then CerrarConexion()
             Return sRet
         Catch ex As Exception
+            sMsgError = ex.Message
+            If bConexionPermanente = False Then CerrarConexion()
             Return -1
         End Try
     End Function
