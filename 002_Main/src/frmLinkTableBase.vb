@@ -66,15 +66,15 @@ Public Class frmLinkTableBase
     End Function
 
     Public Function InsertarRegistro(Optional ByRef control As Control = Nothing) As Boolean
-        BDInterfazLink.InsertarRegistro(Me, TABLA, control)
+        Return BDInterfazLink.InsertarRegistro(Me, TABLA, control)
     End Function
 
     Public Function ActualizarRegistroPorPK(Optional ByRef control As Control = Nothing) As Boolean
         ' No update is sent when ControlesModificados reports no changed control.
         If BDInterfazLink.ControlesModificados(Me, control) Then
-            BDInterfazLink.ActualizarRegistroPorPK(Me, TABLA, control)
+            Return BDInterfazLink.ActualizarRegistroPorPK(Me, TABLA, control)
         End If
-
+        Return True
     End Function
 
     Public Function BorrarRegistroPorPK(ByVal valPK As String, Optional ByRef control As Control = Nothing) As Boolean
