@@ -173,7 +173,7 @@ Public Class Departamentos
 
         TablaRes = myADO.getSQL(sSQL)
 
-        Return TablaRes.Rows.Count = 1
+        Return TablaRes.Rows.Count > 0
     End Function
 
 End Class

@@ -110,6 +110,7 @@ Public Class Usuarios
       s &= sComa & i
       sComa = ", "
     Next
+    If lstDept.Count = 0 Then s &= "NULL"
 
     s &= ") AND DATEPART(year, nStartDate) <= " & anyo
     s &= " AND (nEndDate is NULL OR DATEPART(year, nEndDate) >= " & anyo & ")"

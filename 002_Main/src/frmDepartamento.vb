@@ -64,6 +64,7 @@ Public Class frmDepartamento
         Dim frmDeptMod As New frmDepartamentoMod(BDInterfazLink.Modo.Insercion)
 
         frmDeptMod.ShowDialog()
+        frmDeptMod.Dispose()
 
         ' ShowDialog blocks until the dialog closes, so the reload shows whatever it saved.
         cargarGridDept()
@@ -76,6 +77,7 @@ Public Class frmDepartamento
         Dim frmDeptMod As New frmDepartamentoMod(BDInterfazLink.Modo.Edicion, sPK)
 
         frmDeptMod.ShowDialog()
+        frmDeptMod.Dispose()
 
         cargarGridDept()
 
