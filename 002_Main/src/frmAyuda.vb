@@ -125,9 +125,10 @@ Public Class frmAyuda
 
     Private Sub buscar(ByVal valor As String)
         ' Doubling single quotes keeps the text inside the RowFilter string literal, so "O'Brien"
-        ' becomes LIKE '*O''Brien*'. A language other than ES, EN or CAT leaves the filter as it
-        ' was.
+        ' becomes LIKE '*O''Brien*', and brackets make *, %, [ and ] plain characters of the
+        ' pattern. A language other than ES, EN or CAT leaves the filter as it was.
         valor = valor.Replace("'", "''")
+        valor = System.Text.RegularExpressions.Regex.Replace(valor, "[\[\]*%]", "[$0]")
 
         Select Case LANG.LangApp
             Case "ES" : dvKeywords.RowFilter = "keywords_ES LIKE '*" & valor & "*'"
@@ -155,6 +156,9 @@ Public Class frmAyuda
     Private Sub dgvKeywords_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKeywords.CellClick
         Dim dg As DataGridView
         Dim ruta As System.Uri
+
+        ' A click on a column header gives row index -1 and is ignored.
+        If e.RowIndex = -1 Then Exit Sub
 
         dg = CType(sender, DataGridView)
 

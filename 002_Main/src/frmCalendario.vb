@@ -28,6 +28,14 @@ Public Class frmCalendario
             CargarGridPorRol(ConfigApp.AñoDefault)
             estiloGrid()
             cargarMenuContextual()
+
+            ' The Tag names the general calendar of the year cargarGrid loaded: the default one once
+            ' saved, else the latest.
+            Dim anyo As Integer = ConfigApp.AñoDefault
+            If Calendarios.ExisteCalendarioAño(anyo) = False Then anyo = Convert.ToInt32(Calendarios.CargarCalendarioGeneral.Rows(0)(0))
+            dgvCalendario.Tag = "-1|" & anyo & "|0"
+
+            AddEntradasDiccFiltro()
         Else
             CargarGridPorRol(ConfigApp.AñoDefault)
             estiloGrid()
@@ -38,10 +46,10 @@ Public Class frmCalendario
             Dim PK1 As String = dgvCalendario.Rows(0).Cells(gCols.PK1).Value.ToString
             Dim PK2 As String = dgvCalendario.Rows(0).Cells(gCols.PK2).Value.ToString()
 
-            ' A DBNull PK2 converts to "" through ToString, so the Tag falls back to the current
-            ' year.
+            ' A DBNull PK2 converts to "" through ToString, so the Tag falls back to the default
+            ' year, the one loaded.
             If PK2 = "" Then
-                PK2 = CStr(Now.Year)
+                PK2 = CStr(ConfigApp.AñoDefault)
             End If
 
             Dim IdNivel As String = dgvCalendario.Rows(0).Cells(gCols.Nivel).Value.ToString()

@@ -35,6 +35,8 @@ Public Class frmMaestro
     End Sub
 
     Private Sub cargarGrid()
+        ' Built with the query name only, the form loads that table or view itself.
+        If Datos Is Nothing Then Datos = myADO.getTable(sQueryName)
         dgv.DataSource = Datos
     End Sub
 
@@ -51,8 +53,8 @@ Public Class frmMaestro
         End If
         rowMaestro = e.RowIndex
         ' Item(0) is the table's first column, whatever order the user drags the grid columns
-        ' into.
-        pkMaestro = Datos.Rows(e.RowIndex).Item(0).ToString
+        ' into. The row comes from the grid row, which a header click may have sorted.
+        pkMaestro = CType(dgv.Rows(e.RowIndex).DataBoundItem, DataRowView).Row.Item(0).ToString
         Me.Close()
     End Sub
 

@@ -243,7 +243,7 @@ Public Class frmMain
 
                 formCalendario = New frmCalendarioMod(0, Aplicacion.IdUsuario, Now.Year.ToString, 2)
                 formCalendario.ShowDialog()
-                fCalendario.CargarGridPorRol(Now.Year, -1, -1)
+                If fCalendario IsNot Nothing Then fCalendario.CargarGridPorRol(Now.Year, -1, -1)
 
         End Select
 
@@ -413,8 +413,9 @@ Public Class frmMain
                 fTurnos.cargarGrid()
 
             Case Secciones.Calendario
+                frmc = New frmCalendarioMod(2, -1, Now.Year, eNivelOrg.GENERAL)
                 frmc.ShowDialog()
-                fCalendario.CargarGridPorRol(Now.Year, -1, -1)
+                If fCalendario IsNot Nothing Then fCalendario.CargarGridPorRol(Now.Year, -1, -1)
         End Select
 
     End Sub
@@ -451,6 +452,11 @@ Public Class frmMain
                 fTurnos.cargarGrid()
 
             Case Secciones.Calendario
+
+                ' The calendar is the row last pressed in fCalendario, whose Tag holds "PK1|PK2|IdNivel".
+                If fCalendario Is Nothing Then Exit Sub
+                Dim sTag() As String = fCalendario.dgvCalendario.Tag.ToString.Split("|")
+                fCal = New frmCalendarioMod(1, sTag(0), sTag(1), sTag(2))
 
                 Me.Cursor = Cursors.WaitCursor
                 fCal.ShowDialog()
@@ -512,6 +518,14 @@ Public Class frmMain
 
                 Dim frmc = New frmCalendarioMod(2)
 
+                ' The calendar is the row last pressed in fCalendario, whose Tag holds "PK1|PK2|IdNivel".
+                If fCalendario Is Nothing Then Exit Sub
+                Dim sTag() As String = fCalendario.dgvCalendario.Tag.ToString.Split("|")
+                idRegistro = sTag(0) : idLinea = CInt(sTag(1)) : tipoCalendario = sTag(2)
+                codId = sTag(1)
+                If tipoCalendario = "1" Then codId = Departamentos.ObtenerNombrePorPK(idRegistro) & " " & codId
+                If tipoCalendario = "2" Then codId = Usuarios.CargarNombreUsuarioPorPK(idRegistro).Rows(0)(0) & " " & codId
+
                 If MessageBox.Show(LANG.GetTextoLang("sMsgBorrar") + " " + codId + "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 
                     Select Case tipoCalendario 'borrado en grupos
@@ -521,11 +535,11 @@ Public Class frmMain
 
                         Case "1"
 
-                            frmc.borrarRegistro(idLinea, idTurno, -1, 1)
+                            frmc.borrarRegistro(idLinea, CInt(idRegistro), -1, 1)
 
                         Case "2"
 
-                            frmc.borrarRegistro(idLinea, -1, idDepto, 2)
+                            frmc.borrarRegistro(idLinea, -1, CInt(idRegistro), 2)
 
                     End Select
 
