@@ -27,8 +27,9 @@ Public Class frmContainerGrid
 
 
         ' Apostrophes are doubled so typed text stays inside the quoted filter literal, e.g.
-        ' O'Neil becomes O''Neil.
-        Dim sTextoFiltro As String = tbFiltro.Text.Replace("'", "''")
+        ' O'Neil becomes O''Neil, and the LIKE wildcards and brackets are bracketed so they match
+        ' themselves, e.g. a*b becomes a[*]b.
+        Dim sTextoFiltro As String = System.Text.RegularExpressions.Regex.Replace(tbFiltro.Text.Replace("'", "''"), "[\[\]*%]", "[$0]")
 
         Dim sFiltro As String = ""
 
@@ -41,7 +42,7 @@ Public Class frmContainerGrid
             Select Case clave.Value.TipoCampo
 
                 Case myADO.tBDTipo.Numérico
-                    sFiltro &= clave.Value.NombreCampo & " LIKE " & sTextoFiltro
+                    sFiltro &= "CONVERT(" & clave.Value.NombreCampo & ", 'System.String') LIKE '*" & sTextoFiltro & "*'"
 
                 Case myADO.tBDTipo.Fecha
                     sFiltro &= clave.Value.NombreCampo & " LIKE '*" & sTextoFiltro & "*'"

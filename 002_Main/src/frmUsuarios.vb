@@ -190,7 +190,8 @@ Public Class frmUsuarios
     Private Sub tsmiEditarGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiEditarGrid.Click, tsbEdit.Click
         Dim frmprin As frmMain
         Dim frmUs As frmUsuariosMod
-        If dgvUsuarios.Rows.Count = 0 Then Exit Sub
+        ' After a reload or a filter the grid can have fewer rows than when selectedRow was set.
+        If selectedRow >= dgvUsuarios.Rows.Count Then Exit Sub
         Dim sIDUser As String
         sIDUser = CStr(dgvUsuarios.Rows(selectedRow).Cells(0).Value)
         If sIDUser = "" Then Exit Sub
@@ -221,7 +222,7 @@ Public Class frmUsuarios
             sMsg &= "Si tiene cualquier duda puede realizar una consulta a través de la página web www.ejemplo.example"
             MessageBox.Show(sMsg, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            If dgvUsuarios.Rows.Count = 0 Then Exit Sub
+            If selectedRow >= dgvUsuarios.Rows.Count Then Exit Sub
             sIDUser = dgvUsuarios.Rows(selectedRow).Cells(0).Value.ToString
             sNameUser = dgvUsuarios.Rows(selectedRow).Cells(1).Value.ToString
             frmUs = New frmUsuariosMod(BDInterfazLink.Modo.Insercion)

@@ -159,6 +159,37 @@ Public Class EmployeeTests
         Assert.Equal({"Filomena O'Filtro"}, nombres())
         main.fUsuarios.tbFiltro.Text = "FILTRO SUR"
         Assert.Equal({"Otilio Sin Nombre"}, nombres())
+        ' Wildcards and brackets typed in the middle match themselves.
+        Alta(main, "Casimiro [Filtro*Norte]")
+        main.fUsuarios.tbFiltro.Text = "[filtro*norte]"
+        Assert.Equal({"Casimiro [Filtro*Norte]"}, nombres())
+        main.Dispose()
+    End Sub
+
+    ' The row last clicked is gone once deleted: Edit and Delete then do nothing until another row is clicked.
+    <Fact>
+    Public Sub EditAndDeleteDoNothingOnceTheClickedRowIsGone()
+        Dim main = Empleados("Ortizbaja")
+        Alta(main, "Restouno Ortizbaja")
+        Alta(main, "Restodos Ortizbaja")
+        Dim g = main.fUsuarios.dgvUsuarios
+        Dim ultima = CStr(g.Rows(1).Cells(1).Value), queda = CStr(g.Rows(0).Cells(1).Value)
+        Dim abierto As Form = Nothing
+        Pantalla.Mensajes.Clear()
+        Pantalla.Ejecutar(Sub()
+                              GetType(DataGridView).GetMethod("OnCellMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g,
+                                  {New DataGridViewCellMouseEventArgs(1, 1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+                              main.fUsuarios.tsbBorrar.PerformClick()
+                              main.fUsuarios.tsbEdit.PerformClick()
+                              main.fUsuarios.tsbBorrar.PerformClick()
+                          End Sub,
+                          Sub(f)
+                              abierto = f
+                              f.Close()
+                          End Sub)
+        Assert.Equal({"Borrar " & ultima & "?"}, Pantalla.Mensajes)
+        Assert.Null(abierto)
+        Assert.Equal(queda, CStr(g.Rows.Cast(Of DataGridViewRow)().Single().Cells(1).Value))
         main.Dispose()
     End Sub
 End Class
