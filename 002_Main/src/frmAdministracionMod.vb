@@ -95,7 +95,8 @@ Public Class frmAdministracionMod
             End If
         End If
 
-        If tbPK.Text = "" Or cmbNivelAdmin.Text = "" Then
+        ' A new account needs a password; an edited one left blank keeps its stored one.
+        If tbPK.Text = "" Or cmbNivelAdmin.Text = "" Or (modoForm = 2 And tbPassword.Text = "") Then
             texto = LANG.GetTextoLang("sMsgCampoVacio")
             MessageBox.Show(texto, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 

@@ -78,7 +78,7 @@ Public Class ConfigurationTests
     Public Sub OnlyTheMainAdminCannotBeDeleted()
         Dim id = "borrar" & Now.ToString("mmssfff")
         Pantalla.Ejecutar(Sub() conf.tbcConfig.SelectedTab = conf.tbpCuentasAdmin)
-        Cuenta(Sub() Pulsar(conf.btAnyadir), id, 0, "")
+        Cuenta(Sub() Pulsar(conf.btAnyadir), id, 0, "clave")
         Elegir("admin")
         Pantalla.Ejecutar(Sub() Pulsar(conf.btBorrar))
         Elegir(id)
@@ -91,7 +91,7 @@ Public Class ConfigurationTests
         Cerrar()
     End Sub
 
-    ' frmAdministracionMod.validaForm: a new account needs its key, the same password twice and the role of an admin or a manager.
+    ' frmAdministracionMod.validaForm: a new account needs its key, a password typed the same twice and the role of an admin or a manager.
     <Fact>
     Public Sub ANewAccountWithoutKeyMatchingPasswordsOrAnAdminRoleIsRefused()
         Dim id = "nuevo" & Now.ToString("mmssfff")
@@ -108,11 +108,14 @@ Public Class ConfigurationTests
                               m.btOK.PerformClick()
                               m.tbPassword2.Text = "a" : m.cmbNivelAdmin.SelectedIndex = 2
                               m.btOK.PerformClick()
+                              m.cmbNivelAdmin.SelectedIndex = 0 : m.tbPassword.Text = "" : m.tbPassword2.Text = ""
+                              m.btOK.PerformClick()
                               m.btCancelar.PerformClick()
                           End Sub)
         Assert.Equal({LANG.GetTextoLang("sMsgCampoVacio"), LANG.GetTextoLang("sMsgPassword")}, Pantalla.Mensajes.Take(2))
         Assert.StartsWith("Solo puede añadir usuarios administradores o gestores.", Pantalla.Mensajes(2))
-        Assert.Equal(3, Pantalla.Mensajes.Count)
+        Assert.Equal(LANG.GetTextoLang("sMsgCampoVacio"), Pantalla.Mensajes(3))
+        Assert.Equal(4, Pantalla.Mensajes.Count)
         Assert.Null(Datos(id))
         Cerrar()
     End Sub
