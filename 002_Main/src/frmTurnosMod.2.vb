@@ -251,8 +251,8 @@ Partial Public Class frmTurnosMod
                 Case 2
                     cargaColor(True)
             End Select
+            gModificado = True
         End If
-        gModificado = True
 
     End Sub
 
