@@ -22,7 +22,7 @@ Public Class Encrypt
             aes.Mode = CipherMode.ECB
             Dim objEncrypt As ICryptoTransform = aes.CreateEncryptor()
 
-            encrypted = System.Text.Encoding.ASCII.GetBytes(input)
+            encrypted = System.Text.Encoding.UTF8.GetBytes(input)
 
             d外 = Convert.ToBase64String(objEncrypt.TransformFinalBlock(encrypted, 0, encrypted.Length))
             AES_Encrypt = d外
@@ -51,7 +51,7 @@ Public Class Encrypt
             aes.Mode = CipherMode.ECB
             Dim objDecrypt As ICryptoTransform = aes.CreateDecryptor()
             decrypted = Convert.FromBase64String(input)
-            dout = (System.Text.Encoding.ASCII.GetString(objDecrypt.TransformFinalBlock(decrypted, 0, decrypted.Length)))
+            dout = (System.Text.Encoding.UTF8.GetString(objDecrypt.TransformFinalBlock(decrypted, 0, decrypted.Length)))
             AES_Decrypt = System.Web.HttpUtility.HtmlDecode(dout)
 
 
