@@ -115,8 +115,9 @@ Public Class frmConfigBD
         ' Repaint now so the status text shows before the blocking connection attempt.
         Me.Refresh()
 
-        ' The on-screen values are written to ConfigBD before connecting and stay there even if
-        ' the test fails; Cancel does not restore them.
+        ' The on-screen values are written to ConfigBD before connecting; a failed test puts the
+        ' previous ones back, so Cancel keeps the settings that were there.
+        Dim anterior() As Object = {ConfigBD.BDConfig, ConfigBD.Autenticacion, ConfigBD.RutaBD, ConfigBD.NombreBD, ConfigBD.Usuario, ConfigBD.Password}
         ConfigBD.BDConfig = True
         ConfigBD.Autenticacion = Me.cmbAutenticacion.SelectedIndex
         ConfigBD.RutaBD = Me.cmbServidores.Text
@@ -137,6 +138,8 @@ Public Class frmConfigBD
             ' Role 3 never gets Ok enabled, which matches the read-only mode set in Load.
             If Aplicacion.Rol <> 3 Then Me.btnOK.Enabled = True
         Else
+            ConfigBD.BDConfig = anterior(0) : ConfigBD.Autenticacion = anterior(1) : ConfigBD.RutaBD = anterior(2)
+            ConfigBD.NombreBD = anterior(3) : ConfigBD.Usuario = anterior(4) : ConfigBD.Password = anterior(5)
             If bIdioma Then
                 lbConexion.Text = LANG.GetTextoLang("sMsgConexKO")
             Else
@@ -149,7 +152,7 @@ Public Class frmConfigBD
     ''' <summary>
     ''' Any change to the credentials invalidates the last test, so Ok needs a new successful test.
     ''' </summary>
-    Private Sub tbTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbNombreBD.TextChanged, tbPassword.TextChanged, tbUsuario.TextChanged
+    Private Sub tbTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbServidores.TextChanged, tbNombreBD.TextChanged, tbPassword.TextChanged, tbUsuario.TextChanged
         btnOK.Enabled = False
     End Sub
 
@@ -176,7 +179,8 @@ Public Class frmConfigBD
         cmbServidores.Items.Clear()
 
         For Each row As DataRow In svTable.Rows
-            cmbServidores.Items.Add(row("ServerName") & "\" & row("InstanceName"))
+            ' A default instance has no instance name: the server name alone reaches it.
+            cmbServidores.Items.Add(row("ServerName") & If(row("InstanceName").ToString() = "", "", "\" & row("InstanceName")))
         Next
 
         If index <> -1 And index < cmbServidores.Items.Count Then cmbServidores.SelectedIndex = index

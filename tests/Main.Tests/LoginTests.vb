@@ -77,6 +77,33 @@ Public Class LoginTests
         Assert.Equal(ConfigApp.ModosEjecucion.Local, ConfigApp.ModoEjecucion)
     End Sub
 
+    ' Job 3: "Ajuste", a failed test with other values, then Cancel: the working settings stay, and are
+    ' the ones saved when the login screen closes.
+    <Fact>
+    Public Sub AFailedTestThenCancelKeepsTheWorkingSettings()
+        Dim login As New frmLogin
+        Dim estado As String = ""
+        Pantalla.Ejecutar(Sub()
+                              login.Show()
+                              login.btnAjuste.PerformClick()
+                          End Sub,
+                          Sub(f)
+                              Dim bd = CType(f, frmConfigBD)
+                              bd.cmbServidores.Text = "127.0.0.1,1" : bd.tbPassword.Text = "mal"
+                              bd.btnTest.PerformClick()
+                              estado = bd.lbConexion.Text
+                              bd.btnCancelar.PerformClick()
+                          End Sub)
+        Assert.Equal("Error en conexión al servidor", estado)
+        Assert.True(login.btnLogin.Enabled)
+        login.Close()
+        ConfigBD.RutaBD = "" : ConfigBD.Password = ""
+        Config.LoadConfig()
+        Assert.Equal("TeltaVik.1433", ConfigBD.Password)
+        Assert.True(myADO.AbrirConexion())
+        myADO.CerrarConexion()
+    End Sub
+
     ' Job 4: in Cloud mode the stored client code gets its credentials from the web service; an unknown
     ' one opens the client dialog, where a wrong code gives a message and keeps it open.
     <Fact>
