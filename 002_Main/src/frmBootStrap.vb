@@ -132,6 +132,13 @@ Public Class frmBootStrap
     End Sub
 
     Private Sub bwLoad_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwLoad.RunWorkerCompleted
+        ' A failure while loading ends the start with its message instead of opening the login
+        ' with half the configuration.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Error al cargar la configuración del programa" & vbCrLf & vbCrLf & "Detalles del error:" & vbCrLf & e.Error.Message, APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
+            Exit Sub
+        End If
         Dim frm As frmLogin = New frmLogin
         Me.Visible = False
         Me.Refresh()

@@ -100,8 +100,10 @@ Public Class frmLogin
             Case ConfigApp.ModosEjecucion.Cloud
                 Dim frm As New frmConfigCloud()
                 frm.ShowDialog()
-                tbEstado.Text = "Conectado a " + ConfigApp.CodCliente.Substring(0, 4) + ".."
-                btnLogin.Enabled = True
+                'Si lleva bien la configuración del usuario, me conecto
+                If frm.DialogResult = Windows.Forms.DialogResult.OK Then
+                    testConexion()
+                End If
 
             Case ConfigApp.ModosEjecucion.Local
                 Dim frm As New frmConfigBD(False)
