@@ -47,7 +47,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://www.service-host.example/WebService/Service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.service-host.example/WebService/Service.asmx")>  _
         Public ReadOnly Property IxbeRen_TeltaVik_TeltaVik() As String
             Get
                 Return CType(Me("IxbeRen_TeltaVik_TeltaVik"),String)
