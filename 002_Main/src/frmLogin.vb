@@ -100,10 +100,8 @@ Public Class frmLogin
             Case ConfigApp.ModosEjecucion.Cloud
                 Dim frm As New frmConfigCloud()
                 frm.ShowDialog()
-                'Si lleva bien la configuración del usuario, me conecto
-                If frm.DialogResult = Windows.Forms.DialogResult.OK Then
-                    testConexion()
-                End If
+                ' Status and "Entrar" follow a real test, also after Cancel (then of the settings kept).
+                testConexion()
 
             Case ConfigApp.ModosEjecucion.Local
                 Dim frm As New frmConfigBD(False)
