@@ -73,6 +73,10 @@ Module mail
         Catch ex As Exception
             sMessage = ex.Message
             Return False
+        Finally
+            ' Releases the attached file and the SMTP connection.
+            mail.Dispose()
+            SmtpServer.Dispose()
         End Try
 
     End Function

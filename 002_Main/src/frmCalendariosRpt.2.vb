@@ -222,8 +222,9 @@ Partial Public Class frmCalendariosRpt
     '****************************
     Private Sub buscar(ByVal valor As String)
         ' Doubling single quotes keeps the value inside the filter's string literal, e.g. O'Neil
-        ' becomes O''Neil. The surrounding * wildcards match the text anywhere in the name.
-        valor = valor.Replace("'", "''")
+        ' becomes O''Neil; brackets, * and % are bracketed so they match as text, e.g. [ becomes [[].
+        ' The surrounding * wildcards match the text anywhere in the name.
+        valor = System.Text.RegularExpressions.Regex.Replace(valor.Replace("'", "''"), "[\[\]*%]", "[$0]")
         dvUsuarios.RowFilter = "sUserName LIKE '*" & valor & "*'"
     End Sub
 

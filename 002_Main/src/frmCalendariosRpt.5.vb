@@ -106,7 +106,7 @@ Partial Public Class frmCalendariosRpt
             ' The manual break at A39 keeps the second page's headers (rows 41 and 59) off the
             ' first page. The condition depends only on the total row count, not on the current
             ' row.
-            If dttTurnos.Rows.Count > 15 And bMasDe3Turnos Then
+            If dttTurnos.Rows.Count > 14 And bMasDe3Turnos Then
                 wsHorariosEmp.HPageBreaks.Add(wsHorariosEmp.Range("A39"))
             End If
             ' The first 14 shifts (iAux 0 to 13) fill rows 5–18 and 23–36. Without the second

@@ -44,6 +44,8 @@ Partial Public Class frmCalendariosRpt
         Dim mensaje As String
         Dim carpeta As String
         Dim plantillaTurnos As String
+        ' Names whose report was not written in this run: they are neither mailed nor opened below.
+        Dim listaSinInforme As List(Of String) = New List(Of String)
 
         ' The counter starts at 1, so the status shows the number of the calendar being built over
         ' the total.
@@ -99,10 +101,11 @@ Partial Public Class frmCalendariosRpt
             Excel.Sheets(1).Select()
 
             Try
-                ' A failing save is ignored and generation goes on with the next calendar.
-                Libro.SaveAs(Aplicacion.CarpetaEjecutable & "/InformesExcel/" & nudAnyo.Text & " - " & nombreEmpl)
-            Catch
-                'ME DA IGUAL, el archivo se va a sobrescribir siempre que dé la gana el capullo de Windows...
+                ' A failing save is shown, and the report is then neither mailed nor opened.
+                Libro.SaveAs(Aplicacion.CarpetaEjecutable & "/InformesExcel/" & nudAnyo.Text & " - " & tools.reemplazaCaracteresNoValidos(nombreEmpl, ""))
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                listaSinInforme.Add(nombreEmpl)
             End Try
             ''''''''''''''''''''''''''''''''   CALENDARIO DEPARTAMENTAL
         ElseIf chkCalendarioDepartamento.Checked = True Then
@@ -123,6 +126,7 @@ Partial Public Class frmCalendariosRpt
 
                 'Filtro según ID DEPARTAMENTO
                 stbEstado.Items.Item(0).Text = LANG.GetTextoLang("sMsgCreandoRpt") & " " & CalendarioCounter.ToString & "/" & listaDepartamentos.Count.ToString & " ..."
+                plantillaTurnos = Nothing
 
                 'Cargando datos para el BUCLE de cada USUARIO
                 '1.calendario2.bruto3.dietas4.horas5.indef
@@ -164,6 +168,8 @@ Partial Public Class frmCalendariosRpt
 
                 Me.Cursor = Cursors.WaitCursor
                 nombreEmpl = Departamentos.ObtenerNombrePorPK(idDept)
+                ' Without usable settings the warning above was shown: no report for this one.
+                If plantillaTurnos Is Nothing Then listaSinInforme.Add(nombreEmpl) : Continue For
 
                 crearCalendarioEmpleado(Libro, nombreEmpl, plantillaTurnos, salarioBruto, dietas, horasSemanales, indefinido, a4Dias)
 
@@ -189,9 +195,10 @@ Partial Public Class frmCalendariosRpt
                 Excel.Sheets(1).Select()
 
                 Try
-                    Libro.SaveAs(Aplicacion.CarpetaEjecutable & "/InformesExcel/" & nudAnyo.Text & " - " & nombreEmpl)
-                Catch
-                    'ME DA IGUAL, el archivo se va a sobrescribir siempre que dé la gana el capullo de Windows...
+                    Libro.SaveAs(Aplicacion.CarpetaEjecutable & "/InformesExcel/" & nudAnyo.Text & " - " & tools.reemplazaCaracteresNoValidos(nombreEmpl, ""))
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    listaSinInforme.Add(nombreEmpl)
                 End Try
 
             Next
@@ -206,6 +213,7 @@ Partial Public Class frmCalendariosRpt
                 'Sacamos el nombre para la plantilla
                 nombreEmpl = rowUser.Cells(1).Value
                 idUser = rowUser.Cells(0).Value
+                plantillaTurnos = Nothing
 
                 'Cargando datos para el BUCLE de cada USUARIO
                 '1.calendario2.bruto3.dietas4.horas5.indef
@@ -277,6 +285,8 @@ Partial Public Class frmCalendariosRpt
                     End If
                 End If 'ANYO COMPLETO CAL DISPONIBLE
 
+                ' Without usable settings the warning above was shown: no report for this one.
+                If plantillaTurnos Is Nothing Then listaSinInforme.Add(nombreEmpl) : Continue For
 
                 Me.Cursor = Cursors.WaitCursor
 
@@ -302,9 +312,10 @@ Partial Public Class frmCalendariosRpt
 
 
                 Try
-                    Libro.SaveAs(Aplicacion.CarpetaEjecutable & "/InformesExcel/" & nudAnyo.Text & " - " & nombreEmpl)
-                Catch
-                    'ME DA IGUAL, el archivo se va a sobrescribir siempre que dé la gana el capullo de Windows...
+                    Libro.SaveAs(Aplicacion.CarpetaEjecutable & "/InformesExcel/" & nudAnyo.Text & " - " & tools.reemplazaCaracteresNoValidos(nombreEmpl, ""))
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    listaSinInforme.Add(nombreEmpl)
                 End Try
 
             Next
@@ -323,7 +334,7 @@ Partial Public Class frmCalendariosRpt
 
             ' In general mode the mail box is unchecked and disabled, so no mails are sent for the
             ' grid rows.
-            If chkEnviarMail.Checked = True Then
+            If chkEnviarMail.Checked = True AndAlso Not listaSinInforme.Contains(rowUser.Cells(1).Value) Then
 
                 'Miramos el nombre y el id del SELECTED_ROW
                 nombreEmpl = rowUser.Cells(1).Value
@@ -344,7 +355,7 @@ Partial Public Class frmCalendariosRpt
                     mensaje = mensaje.Replace("[empleado]", nombreEmpl)
                     ' The attachment path repeats the SaveAs pattern "year - name" with ".xls"
                     ' added. For example, 2024 and "Ana" give "2024 - Ana.xls".
-                    carpeta = Aplicacion.CarpetaEjecutable & "/InformesExcel/" & nudAnyo.Text & " - " & nombreEmpl & ".xls"
+                    carpeta = Aplicacion.CarpetaEjecutable & "/InformesExcel/" & nudAnyo.Text & " - " & tools.reemplazaCaracteresNoValidos(nombreEmpl, "") & ".xls"
 
                     ' Column 3 of the first mail configuration row is passed as the first argument
                     ' to EnviarMail.
@@ -379,7 +390,7 @@ Partial Public Class frmCalendariosRpt
 
         'REDIRECCIONAMIENTO A LA CARPETA O AL INFORME
         '1 PERSONA seleccionada? ABRIMOS el REPORT, si no abrimos el FOLDER
-        If dgvUsuarios.Rows.Count = 1 Then
+        If dgvUsuarios.Rows.Count = 1 And Not listaSinInforme.Contains(nombreEmpl) Then
             ' Characters not allowed in file names are stripped before the report path is built.
             nombreEmpl = tools.reemplazaCaracteresNoValidos(nombreEmpl, "")
             Excel.Workbooks.Open(Aplicacion.CarpetaEjecutable & "\InformesExcel\" & nudAnyo.Text & " - " & nombreEmpl & ".xls")

@@ -51,8 +51,8 @@ Public Class frmConfigMail
                     ActualizarRegistroPorPK(Nothing)
                     If Not gTest Then MessageBox.Show(LANG.GetTextoLang("sMsgRegAct"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End Select
+            gGuardado = True
         End If
-        gGuardado = True
     End Sub
 
     Private Function validaForm() As Boolean
@@ -107,5 +107,7 @@ Public Class frmConfigMail
 
     Private Sub tbServidor_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbServidor.TextChanged, tbUsuario.TextChanged, tbEmail.TextChanged, tbPassword.TextChanged, tbPassword2.TextChanged
         gModificado = True
+        ' An edit after a save is unsaved again.
+        gGuardado = False
     End Sub
 End Class

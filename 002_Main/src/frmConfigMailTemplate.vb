@@ -75,6 +75,8 @@ Public Class frmConfigMailTemplate
         If gModificado And Not gGuardado Then
             Dim frs As DialogResult = MessageBox.Show(LANG.GetTextoLang("sMsgCambios"), Aplicacion.APPName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
             If frs = Windows.Forms.DialogResult.OK Then Guardar()
+            ' Answered here, so FormClosing does not ask a second time.
+            gModificado = False
         End If
         Me.Close()
     End Sub

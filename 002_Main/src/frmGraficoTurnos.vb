@@ -329,6 +329,9 @@ Public Class frmGraficoTurnos
             nombreEmpleado = dr.Item(1)
             nUser = dr.Item(0)
             nDept = Usuarios.ObtenerDepartamentoUsuario(dr.Item(0))
+            ' Nothing until this user's calendar is found: without one the warning below is shown and
+            ' the user's row stays uncoloured.
+            tiempoCal = Nothing
 
             ' Calendar precedence: user calendar, else department calendar if the user has one,
             ' else general calendar. CadLab is the per-day shift string.
@@ -467,6 +470,7 @@ Public Class frmGraficoTurnos
 
                     'UNA LINEA HORIZONTAL
                     For m As Integer = inicio To final - 1 Step 3
+                        If tiempoCal Is Nothing Then Exit For
                         cadLab = tiempoCal.Substring(m, 3)
                         'Cada día poner 3 filas de horas
                         cadenaTemp = xAuxCol & filaUsuario.ToString
@@ -535,6 +539,7 @@ Public Class frmGraficoTurnos
 
                 'UNA LINEA HORIZONTAL
                 For m As Integer = inicio To final - 1 Step 3
+                    If tiempoCal Is Nothing Then Exit For
                     cadLab = tiempoCal.Substring(m, 3)
 
                     'Cada día poner 3 filas de horas

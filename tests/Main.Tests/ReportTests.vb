@@ -67,6 +67,8 @@ Public Class ReportTests
         Assert.Empty(Pantalla.Mensajes)
         Assert.Equal(LANG.GetTextoLang("sMsgMailsEnviados") & " 2/2", rpt.lbEstado.Text)
         For Each e In Empleados
+            ' Mailing let go of the attached report: it can be written again.
+            File.Open(Path.Combine(Informes, Anyo & " - " & e & ".xls"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
             Dim wb = Leer(Path.Combine(Informes, Anyo & " - " & e & ".xls")), hoja = wb.GetSheetAt(0)
             For Each d In {1, 2, 3}
                 Assert.Equal({d.ToString(), "10|20|200"}, Dia(hoja, 1, d))
@@ -88,6 +90,61 @@ Public Class ReportTests
         Assert.False(rpt.chkEnviarMail.Checked)
         Pantalla.Ejecutar(Sub() rpt.btCrearInforme.PerformClick())
         Assert.StartsWith("Cómo usuario en periodo de pruebas, ha superado", Pantalla.UltimoMensaje())
+    End Sub
+
+    <Fact>
+    Public Sub AnEmployeeWhoseCalendarHoldsNoDaysIsWarnedAboutAndGetsNoReportNorMailNorShiftRow()
+        Sql("UPDATE ConfigMAIL SET servidor = @p0, usuario = @p1, email = @p2 WHERE id = 1", "127.0.0.1", "rpt", "rpt@example.com")
+        Sql("INSERT INTO CALENDARIO_USUARIOS (codUsu, Anyo) SELECT nUserIdn, @p1 FROM TB_USER WHERE sUserName = @p0", Empleados(1), Anyo)
+        ConfigApp.ImpresionesCalendarioMax = ConfigApp.ImpresionesCalendarioVeces + 2
+        Pantalla.Mensajes.Clear()
+        Dim rpt As frmCalendariosRpt = Nothing
+        Pantalla.Ejecutar(Sub()
+                              Ventana.tsbCalIndividualExcel.PerformClick()
+                              rpt = Ventana.fCalendariosRpt
+                              rpt.tbUsuario.Text = Id
+                              rpt.chkEnviarMail.Checked = True
+                              rpt.btCrearInforme.PerformClick()
+                          End Sub)
+        Assert.Equal({LANG.GetTextoLang("sMsgFalloCal")}, Pantalla.Mensajes)
+        Assert.Equal(LANG.GetTextoLang("sMsgMailsEnviados") & " 1/2", rpt.lbEstado.Text)
+        Assert.True(File.Exists(Path.Combine(Informes, Anyo & " - " & Empleados(0) & ".xls")))
+        Assert.False(File.Exists(Path.Combine(Informes, Anyo & " - " & Empleados(1) & ".xls")))
+        ' The shift chart: her row is left blank, not painted with the previous employee's days.
+        Pantalla.Mensajes.Clear()
+        Pantalla.Ejecutar(Sub()
+                              Ventana.tsbExportExcelCalDept.PerformClick()
+                              Dim g = Ventana.fGraficoTurnos
+                              g.cmbMes.SelectedIndex = 0
+                              g.lstDepartamentos.SetItemChecked(g.lstDepartamentos.Items.IndexOf(Dept), True)
+                              g.btCrearInforme.PerformClick()
+                          End Sub)
+        Assert.Equal({LANG.GetTextoLang("sMsgFalloCal")}, Pantalla.Mensajes)
+        Dim mes = Leer(Path.Combine(Informes, "Turnos", Dept & "_" & Anyo & "_Enero.xls")).GetSheetAt(0)
+        Assert.Equal({"10|20|200", "10|20|200", "10|20|200"}, {1, 2, 3}.Select(Function(c) Color(mes.GetRow(3).GetCell(c))))
+        Assert.DoesNotContain("10|20|200", {1, 2, 3}.Select(Function(c) Color(mes.GetRow(4).GetCell(c))))
+    End Sub
+
+    <Fact>
+    Public Sub SearchTakesBracketsAsTextAndTheFoundEmployeesReportIsOpened()
+        Dim eva = Id & " Eva [50%]"
+        Sql("INSERT INTO TB_USER (sUserName, nDepartmentIdn, nStartDate) VALUES (@p0, @p1, @p2)", eva, CInt(Departamentos.ObtenerPKPorNombre(Dept)), New Date(2020, 1, 1))
+        ConfigApp.ImpresionesCalendarioMax = ConfigApp.ImpresionesCalendarioVeces + 1
+        Pantalla.Mensajes.Clear()
+        TestEnv.Abiertos()
+        Dim rpt As frmCalendariosRpt = Nothing
+        Pantalla.Ejecutar(Sub()
+                              Ventana.tsbCalIndividualExcel.PerformClick()
+                              rpt = Ventana.fCalendariosRpt
+                              rpt.tbUsuario.Text = Id & " Eva [50"
+                              Assert.Equal({eva}, rpt.dgvUsuarios.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
+                              rpt.btCrearInforme.PerformClick()
+                          End Sub)
+        Assert.Empty(Pantalla.Mensajes)
+        ' The file name leaves out the characters a file name may not hold, and that file is the one opened.
+        Dim informe = Path.Combine(Informes, Anyo & " - " & Id & " Eva 50%.xls")
+        Assert.True(File.Exists(informe))
+        Assert.Contains(TestEnv.Abiertos(1), Function(a) a.Contains(Anyo & " - " & Id & " Eva 50%.xls"))
     End Sub
 
     <Fact>
