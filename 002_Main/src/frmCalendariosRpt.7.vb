@@ -8,8 +8,8 @@ Partial Public Class frmCalendariosRpt
         'Check nada más empezar
         If filtradoCorrecto() = False Then Exit Sub
 
-        ' These settings are declared once for the whole run, so inside the loops they hold
-        ' whatever the last successful lookup assigned.
+        ' These settings are declared once for the whole run; the loops clear the template before
+        ' each lookup, so a calendar without usable settings is skipped, not built from the last one.
         Dim salarioBruto As Integer
         Dim dietas As Double
         Dim horasSemanales As Double

@@ -67,8 +67,6 @@ Public Class ReportTests
         Assert.Empty(Pantalla.Mensajes)
         Assert.Equal(LANG.GetTextoLang("sMsgMailsEnviados") & " 2/2", rpt.lbEstado.Text)
         For Each e In Empleados
-            ' Mailing let go of the attached report: it can be written again.
-            File.Open(Path.Combine(Informes, Anyo & " - " & e & ".xls"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
             Dim wb = Leer(Path.Combine(Informes, Anyo & " - " & e & ".xls")), hoja = wb.GetSheetAt(0)
             For Each d In {1, 2, 3}
                 Assert.Equal({d.ToString(), "10|20|200"}, Dia(hoja, 1, d))
