@@ -72,16 +72,16 @@ Partial Public Class frmCalendariosRpt
         Select Case sNivel
 
             ' sNivel must be "0", "1" or "2". Any other value leaves dtTurnos unassigned before
-            ' the loops below.
+            ' the loops below. The day counts are those of the report's year.
             Case 0 'CALENDARIO DE ADMINISTRADORES
-                dtTurnos = Turnos.CargarGridTurnosCalendario(AnyoPK, sNivel)
+                dtTurnos = Turnos.CargarGridTurnosCalendario(Convert.ToInt32(nudAnyo.Text), sNivel)
 
 
             Case 1 'CALENDARIO DE RESPONSABLES
-                dtTurnos = Turnos.CargarGridTurnosCalendario(AnyoPK, sNivel, idDeptPK)
+                dtTurnos = Turnos.CargarGridTurnosCalendario(Convert.ToInt32(nudAnyo.Text), sNivel, idDeptPK)
 
             Case 2 'CALENDARIO DE EMPLEADOS
-                dtTurnos = Turnos.CargarGridTurnosCalendario(AnyoPK, sNivel, , idUserPK)
+                dtTurnos = Turnos.CargarGridTurnosCalendario(Convert.ToInt32(nudAnyo.Text), sNivel, , idUserPK)
 
         End Select
 

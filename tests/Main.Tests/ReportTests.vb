@@ -146,6 +146,25 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub AReportOfAnotherYearCountsThatYearsDaysInItsLegend()
+        ' The next year's general calendar, saved with no shift days yet.
+        Sql("INSERT INTO CALENDARIO_GENERAL (Anyo, CadLab) VALUES (@p0, @p1)", Anyo + 1, New String("0"c, 1512))
+        ConfigApp.ImpresionesCalendarioMax = ConfigApp.ImpresionesCalendarioVeces + 1
+        Pantalla.Mensajes.Clear()
+        Pantalla.Ejecutar(Sub()
+                              Ventana.tsbCalIndividualExcel.PerformClick()
+                              Dim rpt = Ventana.fCalendariosRpt
+                              rpt.nudAnyo.Value = Anyo + 1
+                              rpt.chkCalendarioGeneral.Checked = True
+                              rpt.btCrearInforme.PerformClick()
+                          End Sub)
+        Assert.Empty(Pantalla.Mensajes)
+        Dim wb = Leer(Path.Combine(Informes, Anyo + 1 & " - GENERAL.xls"))
+        Assert.Equal(0.0, Leyenda(wb, Manana))
+        Assert.Equal(0.0, Leyenda(wb, Tarde))
+    End Sub
+
+    <Fact>
     Public Sub ShiftChartWritesARowPerEmployeeUnderItsDepartmentForAMonthAndTheYear()
         ConfigApp.ImpresionesCalendarioMax = ConfigApp.ImpresionesCalendarioVeces + 2
         Pantalla.Mensajes.Clear()
