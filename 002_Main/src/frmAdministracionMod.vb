@@ -132,7 +132,11 @@ Public Class frmAdministracionMod
                     MessageBox.Show(texto, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me.Close()
                 Case 2
-                    Me.InsertarRegistro(Nothing)
+                    ' A login the table already holds is refused there: its error is shown, not success.
+                    If Not Me.InsertarRegistro(Nothing) Then
+                        MessageBox.Show(myADO.sMsgError, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
+                    End If
                     Idioma.insertarRegistro(Me.tbPK.Text, LANG.LangApp)
                     texto = LANG.GetTextoLang("sMsgRegAdd")
                     MessageBox.Show(texto, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -79,6 +79,10 @@ Public Class ConfigurationTests
         Dim id = "borrar" & Now.ToString("mmssfff")
         Pantalla.Ejecutar(Sub() conf.tbcConfig.SelectedTab = conf.tbpCuentasAdmin)
         Cuenta(Sub() Pulsar(conf.btAnyadir), id, 0, "clave")
+        ' The same login again: the table refuses it, and the editor says so instead of "Registro añadido".
+        Cuenta(Sub() Pulsar(conf.btAnyadir), id, 1, "otra")
+        Assert.NotEqual(LANG.GetTextoLang("sMsgRegAdd"), Pantalla.Mensajes(1)) : Pantalla.Mensajes.RemoveAt(1)
+        Assert.Equal({"1", Admin.getMD5("clave"), "ES"}, Datos(id))
         Elegir("admin")
         Pantalla.Ejecutar(Sub() Pulsar(conf.btBorrar))
         Elegir(id)
@@ -135,6 +139,7 @@ Public Class ConfigurationTests
                               m.cmbNivelAdmin.SelectedIndex = nivel
                               m.tbPassword.Text = clave : m.tbPassword2.Text = clave
                               m.btOK.PerformClick()
+                              If m.Visible Then m.btCancelar.PerformClick()
                           End Sub)
     End Sub
 
