@@ -126,7 +126,7 @@ Public Class frmImport
                 row(1) = dgvImport.Item(iColumnasCampos, 0).Value
 
                 If tbConfiguracion.Text = "" Then
-                    Dim drsDrives As DataRow() = dtListaCampos.Select("COLUMN_NAME = '" & dgvImport.Columns(iColumnasCampos).Name & "'")
+                    Dim drsDrives As DataRow() = dtListaCampos.Select("COLUMN_NAME = '" & dgvImport.Columns(iColumnasCampos).Name.Replace("'", "''") & "'")
                     bEsCampoValido = drsDrives.Length <> 0
                     If bEsCampoValido Then
                         row(2) = dgvImport.Columns(iColumnasCampos).Name
@@ -220,11 +220,12 @@ Public Class frmImport
                 dgvCampos.Item(e.ColumnIndex, e.RowIndex).Value = sfsCampos.sColumna
                 If sfsCampos.sColumna = "" Then dgvCampos.Item(e.ColumnIndex, e.RowIndex).Value = LANG.GetTextoLang("dgrNoUsar")
             End If
+            sfsCampos.Dispose()
         End If
 
     End Sub
 
-    Private Function GetNombreCampoEnTablaUser(ByVal campo As String) As String
+    Friend Shared Function GetNombreCampoEnTablaUser(ByVal campo As String) As String
         If campo = "Nombre" Then Return "sUserName"
         If campo = "DNI" Then Return "DNI"
         If campo = "Email" Then Return "sEmail"
@@ -354,6 +355,7 @@ Public Class frmImport
                 MessageBox.Show(LANG.GetTextoLang("sMsgGuardarKO"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         End If
+        frmGuardarConfig.Dispose()
 
     End Sub
 
@@ -418,7 +420,7 @@ Public Class frmImport
             row(0) = dgvImport.Columns(iColumnasCampos).Name
             row(1) = dgvImport.Item(iColumnasCampos, 0).Value
 
-            row(2) = dcImpCampos(dgvImport.Columns(iColumnasCampos).Name)
+            row(2) = If(dcImpCampos.ContainsKey(dgvImport.Columns(iColumnasCampos).Name), dcImpCampos(dgvImport.Columns(iColumnasCampos).Name), "")
             If row(2) = "" Then
                 row(2) = LANG.GetTextoLang("dgrNoUsar")
             Else
@@ -477,7 +479,7 @@ Public Class frmImport
             Return GuardaEnArray
         End If
 
-        caracteresAevaluar = "(\s*""[^""]*""\s*" & caracterSeparadorCampos & ")|(\s*[^" & caracterSeparadorCampos & "]*\s*" & caracterSeparadorCampos & ")"
+        caracteresAevaluar = "(\s*""[^""]*""\s*" & Regex.Escape(caracterSeparadorCampos) & ")|(\s*[^" & Regex.Escape(caracterSeparadorCampos) & "]*\s*" & Regex.Escape(caracterSeparadorCampos) & ")"
 
         Try
             'Expresión regular, con doble evaluación, para detectar los contenidos delimitados por dobles comillas, y sin comillas
@@ -567,10 +569,10 @@ Public Class frmImport
             Case "char"
                 Return "'" & dato & "'"
             Case "datetime"
-                dato = Format(CDate(dato), "yyyyMMdd HH:mm:ss")
+                If IsDate(dato) Then dato = Format(CDate(dato), "yyyyMMdd HH:mm:ss")
                 Return "'" & dato & "'"
             Case "smalldatetime"
-                dato = Format(CDate(dato), "yyyyMMdd HH:mm:ss")
+                If IsDate(dato) Then dato = Format(CDate(dato), "yyyyMMdd HH:mm:ss")
                 Return "'" & dato & "'"
             Case "timestamp"
                 Return "'" & dato & "'"

@@ -110,6 +110,59 @@ Public Class ImportTests
         main.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub APipeSeparatedCsvSkipsARowWithAnUnreadableDateAndItsMappingLoadsAfterTheCsvGainsAColumn()
+        File.WriteAllLines(Csv, {"sUserName|sEmail|nStartDate", Id & " Ana|ana@example.com|15/03/2024",
+                                 Id & " Bea|bea@example.com|pendiente", Id & " Carlos|carlos@example.com|01/04/2024"})
+        Dim main = Empleados()
+        Try
+            ConfigApp.MaxEmpleados = 99999
+            Dim columnas As String() = Nothing
+            Pantalla.Mensajes.Clear()
+            Pantalla.Ejecutar(Sub() main.fUsuarios.ToolStripButton2.PerformClick(),
+                              Sub(f)
+                                  If TypeOf f Is frmImportGuardarConfig Then
+                                      Dim g = CType(f, frmImportGuardarConfig)
+                                      g.tbNombre.Text = "Barras " & Id
+                                      g.btnOK.PerformClick()
+                                  Else
+                                      Dim imp = CType(f, frmImport)
+                                      imp.tbRutaCSV.Text = Csv
+                                      imp.tbSeparador.Text = "|"
+                                      imp.chkCampos.Checked = True
+                                      columnas = imp.dgvImport.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.Name).ToArray()
+                                      imp.btnSiguienteTbp1.PerformClick()
+                                      imp.btnGuardarTbp2.PerformClick()
+                                      imp.btnSiguienteTbp2.PerformClick()
+                                      imp.btnImportarTbp3.PerformClick()
+                                      imp.Close()
+                                  End If
+                              End Sub)
+            Assert.Equal({"sUserName", "sEmail", "nStartDate"}, columnas)
+            Assert.Equal({LANG.GetTextoLang("sMsgGuardarOK"), LANG.GetTextoLang("sMsgImportKO")}, Pantalla.Mensajes)
+            Assert.Null(Fila("SELECT 1 FROM TB_USER WHERE sUserName = @p0", Id & " Bea"))
+            Assert.Equal("01/04/2024", CDate(Fila("SELECT nStartDate FROM TB_USER WHERE sUserName = @p0", Id & " Carlos")(0)).ToString("dd/MM/yyyy"))
+
+            File.WriteAllLines(Csv, {"sUserName|sEmail|nStartDate|Notas", Id & " Dani|dani@example.com|02/05/2024|nueva"})
+            Dim cargada As String() = Nothing
+            Pantalla.Ejecutar(Sub() main.fUsuarios.ToolStripButton2.PerformClick(),
+                              Sub(f)
+                                  Dim imp = CType(f, frmImport)
+                                  ' An error of the load is kept as the result, so the wizard still closes.
+                                  Try
+                                      imp.cmbConfiguracion.SelectedValue = "Barras " & Id
+                                      cargada = imp.dgvCampos.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(2).Value)).ToArray()
+                                  Catch ex As Exception
+                                      cargada = {ex.Message}
+                                  End Try
+                                  imp.btnCancelarTbp1.PerformClick()
+                              End Sub)
+            Assert.Equal({"sUserName", "sEmail", "nStartDate", LANG.GetTextoLang("dgrNoUsar")}, cargada)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>The main window's Employees screen, its grid narrowed to this test's employees.</summary>
     Private Function Empleados() As frmMain
         Dim main As New frmMain
