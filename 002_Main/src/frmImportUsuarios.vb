@@ -151,7 +151,7 @@ Public Class frmImportUsuarios
                 If tbConfiguracion.Text = "" Then
 
                     Dim selected() As DataRow
-                    selected = dtListaCampos.Select("COLUMN_NAME = '" & dgvImport.Columns(x).Name & "'")
+                    selected = dtListaCampos.Select("COLUMN_NAME = '" & dgvImport.Columns(x).Name.Replace("'", "''") & "'")
 
                     If selected.Length <> 0 Then
                         drNewRow(2) = dgvImport.Columns(x).Name
@@ -277,7 +277,7 @@ Public Class frmImportUsuarios
                     Dim selected() As DataRow
                     selected = dtListaCampos.Select("COLUMN_NAME = '" & columnaSeleccionadaCampo & "'")
 
-                    If selected IsNot Nothing Then
+                    If selected.Length > 0 Then
                         dtListaCampos.Rows.Remove(selected(0))
                     End If
 
@@ -288,6 +288,7 @@ Public Class frmImportUsuarios
                 If columnaSeleccionadaCampo = "" Then dgvCampos(e.ColumnIndex, e.RowIndex).Value = LANG.GetTextoLang("dgrNoUsar")
 
             End If
+            ModalSelColumna.Dispose()
 
         End If
 
@@ -311,11 +312,11 @@ Public Class frmImportUsuarios
             For X As Integer = 0 To dgvCampos.RowCount - 1
                 If dgvCampos(2, X).Value <> LANG.GetTextoLang("dgrNoUsar") Then
 
-                    sSqlInsert = sSqlInsert & sResult & dgvCampos(2, X).Value
+                    sSqlInsert = sSqlInsert & sResult & frmImport.GetNombreCampoEnTablaUser(dgvCampos(2, X).Value)
 
                     If sResult = "" Then sResult = ", "
 
-                    iContainer.Add(dgvCampos(0, X).Value, obtenerTipo(_TABLA, dgvCampos(2, X).Value)) 'Añadimos los campos que vamos a importar
+                    iContainer.Add(dgvCampos(0, X).Value, obtenerTipo(_TABLA, frmImport.GetNombreCampoEnTablaUser(dgvCampos(2, X).Value))) 'Añadimos los campos que vamos a importar
 
                 End If
 
@@ -360,17 +361,17 @@ Public Class frmImportUsuarios
                     sSqlHack += ", " & user_id
                     sSqlHack += ", 3 )"
 
-                    myADO.RunSQL(sSqlHack)
+                    bImportFila = myADO.RunSQL(sSqlHack)
 
                     sSqlHack = "UPDATE TB_USER SET sUserId = '" & loginName.Replace("'", "''") & "'"
                     sSqlHack += " WHERE nUserIdn = " & user_id
 
-                    myADO.RunSQL(sSqlHack)
+                    bImportFila = myADO.RunSQL(sSqlHack) And bImportFila
 
                     sSqlLang = "INSERT INTO TB_USER_LANG (Usuario, CodLang)"
                     sSqlLang += " VALUES ('" & loginName.Replace("'", "''") & "', 'ES')"
 
-                    myADO.RunSQL(sSqlLang)
+                    bImportFila = myADO.RunSQL(sSqlLang) And bImportFila
 
                 End If
                 If Not bImportFila Then
@@ -487,6 +488,7 @@ Public Class frmImportUsuarios
             End If
 
         End If
+        ModalGuardarConf.Dispose()
 
     End Sub
 
@@ -557,7 +559,7 @@ Public Class frmImportUsuarios
                 Dim drNewRow As DataRow = dtCampos.NewRow()
                 drNewRow(0) = dgvImport.Columns(x).Name
                 drNewRow(1) = dgvImport(x, 0).Value
-                drNewRow(2) = iContainer(dgvImport.Columns(x).Name)
+                drNewRow(2) = If(iContainer.ContainsKey(dgvImport.Columns(x).Name), iContainer(dgvImport.Columns(x).Name), "")
 
                 If drNewRow(2) = "" Then
                     drNewRow(2) = LANG.GetTextoLang("dgrNoUsar")
@@ -628,8 +630,8 @@ Public Class frmImportUsuarios
             Return resultado
         End If
 
-        Dim patrón As String = "(\s*""[^""]*""\s*" + caracterSeparadorCampos + ")|(\s*[^" _
-        & caracterSeparadorCampos + "]*\s*" + caracterSeparadorCampos + ")"
+        Dim patrón As String = "(\s*""[^""]*""\s*" + Regex.Escape(caracterSeparadorCampos) + ")|(\s*[^" _
+        & Regex.Escape(caracterSeparadorCampos) + "]*\s*" + Regex.Escape(caracterSeparadorCampos) + ")"
         Try
             patronBusqueda = New Regex(patrón, RegexOptions.IgnoreCase)
 
@@ -748,6 +750,7 @@ Public Class frmImportUsuarios
     Private Function obtenerValorSQL(ByVal dato As String, ByVal tipo As String) As String
 
         dato = dato.Replace("'", "''")
+        If dato.Trim() = "" AndAlso tipo.EndsWith("datetime") Then Return "NULL"
 
         Select Case tipo
             Case "nvarchar"
@@ -757,10 +760,10 @@ Public Class frmImportUsuarios
             Case "char"
                 Return "'" & dato & "'"
             Case "datetime"
-                If dato <> "" Then dato = Format(CDate(dato), "yyyyMMdd HH:mm:ss")
+                If IsDate(dato) Then dato = Format(CDate(dato), "yyyyMMdd HH:mm:ss")
                 Return "'" & dato & "'"
             Case "smalldatetime"
-                If dato <> "" Then dato = Format(CDate(dato), "yyyyMMdd HH:mm:ss")
+                If IsDate(dato) Then dato = Format(CDate(dato), "yyyyMMdd HH:mm:ss")
                 Return "'" & dato & "'"
             Case "timestamp"
                 Return "'" & dato & "'"
