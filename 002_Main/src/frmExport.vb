@@ -509,12 +509,7 @@ Public Class frmExport
 
         ' necesita paréntesis
         If necesitaParentesis Then
-            '10032010 Los espacios blancos ya salen en paréntesis desde el origen de los datos
-            If Not (elemento.Trim.StartsWith("""", StringComparison.CurrentCulture) AndAlso elemento.Trim.EndsWith("""", StringComparison.CurrentCulture)) Then
-                ' Wrapping is skipped when the trimmed value already starts and ends with a double
-                ' quote, so such values are written as they stand after the doubling above.
-                elemento = """" & elemento & """"
-            End If
+            elemento = """" & elemento & """"
         End If
 
         ' A value with no separator, quote, CR, LF or space comes back unchanged. An empty string
@@ -671,85 +666,90 @@ Public Class frmExport
         ' closed.
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
-        ' Nombramos y creamos el directorio y nombre del archivo a crear
-        sFileCarpetaTemp = checkFinalSlash(Me.tbDirectorio.Text) & Me.tbNombre.Text
+        Try
+            ' Nombramos y creamos el directorio y nombre del archivo a crear
+            sFileCarpetaTemp = checkFinalSlash(Me.tbDirectorio.Text) & Me.tbNombre.Text
 
-        ' Si existe antes de continuar tenemos que borrar el archivo
-        If System.IO.File.Exists(sFileCarpetaTemp) Then
-            ' Si el archivo ya existe lo borramos
-            System.IO.File.Delete(sFileCarpetaTemp)
-        End If
+            '''''''''''''''''''''''''''''''''''''''
+            ' Cargamos los datos a exportar '
+            '''''''''''''''''''''''''''''''''''''''
+            TablaDatos = Me.cargarTablaExport(_TABLA)
 
-        '''''''''''''''''''''''''''''''''''''''
-        ' Cargamos los datos a exportar '
-        '''''''''''''''''''''''''''''''''''''''
-        TablaDatos = Me.cargarTablaExport(_TABLA)
+            ' Si existe antes de continuar tenemos que borrar el archivo
+            If System.IO.File.Exists(sFileCarpetaTemp) Then
+                ' Si el archivo ya existe lo borramos
+                System.IO.File.Delete(sFileCarpetaTemp)
+            End If
 
-        '''''''''''''''''''''''''''''''''''''''
-        ' Guardamos el archivo temporar '
-        '''''''''''''''''''''''''''''''''''''''
-        ' Creamos el archivo
-        Using Writer As New System.IO.StreamWriter(sFileCarpetaTemp)
+            '''''''''''''''''''''''''''''''''''''''
+            ' Guardamos el archivo temporar '
+            '''''''''''''''''''''''''''''''''''''''
+            ' Creamos el archivo
+            Using Writer As New System.IO.StreamWriter(sFileCarpetaTemp)
 
-            '''''''''''''''''''''''''''''
-            ' Guardamos la cabecera   '
-            '''''''''''''''''''''''''''''
-            ' Cada columna esté deparada por el carácter separador y encerrada con el token
-            TextoLinea = ""
-            ' Header texts are the translations of the column names, in right-list order. They go
-            ' through convertirCSV like data, so a translated label with a space or separator is
-            ' quoted.
-            For Each campo In lbxDerecha.Items
-                If TextoLinea = "" Then
-                    ' No ponemos el separador a la primera linea
-                    TextoLinea = _
-                       Me.convertirCSV(tbSeparador.Text, LANG.GetTextoLang(campo))
-                Else
-                    ' No ponemos el separador a la primera linea
-                    TextoLinea &= tbSeparador.Text & _
-                       Me.convertirCSV(tbSeparador.Text, LANG.GetTextoLang(campo))
-                End If
-
-            Next
-
-            ' Grabamos el texto
-            Writer.WriteLine(TextoLinea)
-
-            '''''''''''''''''''''''''''''
-            ' Guardamos los datos     '
-            '''''''''''''''''''''''''''''
-            For Each fila In TablaDatos.Rows
-                ' Reset for every row so each line starts without a leading separator.
+                '''''''''''''''''''''''''''''
+                ' Guardamos la cabecera   '
+                '''''''''''''''''''''''''''''
+                ' Cada columna esté deparada por el carácter separador y encerrada con el token
                 TextoLinea = ""
-
-                ' Incluimos los datos
-                For Each columna In TablaDatos.Columns
+                ' Header texts are the translations of the column names, in right-list order. They go
+                ' through convertirCSV like data, so a translated label with a space or separator is
+                ' quoted.
+                For Each campo In lbxDerecha.Items
                     If TextoLinea = "" Then
-                        ' La primera columna no lleva carácter separador
-                        TextoLinea = Me.convertirCSV(tbSeparador.Text, NZ(fila.Item(columna.ColumnName)))
+                        ' No ponemos el separador a la primera linea
+                        TextoLinea = _
+                           Me.convertirCSV(tbSeparador.Text, LANG.GetTextoLang(campo))
                     Else
-                        ' Values are read by column name in TablaDatos column order, which follows
-                        ' the SELECT list built from lbxDerecha.
-                        TextoLinea &= tbSeparador.Text & Me.convertirCSV(tbSeparador.Text, NZ(fila.Item(columna.ColumnName)))
+                        ' No ponemos el separador a la primera linea
+                        TextoLinea &= tbSeparador.Text & _
+                           Me.convertirCSV(tbSeparador.Text, LANG.GetTextoLang(campo))
                     End If
+
                 Next
 
                 ' Grabamos el texto
                 Writer.WriteLine(TextoLinea)
-            Next
-        End Using
 
-        '''''''''''''''
-        ' Finalización '
-        '''''''''''''''
-        ' Notificamos la finalización del proceso
-        sTextoMsg = LANG.GetTextoLang("sMsgExportOK")
-        ' The success message is shown before events and the cursor are restored.
-        MessageBox.Show(sTextoMsg, Aplicacion.APPName, _
-                        MessageBoxButtons.OK, MessageBoxIcon.Information)
-        ' Pairs with AllowEvents(False) and the wait cursor set before the file was written.
-        Me.AllowEvents(True)
-        Me.Cursor = System.Windows.Forms.Cursors.Arrow
+                '''''''''''''''''''''''''''''
+                ' Guardamos los datos     '
+                '''''''''''''''''''''''''''''
+                For Each fila In TablaDatos.Rows
+                    ' Reset for every row so each line starts without a leading separator.
+                    TextoLinea = ""
+
+                    ' Incluimos los datos
+                    For Each columna In TablaDatos.Columns
+                        If columna.Ordinal = 0 Then
+                            ' La primera columna no lleva carácter separador
+                            TextoLinea = Me.convertirCSV(tbSeparador.Text, NZ(fila.Item(columna.ColumnName)))
+                        Else
+                            ' Values are read by column name in TablaDatos column order, which follows
+                            ' the SELECT list built from lbxDerecha.
+                            TextoLinea &= tbSeparador.Text & Me.convertirCSV(tbSeparador.Text, NZ(fila.Item(columna.ColumnName)))
+                        End If
+                    Next
+
+                    ' Grabamos el texto
+                    Writer.WriteLine(TextoLinea)
+                Next
+            End Using
+
+            '''''''''''''''
+            ' Finalización '
+            '''''''''''''''
+            ' Notificamos la finalización del proceso
+            sTextoMsg = LANG.GetTextoLang("sMsgExportOK")
+            ' The success message is shown before events and the cursor are restored.
+            MessageBox.Show(sTextoMsg, Aplicacion.APPName, _
+                            MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            MessageBox.Show("Error:" & ex.Message, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            ' Pairs with AllowEvents(False) and the wait cursor set before the file was written.
+            Me.AllowEvents(True)
+            Me.Cursor = System.Windows.Forms.Cursors.Arrow
+        End Try
 
     End Sub
 
