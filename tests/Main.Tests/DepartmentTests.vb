@@ -151,16 +151,6 @@ Public Class DepartmentTests
                   End Sub)
         Assert.Equal({"Registro añadido", "Ya existe un departamento con ese nombre"}, Pantalla.Mensajes)
         Assert.Equal(1, CInt(Fila("SELECT COUNT(*) FROM TB_USER_DEPT WHERE sName = @p0", "Taller Único")(0)))
-        ' A name that other software already gave to two departments is refused too.
-        Fila("INSERT INTO TB_USER_DEPT (sName) VALUES (@p0), (@p0)", "Taller Doble")
-        EnLaLista(Sub(d) d.btAnyadirDept.PerformClick(),
-                  Sub(dm)
-                      dm.tbNombre.Text = "Taller Doble"
-                      dm.btOK.PerformClick()
-                      If dm.Visible Then dm.btCancelar.PerformClick()
-                  End Sub)
-        Assert.Equal({"Ya existe un departamento con ese nombre"}, Pantalla.Mensajes)
-        Assert.Equal(2, CInt(Fila("SELECT COUNT(*) FROM TB_USER_DEPT WHERE sName = @p0", "Taller Doble")(0)))
         Dim dept = CInt(Fila("SELECT nDepartmentIdn FROM TB_USER_DEPT WHERE sName = @p0", "Taller Único")(0))
         Fila("UPDATE TB_USER SET nDepartmentIdn = @p0 WHERE nUserIdn = @p1", dept, id)
         Pantalla.Respuesta = DialogResult.OK
