@@ -128,7 +128,7 @@ Public Class frmAyuda
         ' becomes LIKE '*O''Brien*', and brackets make *, %, [ and ] plain characters of the
         ' pattern. A language other than ES, EN or CAT leaves the filter as it was.
         valor = valor.Replace("'", "''")
-        valor = System.Text.RegularExpressions.Regex.Replace(valor, "[\[\]*%]", "[$0]")
+        valor = literalLike(valor)
 
         Select Case LANG.LangApp
             Case "ES" : dvKeywords.RowFilter = "keywords_ES LIKE '*" & valor & "*'"

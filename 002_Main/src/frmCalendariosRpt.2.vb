@@ -224,7 +224,7 @@ Partial Public Class frmCalendariosRpt
         ' Doubling single quotes keeps the value inside the filter's string literal, e.g. O'Neil
         ' becomes O''Neil; brackets, * and % are bracketed so they match as text, e.g. [ becomes [[].
         ' The surrounding * wildcards match the text anywhere in the name.
-        valor = System.Text.RegularExpressions.Regex.Replace(valor.Replace("'", "''"), "[\[\]*%]", "[$0]")
+        valor = literalLike(valor.Replace("'", "''"))
         dvUsuarios.RowFilter = "sUserName LIKE '*" & valor & "*'"
     End Sub
 

@@ -29,7 +29,7 @@ Public Class frmContainerGrid
         ' Apostrophes are doubled so typed text stays inside the quoted filter literal, e.g.
         ' O'Neil becomes O''Neil, and the LIKE wildcards and brackets are bracketed so they match
         ' themselves, e.g. a*b becomes a[*]b.
-        Dim sTextoFiltro As String = System.Text.RegularExpressions.Regex.Replace(tbFiltro.Text.Replace("'", "''"), "[\[\]*%]", "[$0]")
+        Dim sTextoFiltro As String = literalLike(tbFiltro.Text.Replace("'", "''"))
 
         Dim sFiltro As String = ""
 

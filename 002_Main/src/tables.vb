@@ -303,6 +303,13 @@ Friend Module tools
         ayuda(New HelpEventArgs(Control.MousePosition))
         Return True
     End Function
+    ''' <summary>
+    ''' Text for a LIKE pattern of a RowFilter: the wildcards * and % and the brackets are put in
+    ''' brackets so they match themselves, e.g. a*b becomes a[*]b.
+    ''' </summary>
+    Public Function literalLike(ByVal sTexto As String) As String
+        Return System.Text.RegularExpressions.Regex.Replace(sTexto, "[\[\]*%]", "[$0]")
+    End Function
     Public Function checkFinalSlash(ByVal sRuta As String) As String
         If sRuta.EndsWith("\") Then Return sRuta
         Return sRuta & "\"
