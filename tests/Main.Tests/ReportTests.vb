@@ -55,15 +55,11 @@ Public Class ReportTests
         Sql("UPDATE ConfigMAIL SET servidor = @p0, usuario = @p1, email = @p2 WHERE id = 1", "127.0.0.1", "rpt", "rpt@example.com")
         ConfigApp.ImpresionesCalendarioMax = ConfigApp.ImpresionesCalendarioVeces + 1
         Pantalla.Mensajes.Clear()
-        Dim rpt As frmCalendariosRpt = Nothing
-        Pantalla.Ejecutar(Sub()
-                              Ventana.tsbCalIndividualExcel.PerformClick()
-                              rpt = Ventana.fCalendariosRpt
-                              rpt.tbUsuario.Text = Id
-                              rpt.chkIncluirTurnos.Checked = True
-                              rpt.chkEnviarMail.Checked = True
-                              rpt.btCrearInforme.PerformClick()
-                          End Sub)
+        Dim rpt = CrearInforme(Sub(r)
+                                   r.tbUsuario.Text = Id
+                                   r.chkIncluirTurnos.Checked = True
+                                   r.chkEnviarMail.Checked = True
+                               End Sub)
         Assert.Empty(Pantalla.Mensajes)
         Assert.Equal(LANG.GetTextoLang("sMsgMailsEnviados") & " 2/2", rpt.lbEstado.Text)
         For Each e In Empleados
@@ -96,27 +92,17 @@ Public Class ReportTests
         Sql("INSERT INTO CALENDARIO_USUARIOS (codUsu, Anyo) SELECT nUserIdn, @p1 FROM TB_USER WHERE sUserName = @p0", Empleados(1), Anyo)
         ConfigApp.ImpresionesCalendarioMax = ConfigApp.ImpresionesCalendarioVeces + 2
         Pantalla.Mensajes.Clear()
-        Dim rpt As frmCalendariosRpt = Nothing
-        Pantalla.Ejecutar(Sub()
-                              Ventana.tsbCalIndividualExcel.PerformClick()
-                              rpt = Ventana.fCalendariosRpt
-                              rpt.tbUsuario.Text = Id
-                              rpt.chkEnviarMail.Checked = True
-                              rpt.btCrearInforme.PerformClick()
-                          End Sub)
+        Dim rpt = CrearInforme(Sub(r)
+                                   r.tbUsuario.Text = Id
+                                   r.chkEnviarMail.Checked = True
+                               End Sub)
         Assert.Equal({LANG.GetTextoLang("sMsgFalloCal")}, Pantalla.Mensajes)
         Assert.Equal(LANG.GetTextoLang("sMsgMailsEnviados") & " 1/2", rpt.lbEstado.Text)
         Assert.True(File.Exists(Path.Combine(Informes, Anyo & " - " & Empleados(0) & ".xls")))
         Assert.False(File.Exists(Path.Combine(Informes, Anyo & " - " & Empleados(1) & ".xls")))
         ' The shift chart: her row is left blank, not painted with the previous employee's days.
         Pantalla.Mensajes.Clear()
-        Pantalla.Ejecutar(Sub()
-                              Ventana.tsbExportExcelCalDept.PerformClick()
-                              Dim g = Ventana.fGraficoTurnos
-                              g.cmbMes.SelectedIndex = 0
-                              g.lstDepartamentos.SetItemChecked(g.lstDepartamentos.Items.IndexOf(Dept), True)
-                              g.btCrearInforme.PerformClick()
-                          End Sub)
+        GraficoDeEnero()
         Assert.Equal({LANG.GetTextoLang("sMsgFalloCal")}, Pantalla.Mensajes)
         Dim mes = Leer(Path.Combine(Informes, "Turnos", Dept & "_" & Anyo & "_Enero.xls")).GetSheetAt(0)
         Assert.Equal({"10|20|200", "10|20|200", "10|20|200"}, {1, 2, 3}.Select(Function(c) Color(mes.GetRow(3).GetCell(c))))
@@ -130,14 +116,10 @@ Public Class ReportTests
         ConfigApp.ImpresionesCalendarioMax = ConfigApp.ImpresionesCalendarioVeces + 1
         Pantalla.Mensajes.Clear()
         TestEnv.Abiertos()
-        Dim rpt As frmCalendariosRpt = Nothing
-        Pantalla.Ejecutar(Sub()
-                              Ventana.tsbCalIndividualExcel.PerformClick()
-                              rpt = Ventana.fCalendariosRpt
-                              rpt.tbUsuario.Text = Id & " Eva [50"
-                              Assert.Equal({eva}, rpt.dgvUsuarios.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
-                              rpt.btCrearInforme.PerformClick()
-                          End Sub)
+        CrearInforme(Sub(r)
+                         r.tbUsuario.Text = Id & " Eva [50"
+                         Assert.Equal({eva}, r.dgvUsuarios.Rows.Cast(Of DataGridViewRow)().Select(Function(x) CStr(x.Cells(1).Value)))
+                     End Sub)
         Assert.Empty(Pantalla.Mensajes)
         ' The file name leaves out the characters a file name may not hold, and that file is the one opened.
         Dim informe = Path.Combine(Informes, Anyo & " - " & Id & " Eva 50%.xls")
@@ -151,13 +133,10 @@ Public Class ReportTests
         Sql("INSERT INTO CALENDARIO_GENERAL (Anyo, CadLab) VALUES (@p0, @p1)", Anyo + 1, New String("0"c, 1512))
         ConfigApp.ImpresionesCalendarioMax = ConfigApp.ImpresionesCalendarioVeces + 1
         Pantalla.Mensajes.Clear()
-        Pantalla.Ejecutar(Sub()
-                              Ventana.tsbCalIndividualExcel.PerformClick()
-                              Dim rpt = Ventana.fCalendariosRpt
-                              rpt.nudAnyo.Value = Anyo + 1
-                              rpt.chkCalendarioGeneral.Checked = True
-                              rpt.btCrearInforme.PerformClick()
-                          End Sub)
+        CrearInforme(Sub(r)
+                         r.nudAnyo.Value = Anyo + 1
+                         r.chkCalendarioGeneral.Checked = True
+                     End Sub)
         Assert.Empty(Pantalla.Mensajes)
         Dim wb = Leer(Path.Combine(Informes, Anyo + 1 & " - GENERAL.xls"))
         Assert.Equal(0.0, Leyenda(wb, Manana))
@@ -168,13 +147,8 @@ Public Class ReportTests
     Public Sub ShiftChartWritesARowPerEmployeeUnderItsDepartmentForAMonthAndTheYear()
         ConfigApp.ImpresionesCalendarioMax = ConfigApp.ImpresionesCalendarioVeces + 2
         Pantalla.Mensajes.Clear()
-        Dim g As frmGraficoTurnos = Nothing
+        Dim g = GraficoDeEnero()
         Pantalla.Ejecutar(Sub()
-                              Ventana.tsbExportExcelCalDept.PerformClick()
-                              g = Ventana.fGraficoTurnos
-                              g.cmbMes.SelectedIndex = 0
-                              g.lstDepartamentos.SetItemChecked(g.lstDepartamentos.Items.IndexOf(Dept), True)
-                              g.btCrearInforme.PerformClick()
                               g.chkTodoAnyo.Checked = True
                               g.btCrearInforme.PerformClick()
                           End Sub)
@@ -193,6 +167,31 @@ Public Class ReportTests
         Pantalla.Ejecutar(Sub() g.btCrearInforme.PerformClick())
         Assert.StartsWith("Cómo usuario en periodo de pruebas, ha superado", Pantalla.UltimoMensaje())
     End Sub
+
+    ' "Empleado" (frmCalendariosRpt) from the toolbar, set up as a user does, then "Crear informe".
+    Private Function CrearInforme(ajustes As Action(Of frmCalendariosRpt)) As frmCalendariosRpt
+        Dim rpt As frmCalendariosRpt = Nothing
+        Pantalla.Ejecutar(Sub()
+                              Ventana.tsbCalIndividualExcel.PerformClick()
+                              rpt = Ventana.fCalendariosRpt
+                              ajustes(rpt)
+                              rpt.btCrearInforme.PerformClick()
+                          End Sub)
+        Return rpt
+    End Function
+
+    ' "Dept./Mes" (frmGraficoTurnos) from the toolbar: January of the test's department, "Crear informe".
+    Private Function GraficoDeEnero() As frmGraficoTurnos
+        Dim g As frmGraficoTurnos = Nothing
+        Pantalla.Ejecutar(Sub()
+                              Ventana.tsbExportExcelCalDept.PerformClick()
+                              g = Ventana.fGraficoTurnos
+                              g.cmbMes.SelectedIndex = 0
+                              g.lstDepartamentos.SetItemChecked(g.lstDepartamentos.Items.IndexOf(Dept), True)
+                              g.btCrearInforme.PerformClick()
+                          End Sub)
+        Return g
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Ventana.Dispose()
