@@ -166,15 +166,6 @@ Public Class ConfigurationTests
         Return If(r Is Nothing, Nothing, r.ItemArray.Select(Function(v) Convert.ToString(v)).ToArray())
     End Function
 
-    Private Function Fila(sql As String, ParamArray valores As Object()) As DataRow
-        Using cn As New SqlConnection(ConfigBD.StringConexionBD), da As New SqlDataAdapter(sql, cn)
-            For i = 0 To valores.Length - 1 : da.SelectCommand.Parameters.AddWithValue("@p" & i, valores(i)) : Next
-            Dim dt As New DataTable
-            da.Fill(dt)
-            Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0))
-        End Using
-    End Function
-
     ' The editors the program shows and never disposes go first: left to Mono's finalizer, they lay out their message boxes' dead owner.
     Private Sub Cerrar()
         For Each f In dialogos : f.Dispose() : Next

@@ -14,16 +14,6 @@ Public Class DepartmentTests
         Pantalla.Mensajes.Clear()
     End Sub
 
-    Private Function Fila(sql As String, ParamArray valores As Object()) As DataRow
-        Using cn As New SqlConnection(ConfigBD.StringConexionBD), cmd As New SqlCommand(sql, cn)
-            For i = 0 To valores.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, valores(i)) : Next
-            Dim dt As New DataTable
-            cn.Open()
-            dt.Load(cmd.ExecuteReader())
-            Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0))
-        End Using
-    End Function
-
     ' The employee editor's "+" (a picture box) as a click reaches it.
     Private Sub Mas(m As frmUsuariosMod)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m.pbAddDept, {EventArgs.Empty})

@@ -24,17 +24,6 @@ Public Class EmployeeTests
         Return main
     End Function
 
-    ' First row of a query (or Nothing), values passed as @p0, @p1...
-    Private Function Fila(sql As String, ParamArray valores As Object()) As DataRow
-        Using cn As New SqlConnection(ConfigBD.StringConexionBD), cmd As New SqlCommand(sql, cn)
-            For i = 0 To valores.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, valores(i)) : Next
-            Dim dt As New DataTable
-            cn.Open()
-            dt.Load(cmd.ExecuteReader())
-            Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0))
-        End Using
-    End Function
-
     Private Function Departamento(nombre As String) As Integer
         Fila("INSERT INTO TB_USER_DEPT (sName) VALUES (@p0)", nombre)
         Return CInt(Fila("SELECT nDepartmentIdn FROM TB_USER_DEPT WHERE sName = @p0", nombre)(0))

@@ -170,14 +170,4 @@ Public Class ImportTests
         main.fUsuarios.tbFiltro.Text = Id
         Return main
     End Function
-
-    Private Function Fila(sql As String, ParamArray valores As Object()) As DataRow
-        Using cn As New SqlConnection(ConfigBD.StringConexionBD), cmd As New SqlCommand(sql, cn)
-            For i = 0 To valores.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, valores(i)) : Next
-            Dim dt As New DataTable
-            cn.Open()
-            dt.Load(cmd.ExecuteReader())
-            Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0))
-        End Using
-    End Function
 End Class

@@ -155,8 +155,8 @@ Public Class ReportTests
         Assert.Empty(Pantalla.Mensajes)
         Dim mes = Leer(Path.Combine(Informes, "Turnos", Dept & "_" & Anyo & "_Enero.xls")).GetSheetAt(0)
         Assert.Equal({Dept, Empleados(0), Empleados(1)}, {2, 3, 4}.Select(Function(r) mes.GetRow(r).GetCell(0).StringCellValue))
-        For Each fila In {3, 4}
-            Assert.Equal({"10|20|200", "10|20|200", "10|20|200"}, {1, 2, 3}.Select(Function(c) Color(mes.GetRow(fila).GetCell(c))))
+        For Each r In {3, 4}
+            Assert.Equal({"10|20|200", "10|20|200", "10|20|200"}, {1, 2, 3}.Select(Function(c) Color(mes.GetRow(r).GetCell(c))))
         Next
         Assert.Equal("10|20|200", Color(Celda(mes, Manana, -1)))
         Dim anual = Leer(Path.Combine(Informes, "Turnos", Dept & "_" & Anyo & ".xls")).GetSheetAt(0)

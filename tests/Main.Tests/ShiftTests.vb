@@ -182,13 +182,4 @@ Public Class ShiftTests
     Private Function Turno(codigo As String) As DataRow
         Return Fila("SELECT * FROM TURNOS WHERE codigo = @p0", codigo)
     End Function
-
-    Private Function Fila(sql As String, ParamArray valores As Object()) As DataRow
-        Using cn As New SqlConnection(ConfigBD.StringConexionBD), da As New SqlDataAdapter(sql, cn)
-            For i = 0 To valores.Length - 1 : da.SelectCommand.Parameters.AddWithValue("@p" & i, valores(i)) : Next
-            Dim dt As New DataTable
-            da.Fill(dt)
-            Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0))
-        End Using
-    End Function
 End Class

@@ -41,6 +41,17 @@ Friend Module TestEnv
         Return lineas
     End Function
 
+    ''' <summary>First row of a query (or Nothing), values passed as @p0, @p1...; also runs a statement.</summary>
+    Public Function Fila(sql As String, ParamArray valores As Object()) As DataRow
+        Using cn As New SqlClient.SqlConnection(ConfigBD.StringConexionBD), cmd As New SqlClient.SqlCommand(sql, cn)
+            For i = 0 To valores.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, valores(i)) : Next
+            Dim dt As New DataTable
+            cn.Open()
+            dt.Load(cmd.ExecuteReader())
+            Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0))
+        End Using
+    End Function
+
     ''' <summary>The stand-in's accounts file, which the web service re-reads on every call.</summary>
     Public Function Cuentas() As String
         Return IO.Path.Combine(If(Carpeta, "/tmp/teltavik-stubs"), "accounts.xml")
