@@ -293,7 +293,7 @@ Public Class frmImport
     End Sub
 
     Private Sub btnGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGuardarTbp2.Click
-        Dim frmGuardarConfig As New frmImportGuardarConfig(_TABLA, tbConfiguracion.Text)
+        Dim frmGuardarConfig As frmImportGuardarConfig
         Dim iRow As Integer
         Dim sValor, sNombre, sRelationSec As String
         Dim sSeparator As String = ""
@@ -302,6 +302,7 @@ Public Class frmImport
 
         If Not validaImport() Then Exit Sub
 
+        frmGuardarConfig = New frmImportGuardarConfig(_TABLA, tbConfiguracion.Text)
         frmGuardarConfig.ShowDialog()
         If frmGuardarConfig.iCodFinal = 1 Then
             sNombre = frmGuardarConfig.sNombre

@@ -73,6 +73,10 @@ Public Class frmUsuarios
     End Sub
 
     Public Sub cargarGrid(ByVal tipo As Integer)
+        ' The working row follows its employee to its place in the reloaded grid; once that employee is
+        ' gone, no row is the working one until another is clicked.
+        Dim sIDUser As String = ""
+        If selectedRow < dgvUsuarios.Rows.Count Then sIDUser = CStr(dgvUsuarios.Rows(selectedRow).Cells(0).Value)
         Me.dvGrid = Usuarios.CargarGridUsuarios(tipo).DefaultView
         dgvUsuarios.DataSource = dvGrid
         ' The current filter is reapplied on every reload, so reloading after add, edit or delete
@@ -80,6 +84,11 @@ Public Class frmUsuarios
         Me.dvGrid.RowFilter = sFiltroGrid
         ' Rebinding regenerates the columns, so their headers and formats are set again.
         estiloGrid()
+        If sIDUser = "" Then Exit Sub
+        selectedRow = dgvUsuarios.Rows.Count
+        For Each fila As DataGridViewRow In dgvUsuarios.Rows
+            If CStr(fila.Cells(gCols.IdUsuario).Value) = sIDUser Then selectedRow = fila.Index
+        Next
     End Sub
 
     Public Sub AddEntradasDiccFiltro()
@@ -190,7 +199,7 @@ Public Class frmUsuarios
     Private Sub tsmiEditarGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiEditarGrid.Click, tsbEdit.Click
         Dim frmprin As frmMain
         Dim frmUs As frmUsuariosMod
-        ' After a reload or a filter the grid can have fewer rows than when selectedRow was set.
+        ' A filter can leave selectedRow past the last row, and a reload does once its employee is gone.
         If selectedRow >= dgvUsuarios.Rows.Count Then Exit Sub
         Dim sIDUser As String
         sIDUser = CStr(dgvUsuarios.Rows(selectedRow).Cells(0).Value)

@@ -85,7 +85,8 @@ Public Class frmUsuariosMod
                 Case 1
                     'Mostrar datos del item seleccionado
                     Call BDInterfazLink.ShowRegistroBD(Me, Me.ObtenerRegistroPorPK(Nothing), Nothing)
-                    Me.dtpFechaAlta.Value = CDate(Me.tbStartDate.Text)
+                    'Un empleado importado sin fecha de alta la tiene vacía
+                    If Not Me.tbStartDate.Text = "" Then Me.dtpFechaAlta.Value = CDate(Me.tbStartDate.Text)
                     'Si la fecha de baja es vacia, entonces no tiene
                     If Not Me.tbEndDate.Text = "" Then
                         Me.dtpFechaBaja.Value = CDate(Me.tbEndDate.Text)

@@ -155,14 +155,17 @@ Public Class EmployeeTests
         main.Dispose()
     End Sub
 
-    ' The row last clicked is gone once deleted: Edit and Delete then do nothing until another row is clicked.
+    ' The employee last clicked is gone once deleted: Edit and Delete then do nothing until another row is clicked,
+    ' neither past the last row nor on the employee who now stands where it stood.
     <Fact>
-    Public Sub EditAndDeleteDoNothingOnceTheClickedRowIsGone()
+    Public Sub EditAndDeleteDoNothingOnceTheClickedEmployeeIsGone()
         Dim main = Empleados("Ortizbaja")
         Alta(main, "Restouno Ortizbaja")
         Alta(main, "Restodos Ortizbaja")
+        Alta(main, "Restotres Ortizbaja")
         Dim g = main.fUsuarios.dgvUsuarios
-        Dim ultima = CStr(g.Rows(1).Cells(1).Value), queda = CStr(g.Rows(0).Cells(1).Value)
+        Dim nombres = Function() g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)).ToArray()
+        Dim pulsada = nombres()(1), quedan = nombres().Where(Function(n) n <> pulsada).ToArray()
         Dim abierto As Form = Nothing
         Pantalla.Mensajes.Clear()
         Pantalla.Ejecutar(Sub()
@@ -176,9 +179,9 @@ Public Class EmployeeTests
                               abierto = f
                               f.Close()
                           End Sub)
-        Assert.Equal({"Borrar " & ultima & "?"}, Pantalla.Mensajes)
+        Assert.Equal({"Borrar " & pulsada & "?"}, Pantalla.Mensajes)
         Assert.Null(abierto)
-        Assert.Equal(queda, CStr(g.Rows.Cast(Of DataGridViewRow)().Single().Cells(1).Value))
+        Assert.Equal(quedan, nombres())
         main.Dispose()
     End Sub
 End Class

@@ -66,6 +66,19 @@ Public Class ImportTests
         Assert.True(IsDBNull(jose(1)))
         Assert.Equal({Id & " Ana Ruiz", Id & " José Peña", Id & " Luis Gil"},
                      main.fUsuarios.dgvUsuarios.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)).OrderBy(Function(x) x))
+        ' An employee imported without a start date opens in the editor.
+        Dim grid = main.fUsuarios.dgvUsuarios, editado As String = Nothing
+        Dim filaJose = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(1).Value) = Id & " José Peña").Index
+        Pantalla.Ejecutar(Sub()
+                              GetType(DataGridView).GetMethod("OnCellMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid,
+                                  {New DataGridViewCellMouseEventArgs(1, filaJose, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+                              main.fUsuarios.tsbEdit.PerformClick()
+                          End Sub,
+                          Sub(f)
+                              editado = CType(f, frmUsuariosMod).tbNombre.Text
+                              f.Close()
+                          End Sub)
+        Assert.Equal(Id & " José Peña", editado)
 
         Dim cargada As String() = Nothing
         Pantalla.Ejecutar(Sub() main.fUsuarios.ToolStripButton2.PerformClick(),
