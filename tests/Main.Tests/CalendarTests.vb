@@ -1,6 +1,5 @@
 Imports System.Data.SqlClient
 Imports System.Drawing
-Imports System.Reflection
 Imports Main
 
 ' Job 12: the yearly calendar (frmCalendarioMod) from frmMain's "Abrir calendario anual" and from Employees' calendar button.
@@ -115,8 +114,7 @@ Public Class CalendarTests
         cal.dgvTurnos.CurrentCell = cal.dgvTurnos.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("codigo").Value) = codigo).Cells("codigo")
         For Each d In dias
             Dim c = Celda(cal, mes, d)
-            GetType(DataGridView).GetMethod("OnCellMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c.DataGridView,
-                {New DataGridViewCellMouseEventArgs(c.ColumnIndex, c.RowIndex, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+            Pulsar(c.DataGridView, c.ColumnIndex, c.RowIndex)
         Next
     End Sub
 

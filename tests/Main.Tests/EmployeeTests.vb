@@ -169,8 +169,7 @@ Public Class EmployeeTests
         Dim abierto As Form = Nothing
         Pantalla.Mensajes.Clear()
         Pantalla.Ejecutar(Sub()
-                              GetType(DataGridView).GetMethod("OnCellMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g,
-                                  {New DataGridViewCellMouseEventArgs(1, 1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+                              Pulsar(g, 1, 1)
                               main.fUsuarios.tsbBorrar.PerformClick()
                               main.fUsuarios.tsbEdit.PerformClick()
                               main.fUsuarios.tsbBorrar.PerformClick()

@@ -70,8 +70,7 @@ Public Class ImportTests
         Dim grid = main.fUsuarios.dgvUsuarios, editado As String = Nothing
         Dim filaJose = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(1).Value) = Id & " José Peña").Index
         Pantalla.Ejecutar(Sub()
-                              GetType(DataGridView).GetMethod("OnCellMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid,
-                                  {New DataGridViewCellMouseEventArgs(1, filaJose, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+                              Pulsar(grid, 1, filaJose)
                               main.fUsuarios.tsbEdit.PerformClick()
                           End Sub,
                           Sub(f)

@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Reflection
 Imports Main
 Imports NPOI.HSSF.UserModel
 Imports NPOI.SS.UserModel
@@ -215,8 +214,7 @@ Public Class ReportTests
         cal.dgvTurnos.CurrentCell = cal.dgvTurnos.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells("nombre").Value = turno).Cells("codigo")
         Dim dgv = cal.Controls.Find("dgvMes" & mes, True)(0)
         For Each d In dias
-            GetType(DataGridView).GetMethod("OnCellMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dgv,
-                {New DataGridViewCellMouseEventArgs(Hueco(mes, d) Mod 7, Hueco(mes, d) \ 7, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+            Pulsar(dgv, Hueco(mes, d) Mod 7, Hueco(mes, d) \ 7)
         Next
     End Sub
 

@@ -52,6 +52,12 @@ Friend Module TestEnv
         End Using
     End Function
 
+    ''' <summary>A left click on a grid cell, as the mouse gives it (the grid's CellMouseDown).</summary>
+    Public Sub Pulsar(grid As DataGridView, columna As Integer, fila As Integer)
+        GetType(DataGridView).GetMethod("OnCellMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid,
+            {New DataGridViewCellMouseEventArgs(columna, fila, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+    End Sub
+
     ''' <summary>The stand-in's accounts file, which the web service re-reads on every call.</summary>
     Public Function Cuentas() As String
         Return IO.Path.Combine(If(Carpeta, "/tmp/teltavik-stubs"), "accounts.xml")
