@@ -7,13 +7,13 @@ Public Class Encrypt
     ' Encrypt a string into a string using a password  
     Public Shared Function AES_Encrypt(ByVal input As String, ByVal pass As String) As String
         Dim aes As New System.Security.Cryptography.RijndaelManaged
-        Dim d外 As String
+        Dim dout As String
         Dim hash As New System.Security.Cryptography.MD5CryptoServiceProvider
-        d外 = ""
+        dout = ""
         Try
 
             input = System.Web.HttpUtility.HtmlEncode(input)
-            Dim encrypted() As Byte
+            Dim plainBytes() As Byte
             Dim EncryptionKey(0 To 31) As Byte
             Dim bytesHash() As Byte = hash.ComputeHash(System.Text.Encoding.ASCII.GetBytes(pass))
             Array.Copy(bytesHash, 0, EncryptionKey, 0, 16)
@@ -22,10 +22,10 @@ Public Class Encrypt
             aes.Mode = CipherMode.ECB
             Dim objEncrypt As ICryptoTransform = aes.CreateEncryptor()
 
-            encrypted = System.Text.Encoding.UTF8.GetBytes(input)
+            plainBytes = System.Text.Encoding.UTF8.GetBytes(input)
 
-            d外 = Convert.ToBase64String(objEncrypt.TransformFinalBlock(encrypted, 0, encrypted.Length))
-            AES_Encrypt = d外
+            dout = Convert.ToBase64String(objEncrypt.TransformFinalBlock(plainBytes, 0, plainBytes.Length))
+            AES_Encrypt = dout
 
 
         Catch ex As Exception
@@ -42,7 +42,7 @@ Public Class Encrypt
         dout = ""
         Try
 
-            Dim decrypted() As Byte
+            Dim cipherBytes() As Byte
             Dim EncryptionKey(0 To 31) As Byte
             Dim bytesHash() As Byte = hash.ComputeHash(System.Text.Encoding.ASCII.GetBytes(pass))
             Array.Copy(bytesHash, 0, EncryptionKey, 0, 16)
@@ -50,8 +50,8 @@ Public Class Encrypt
             aes.Key = EncryptionKey
             aes.Mode = CipherMode.ECB
             Dim objDecrypt As ICryptoTransform = aes.CreateDecryptor()
-            decrypted = Convert.FromBase64String(input)
-            dout = (System.Text.Encoding.UTF8.GetString(objDecrypt.TransformFinalBlock(decrypted, 0, decrypted.Length)))
+            cipherBytes = Convert.FromBase64String(input)
+            dout = (System.Text.Encoding.UTF8.GetString(objDecrypt.TransformFinalBlock(cipherBytes, 0, cipherBytes.Length)))
             AES_Decrypt = System.Web.HttpUtility.HtmlDecode(dout)
 
 
