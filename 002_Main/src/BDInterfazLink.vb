@@ -66,7 +66,7 @@ Friend Module BDInterfazLink
         Dim clave As String = CType(form, frmLinkTableBase).clavePK
         For Each c As Object In ControlesBD(form, container)
             If String.Equals(c.BDCampo, clave, StringComparison.OrdinalIgnoreCase) Then
-                Return If(c.BDTipo = ctlIng.All.tBDTipo.tTexto, tipoPK.varchar, tipoPK.numerico)
+                Return If(c.BDTipo = ctlIng.All.tBDTipo.tBTexto, tipoPK.varchar, tipoPK.numerico)
             End If
         Next
         Return tipoPK.varchar
@@ -132,9 +132,9 @@ Friend Module BDInterfazLink
         Dim tb As ctlIng.tbBD = DirectCast(c, ctlIng.tbBD)
         Dim s As String = tb.Text
         If s = "" AndAlso tb.BDDefaultValue <> "" Then s = tb.BDDefaultValue
-        Dim texto As Boolean = tb.BDTipo = ctlIng.All.tBDTipo.tTexto
-        If s = "NULL" OrElse (s = "" AndAlso (tb.BDAllowNull OrElse Not texto)) Then Return DBNull.Value
-        If texto Then Return s
+        Dim esTexto As Boolean = tb.BDTipo = ctlIng.All.tBDTipo.tBTexto
+        If s = "NULL" OrElse (s = "" AndAlso (tb.BDAllowNull OrElse Not esTexto)) Then Return DBNull.Value
+        If esTexto Then Return s
         Return Numero(s, CultureInfo.CurrentCulture)
     End Function
 

@@ -220,7 +220,7 @@ Public Class Calendarios
 
         dias = fechaFin.DayOfYear - fechaInicio.DayOfYear + 1
 
-        Return CDbl(dias) / CDbl(diasAnyo)
+        Return dias / diasAnyo
     End Function
 
     Public Shared Function ObtenerDiasVacacionesUser(ByVal anyo As Integer, ByVal userId As Integer) As Integer

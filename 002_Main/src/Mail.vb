@@ -36,7 +36,7 @@ Module mail
         mail.From = New MailAddress(from)
         mail.To.Clear()
         ' Recipients are comma-separated, and each part must be a valid address on its own.
-        Dim Correos() As String = sTo.Split(Chr(44))
+        Dim Correos() As String = sTo.Split(","c)
 
         For a = 0 To Correos.Length - 1
             mail.To.Add(Correos(a))

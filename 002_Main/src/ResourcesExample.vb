@@ -6,7 +6,7 @@ Imports System.Threading
 
 Class ResourcesExample
 
-  Public Shared Function GetResource(ByVal val As String) As String
+  Public Shared Function GetResource(ByVal resourceName As String) As String
 
     ' This culture stays on the calling thread's UI culture after return.
     Dim _cultureInfo As New CultureInfo("en-US")
@@ -18,9 +18,7 @@ Class ResourcesExample
     Dim rm As New ResourceManager("InterfaceEj.Resources", Assembly.GetExecutingAssembly())
 
     ' Gives Nothing when no resource has this key.
-    Dim retval As String = rm.GetString(val, _cultureInfo)
-
-    Return retval
+    Return rm.GetString(resourceName, _cultureInfo)
 
   End Function
 End Class

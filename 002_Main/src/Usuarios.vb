@@ -8,9 +8,9 @@ Public Class Usuarios
     s &= " ON U.nDepartmentIdn = D.nDepartmentIdn"
 
     Select Case tipo
-      Case 1 'Activos
+      Case frmMain.tipoUsu.Activo 'Activos
         s &= " WHERE nEndDate IS NULL OR nEndDate>='" & Format(Date.Today, "yyyyMMdd") & "'"
-      Case 2 'Inactivos
+      Case frmMain.tipoUsu.Inactivo 'Inactivos
         s &= " WHERE nEndDate IS NOT NULL AND nEndDate<'" & Format(Date.Today, "yyyyMMdd") & "'"
     End Select
 
@@ -39,9 +39,9 @@ Public Class Usuarios
     s = "SELECT nUserIdn,sUserName"
     s &= " FROM TB_USER"
     Select Case tipo
-      Case 1 'Activos
+      Case frmMain.tipoUsu.Activo 'Activos
         s &= " WHERE nEndDate IS NULL OR nEndDate>='" & Format(Date.Today, "yyyyMMdd") & "'"
-      Case 2 'Inactivos
+      Case frmMain.tipoUsu.Inactivo 'Inactivos
         s &= " WHERE nEndDate IS NOT NULL AND nEndDate<'" & Format(Date.Today, "yyyyMMdd") & "'"
     End Select
 

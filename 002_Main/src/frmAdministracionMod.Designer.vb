@@ -90,7 +90,7 @@ Partial Class frmAdministracionMod
         Me.tbPK.BDAutonumeric = False
         Me.tbPK.BDCampo = "sUserID"
         Me.tbPK.BDDefaultValue = Nothing
-        Me.tbPK.BDTipo = CType(0, ctlIng.All.tBDTipo)
+        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbPK.BDValidated = True
         Me.tbPK.BDValorModificado = True
         Me.tbPK.BDValue = Nothing
@@ -141,7 +141,7 @@ Partial Class frmAdministracionMod
         Me.tbPrivilege.BDAutonumeric = False
         Me.tbPrivilege.BDCampo = "nPrivilegeIdn"
         Me.tbPrivilege.BDDefaultValue = Nothing
-        Me.tbPrivilege.BDTipo = CType(0, ctlIng.All.tBDTipo)
+        Me.tbPrivilege.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbPrivilege.BDValidated = True
         Me.tbPrivilege.BDValorModificado = True
         Me.tbPrivilege.BDValue = Nothing
@@ -171,7 +171,7 @@ Partial Class frmAdministracionMod
         Me.tbPass.BDAutonumeric = False
         Me.tbPass.BDCampo = "sPassword"
         Me.tbPass.BDDefaultValue = Nothing
-        Me.tbPass.BDTipo = CType(0, ctlIng.All.tBDTipo)
+        Me.tbPass.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbPass.BDValidated = True
         Me.tbPass.BDValorModificado = True
         Me.tbPass.BDValue = Nothing

@@ -329,7 +329,6 @@ Partial Public Class frmCalendariosRpt
     Friend WithEvents chkCalendarioGeneral As System.Windows.Forms.CheckBox
 
     Private Excel As Microsoft.Office.Interop.Excel.Application
-    Private book As Microsoft.Office.Interop.Excel.Workbook
     Private sheet As Microsoft.Office.Interop.Excel.Worksheet
 
     Private dvUsuarios As DataView

@@ -212,7 +212,7 @@ Partial Class frmConfigBD
         Me.tbPassword.BDAutonumeric = False
         Me.tbPassword.BDCampo = Nothing
         Me.tbPassword.BDDefaultValue = Nothing
-        Me.tbPassword.BDTipo = ctlIng.All.tBDTipo.CADENA_O_NADA
+        Me.tbPassword.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbPassword.BDValidated = True
         Me.tbPassword.BDValorModificado = False
         Me.tbPassword.BDValue = ""
@@ -231,7 +231,7 @@ Partial Class frmConfigBD
         Me.tbUsuario.BDAutonumeric = False
         Me.tbUsuario.BDCampo = Nothing
         Me.tbUsuario.BDDefaultValue = Nothing
-        Me.tbUsuario.BDTipo = ctlIng.All.tBDTipo.CADENA_O_NADA
+        Me.tbUsuario.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbUsuario.BDValidated = True
         Me.tbUsuario.BDValorModificado = False
         Me.tbUsuario.BDValue = ""
@@ -249,7 +249,7 @@ Partial Class frmConfigBD
         Me.tbNombreBD.BDAutonumeric = False
         Me.tbNombreBD.BDCampo = Nothing
         Me.tbNombreBD.BDDefaultValue = Nothing
-        Me.tbNombreBD.BDTipo = ctlIng.All.tBDTipo.CADENA_O_NADA
+        Me.tbNombreBD.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbNombreBD.BDValidated = True
         Me.tbNombreBD.BDValorModificado = False
         Me.tbNombreBD.BDValue = ""

@@ -28,7 +28,7 @@ Partial Class frmConfigCloud
         Me.tbPassword = New System.Windows.Forms.TextBox
         Me.tbCodCliente = New System.Windows.Forms.TextBox
         Me.lbPassword = New System.Windows.Forms.Label
-        Me.lbIdUsuario = New System.Windows.Forms.Label
+        Me.lbCodCliente = New System.Windows.Forms.Label
         Me.lnkRegistro = New System.Windows.Forms.LinkLabel
         Me.rbPrivado = New System.Windows.Forms.RadioButton
         Me.rbPublico = New System.Windows.Forms.RadioButton
@@ -47,7 +47,7 @@ Partial Class frmConfigCloud
         Me.GroupBox1.Controls.Add(Me.tbPassword)
         Me.GroupBox1.Controls.Add(Me.tbCodCliente)
         Me.GroupBox1.Controls.Add(Me.lbPassword)
-        Me.GroupBox1.Controls.Add(Me.lbIdUsuario)
+        Me.GroupBox1.Controls.Add(Me.lbCodCliente)
         Me.GroupBox1.Controls.Add(Me.lnkRegistro)
         Me.GroupBox1.Controls.Add(Me.rbPrivado)
         Me.GroupBox1.Controls.Add(Me.rbPublico)
@@ -93,15 +93,15 @@ Partial Class frmConfigCloud
         Me.lbPassword.TabIndex = 5
         Me.lbPassword.Text = "Contraseña"
         '
-        'lbIdUsuario
+        'lbCodCliente
         '
-        Me.lbIdUsuario.AutoSize = True
-        Me.lbIdUsuario.Location = New System.Drawing.Point(115, 163)
-        Me.lbIdUsuario.Name = "lbIdUsuario"
-        Me.lbIdUsuario.RightToLeft = System.Windows.Forms.RightToLeft.Yes
-        Me.lbIdUsuario.Size = New System.Drawing.Size(74, 13)
-        Me.lbIdUsuario.TabIndex = 4
-        Me.lbIdUsuario.Text = "Código cliente"
+        Me.lbCodCliente.AutoSize = True
+        Me.lbCodCliente.Location = New System.Drawing.Point(115, 163)
+        Me.lbCodCliente.Name = "lbCodCliente"
+        Me.lbCodCliente.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.lbCodCliente.Size = New System.Drawing.Size(74, 13)
+        Me.lbCodCliente.TabIndex = 4
+        Me.lbCodCliente.Text = "Código cliente"
         '
         'lnkRegistro
         '
@@ -196,5 +196,5 @@ Partial Class frmConfigCloud
     Friend WithEvents tbPassword As System.Windows.Forms.TextBox
     Friend WithEvents tbCodCliente As System.Windows.Forms.TextBox
     Friend WithEvents lbPassword As System.Windows.Forms.Label
-    Friend WithEvents lbIdUsuario As System.Windows.Forms.Label
+    Friend WithEvents lbCodCliente As System.Windows.Forms.Label
 End Class

@@ -65,7 +65,7 @@ Partial Class frmConfigMail
         Me.tbPassword2.BDAutonumeric = False
         Me.tbPassword2.BDCampo = "password2"
         Me.tbPassword2.BDDefaultValue = Nothing
-        Me.tbPassword2.BDTipo = ctlIng.All.tBDTipo.tTexto
+        Me.tbPassword2.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbPassword2.BDValidated = True
         Me.tbPassword2.BDValorModificado = True
         Me.tbPassword2.BDValue = Nothing
@@ -84,7 +84,7 @@ Partial Class frmConfigMail
         Me.tbPassword.BDAutonumeric = False
         Me.tbPassword.BDCampo = "password"
         Me.tbPassword.BDDefaultValue = Nothing
-        Me.tbPassword.BDTipo = ctlIng.All.tBDTipo.tTexto
+        Me.tbPassword.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbPassword.BDValidated = True
         Me.tbPassword.BDValorModificado = True
         Me.tbPassword.BDValue = Nothing
@@ -103,7 +103,7 @@ Partial Class frmConfigMail
         Me.tbEmail.BDAutonumeric = False
         Me.tbEmail.BDCampo = "email"
         Me.tbEmail.BDDefaultValue = Nothing
-        Me.tbEmail.BDTipo = ctlIng.All.tBDTipo.tTexto
+        Me.tbEmail.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbEmail.BDValidated = True
         Me.tbEmail.BDValorModificado = True
         Me.tbEmail.BDValue = Nothing
@@ -121,7 +121,7 @@ Partial Class frmConfigMail
         Me.tbUsuario.BDAutonumeric = False
         Me.tbUsuario.BDCampo = "usuario"
         Me.tbUsuario.BDDefaultValue = Nothing
-        Me.tbUsuario.BDTipo = ctlIng.All.tBDTipo.tTexto
+        Me.tbUsuario.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbUsuario.BDValidated = True
         Me.tbUsuario.BDValorModificado = True
         Me.tbUsuario.BDValue = Nothing
@@ -139,7 +139,7 @@ Partial Class frmConfigMail
         Me.tbServidor.BDAutonumeric = False
         Me.tbServidor.BDCampo = "servidor"
         Me.tbServidor.BDDefaultValue = Nothing
-        Me.tbServidor.BDTipo = ctlIng.All.tBDTipo.tTexto
+        Me.tbServidor.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbServidor.BDValidated = True
         Me.tbServidor.BDValorModificado = True
         Me.tbServidor.BDValue = Nothing
@@ -235,7 +235,7 @@ Partial Class frmConfigMail
         Me.tbPK.BDAutonumeric = False
         Me.tbPK.BDCampo = "id"
         Me.tbPK.BDDefaultValue = Nothing
-        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.tNumerico
+        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.tBNumero
         Me.tbPK.BDValidated = True
         Me.tbPK.BDValorModificado = True
         Me.tbPK.BDValue = Nothing

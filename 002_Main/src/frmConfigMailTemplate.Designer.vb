@@ -59,7 +59,7 @@ Partial Class frmConfigMailTemplate
         Me.tbAsunto.BDAutonumeric = False
         Me.tbAsunto.BDCampo = "asunto"
         Me.tbAsunto.BDDefaultValue = Nothing
-        Me.tbAsunto.BDTipo = ctlIng.All.tBDTipo.Texto
+        Me.tbAsunto.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbAsunto.BDValidated = True
         Me.tbAsunto.BDValorModificado = True
         Me.tbAsunto.BDValue = Nothing
@@ -77,7 +77,7 @@ Partial Class frmConfigMailTemplate
         Me.tbCuerpo.BDAutonumeric = False
         Me.tbCuerpo.BDCampo = "cuerpo"
         Me.tbCuerpo.BDDefaultValue = Nothing
-        Me.tbCuerpo.BDTipo = ctlIng.All.tBDTipo.Texto
+        Me.tbCuerpo.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbCuerpo.BDValidated = True
         Me.tbCuerpo.BDValorModificado = True
         Me.tbCuerpo.BDValue = Nothing
@@ -108,7 +108,7 @@ Partial Class frmConfigMailTemplate
         Me.tbPie.BDAutonumeric = False
         Me.tbPie.BDCampo = "pie"
         Me.tbPie.BDDefaultValue = Nothing
-        Me.tbPie.BDTipo = ctlIng.All.tBDTipo.Texto
+        Me.tbPie.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbPie.BDValidated = True
         Me.tbPie.BDValorModificado = True
         Me.tbPie.BDValue = Nothing
@@ -129,7 +129,7 @@ Partial Class frmConfigMailTemplate
         Me.tbPK.BDAutonumeric = False
         Me.tbPK.BDCampo = "id"
         Me.tbPK.BDDefaultValue = Nothing
-        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.Texto
+        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbPK.BDValidated = True
         Me.tbPK.BDValorModificado = True
         Me.tbPK.BDValue = Nothing

@@ -314,7 +314,7 @@ Partial Class frmConfiguracion
         Me.tbPK.BDAutonumeric = False
         Me.tbPK.BDCampo = "id"
         Me.tbPK.BDDefaultValue = Nothing
-        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.tInteger
+        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.tBNumero
         Me.tbPK.BDValidated = False
         Me.tbPK.BDValorModificado = True
         Me.tbPK.BDValue = Nothing
@@ -383,7 +383,7 @@ Partial Class frmConfiguracion
         Me.tbPassword2.BDAutonumeric = False
         Me.tbPassword2.BDCampo = "password2"
         Me.tbPassword2.BDDefaultValue = Nothing
-        Me.tbPassword2.BDTipo = ctlIng.All.tBDTipo.tText
+        Me.tbPassword2.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbPassword2.BDValidated = True
         Me.tbPassword2.BDValorModificado = True
         Me.tbPassword2.BDValue = Nothing
@@ -402,7 +402,7 @@ Partial Class frmConfiguracion
         Me.tbPassword.BDAutonumeric = False
         Me.tbPassword.BDCampo = "password"
         Me.tbPassword.BDDefaultValue = Nothing
-        Me.tbPassword.BDTipo = ctlIng.All.tBDTipo.tText
+        Me.tbPassword.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbPassword.BDValidated = True
         Me.tbPassword.BDValorModificado = True
         Me.tbPassword.BDValue = Nothing
@@ -421,7 +421,7 @@ Partial Class frmConfiguracion
         Me.tbEmail.BDAutonumeric = False
         Me.tbEmail.BDCampo = "email"
         Me.tbEmail.BDDefaultValue = Nothing
-        Me.tbEmail.BDTipo = ctlIng.All.tBDTipo.tText
+        Me.tbEmail.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbEmail.BDValidated = True
         Me.tbEmail.BDValorModificado = True
         Me.tbEmail.BDValue = Nothing
@@ -439,7 +439,7 @@ Partial Class frmConfiguracion
         Me.tbUsuario.BDAutonumeric = False
         Me.tbUsuario.BDCampo = "usuario"
         Me.tbUsuario.BDDefaultValue = Nothing
-        Me.tbUsuario.BDTipo = ctlIng.All.tBDTipo.tText
+        Me.tbUsuario.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbUsuario.BDValidated = True
         Me.tbUsuario.BDValorModificado = True
         Me.tbUsuario.BDValue = Nothing
@@ -457,7 +457,7 @@ Partial Class frmConfiguracion
         Me.tbServidor.BDAutonumeric = False
         Me.tbServidor.BDCampo = "servidor"
         Me.tbServidor.BDDefaultValue = Nothing
-        Me.tbServidor.BDTipo = ctlIng.All.tBDTipo.tText
+        Me.tbServidor.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbServidor.BDValidated = True
         Me.tbServidor.BDValorModificado = True
         Me.tbServidor.BDValue = Nothing

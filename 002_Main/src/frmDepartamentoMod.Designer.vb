@@ -41,7 +41,7 @@ Partial Class frmDepartamentoMod
         Me.tbNombre.BDAutonumeric = False
         Me.tbNombre.BDCampo = "sName"
         Me.tbNombre.BDDefaultValue = Nothing
-        Me.tbNombre.BDTipo = ctlIng.All.tBDTipo.tbString
+        Me.tbNombre.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbNombre.BDValidated = True
         Me.tbNombre.BDValorModificado = True
         Me.tbNombre.BDValue = Nothing
@@ -95,7 +95,7 @@ Partial Class frmDepartamentoMod
         Me.tbPK.BDAutonumeric = True
         Me.tbPK.BDCampo = "nDepartmentIdn"
         Me.tbPK.BDDefaultValue = Nothing
-        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.tbNumber
+        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.tBNumero
         Me.tbPK.BDValidated = True
         Me.tbPK.BDValorModificado = True
         Me.tbPK.BDValue = Nothing
@@ -115,7 +115,7 @@ Partial Class frmDepartamentoMod
         Me.tbDepartment.BDAutonumeric = False
         Me.tbDepartment.BDCampo = "sDepartment"
         Me.tbDepartment.BDDefaultValue = Nothing
-        Me.tbDepartment.BDTipo = ctlIng.All.tBDTipo.tbString
+        Me.tbDepartment.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbDepartment.BDValidated = True
         Me.tbDepartment.BDValorModificado = False
         Me.tbDepartment.BDValue = Nothing
@@ -135,7 +135,7 @@ Partial Class frmDepartamentoMod
         Me.tbDepth.BDAutonumeric = False
         Me.tbDepth.BDCampo = "nDepth"
         Me.tbDepth.BDDefaultValue = "0"
-        Me.tbDepth.BDTipo = ctlIng.All.tBDTipo.tbNumber
+        Me.tbDepth.BDTipo = ctlIng.All.tBDTipo.tBNumero
         Me.tbDepth.BDValidated = True
         Me.tbDepth.BDValorModificado = False
         Me.tbDepth.BDValue = Nothing
@@ -155,7 +155,7 @@ Partial Class frmDepartamentoMod
         Me.tbParentId.BDAutonumeric = False
         Me.tbParentId.BDCampo = "nParentIdn"
         Me.tbParentId.BDDefaultValue = "0"
-        Me.tbParentId.BDTipo = ctlIng.All.tBDTipo.tbNumber
+        Me.tbParentId.BDTipo = ctlIng.All.tBDTipo.tBNumero
         Me.tbParentId.BDValidated = True
         Me.tbParentId.BDValorModificado = False
         Me.tbParentId.BDValue = Nothing
@@ -180,7 +180,7 @@ Partial Class frmDepartamentoMod
         'cmbResponsableDept
         '
         Me.cmbResponsableDept.BDCampo = "idUserRespDept"
-        Me.cmbResponsableDept.BDTipo = ctlIng.All.tBDTipo.tbString
+        Me.cmbResponsableDept.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.cmbResponsableDept.BDValue = Nothing
         Me.cmbResponsableDept.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbResponsableDept.FormattingEnabled = True

@@ -97,5 +97,4 @@ Partial Class frmTurnosMod
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
-    Private vectBtn() As Button
 End Class

@@ -54,7 +54,7 @@ Partial Class frmUsuariosMod
         Me.tbSUserId = New System.Windows.Forms.TextBox()
         Me.lbConfirmar = New System.Windows.Forms.Label()
         Me.lbPassword = New System.Windows.Forms.Label()
-        Me.lbIdAdmin = New System.Windows.Forms.Label()
+        Me.lbUsuarioLogin = New System.Windows.Forms.Label()
         Me.tbPassword1 = New System.Windows.Forms.TextBox()
         Me.tbPassword2 = New System.Windows.Forms.TextBox()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
@@ -124,7 +124,7 @@ Partial Class frmUsuariosMod
         'cmbDepartamento
         '
         Me.cmbDepartamento.BDCampo = "nDepartmentIdn"
-        Me.cmbDepartamento.BDTipo = ctlIng.All.tBDTipo.tTextoSimple
+        Me.cmbDepartamento.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.cmbDepartamento.BDValue = Nothing
         Me.cmbDepartamento.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbDepartamento.FormattingEnabled = True
@@ -161,7 +161,7 @@ Partial Class frmUsuariosMod
         Me.tbNUSS.BDAutonumeric = False
         Me.tbNUSS.BDCampo = "nuss"
         Me.tbNUSS.BDDefaultValue = "0"
-        Me.tbNUSS.BDTipo = ctlIng.All.tBDTipo.tTextoSimple
+        Me.tbNUSS.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbNUSS.BDValidated = True
         Me.tbNUSS.BDValorModificado = False
         Me.tbNUSS.BDValue = Nothing
@@ -179,7 +179,7 @@ Partial Class frmUsuariosMod
         Me.tbDNI.BDAutonumeric = False
         Me.tbDNI.BDCampo = "dni"
         Me.tbDNI.BDDefaultValue = "0"
-        Me.tbDNI.BDTipo = ctlIng.All.tBDTipo.tTextoSimple
+        Me.tbDNI.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbDNI.BDValidated = True
         Me.tbDNI.BDValorModificado = False
         Me.tbDNI.BDValue = Nothing
@@ -219,7 +219,7 @@ Partial Class frmUsuariosMod
         Me.tbNombre.BDAutonumeric = False
         Me.tbNombre.BDCampo = "sUserName"
         Me.tbNombre.BDDefaultValue = Nothing
-        Me.tbNombre.BDTipo = ctlIng.All.tBDTipo.tTextoSimple
+        Me.tbNombre.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbNombre.BDValidated = True
         Me.tbNombre.BDValorModificado = False
         Me.tbNombre.BDValue = Nothing
@@ -250,7 +250,7 @@ Partial Class frmUsuariosMod
         Me.tbTelefono.BDAutonumeric = False
         Me.tbTelefono.BDCampo = "sTelNumber"
         Me.tbTelefono.BDDefaultValue = Nothing
-        Me.tbTelefono.BDTipo = ctlIng.All.tBDTipo.tTextoSimple
+        Me.tbTelefono.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbTelefono.BDValidated = True
         Me.tbTelefono.BDValorModificado = False
         Me.tbTelefono.BDValue = Nothing
@@ -279,7 +279,7 @@ Partial Class frmUsuariosMod
         Me.tbEmail.BDAutonumeric = False
         Me.tbEmail.BDCampo = "sEmail"
         Me.tbEmail.BDDefaultValue = Nothing
-        Me.tbEmail.BDTipo = ctlIng.All.tBDTipo.tTextoSimple
+        Me.tbEmail.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbEmail.BDValidated = True
         Me.tbEmail.BDValorModificado = False
         Me.tbEmail.BDValue = Nothing
@@ -363,7 +363,7 @@ Partial Class frmUsuariosMod
         Me.tbStartDate.BDAutonumeric = False
         Me.tbStartDate.BDCampo = "nStartDate"
         Me.tbStartDate.BDDefaultValue = "NULL"
-        Me.tbStartDate.BDTipo = ctlIng.All.tBDTipo.tNumero
+        Me.tbStartDate.BDTipo = ctlIng.All.tBDTipo.tBNumero
         Me.tbStartDate.BDValidated = True
         Me.tbStartDate.BDValorModificado = False
         Me.tbStartDate.BDValue = "0"
@@ -384,7 +384,7 @@ Partial Class frmUsuariosMod
         Me.tbEndDate.BDAutonumeric = False
         Me.tbEndDate.BDCampo = "nEndDate"
         Me.tbEndDate.BDDefaultValue = "NULL"
-        Me.tbEndDate.BDTipo = ctlIng.All.tBDTipo.tNumero
+        Me.tbEndDate.BDTipo = ctlIng.All.tBDTipo.tBNumero
         Me.tbEndDate.BDValidated = True
         Me.tbEndDate.BDValorModificado = False
         Me.tbEndDate.BDValue = "0"
@@ -414,7 +414,7 @@ Partial Class frmUsuariosMod
         Me.tbObservaciones.BDAutonumeric = False
         Me.tbObservaciones.BDCampo = "observaciones"
         Me.tbObservaciones.BDDefaultValue = Nothing
-        Me.tbObservaciones.BDTipo = ctlIng.All.tBDTipo.tTextoSimple
+        Me.tbObservaciones.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbObservaciones.BDValidated = True
         Me.tbObservaciones.BDValorModificado = True
         Me.tbObservaciones.BDValue = Nothing
@@ -435,7 +435,7 @@ Partial Class frmUsuariosMod
         Me.tbUserId.BDAutonumeric = False
         Me.tbUserId.BDCampo = "sUserID"
         Me.tbUserId.BDDefaultValue = Nothing
-        Me.tbUserId.BDTipo = ctlIng.All.tBDTipo.tTextoSimple
+        Me.tbUserId.BDTipo = ctlIng.All.tBDTipo.tBTexto
         Me.tbUserId.BDValidated = True
         Me.tbUserId.BDValorModificado = False
         Me.tbUserId.BDValue = Nothing
@@ -488,7 +488,7 @@ Partial Class frmUsuariosMod
         Me.GroupBox1.Controls.Add(Me.tbSUserId)
         Me.GroupBox1.Controls.Add(Me.lbConfirmar)
         Me.GroupBox1.Controls.Add(Me.lbPassword)
-        Me.GroupBox1.Controls.Add(Me.lbIdAdmin)
+        Me.GroupBox1.Controls.Add(Me.lbUsuarioLogin)
         Me.GroupBox1.Controls.Add(Me.tbPassword1)
         Me.GroupBox1.Controls.Add(Me.tbPassword2)
         Me.GroupBox1.Location = New System.Drawing.Point(12, 126)
@@ -531,18 +531,18 @@ Partial Class frmUsuariosMod
         Me.lbPassword.Text = "Contraseña"
         Me.lbPassword.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'lbIdAdmin
+        'lbUsuarioLogin
         '
-        Me.lbIdAdmin.AutoSize = True
-        Me.lbIdAdmin.Font = New System.Drawing.Font("Calibri", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.lbIdAdmin.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
-        Me.lbIdAdmin.Location = New System.Drawing.Point(6, 23)
-        Me.lbIdAdmin.Name = "lbIdAdmin"
-        Me.lbIdAdmin.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lbIdAdmin.Size = New System.Drawing.Size(42, 13)
-        Me.lbIdAdmin.TabIndex = 7
-        Me.lbIdAdmin.Text = "Usuario"
-        Me.lbIdAdmin.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lbUsuarioLogin.AutoSize = True
+        Me.lbUsuarioLogin.Font = New System.Drawing.Font("Calibri", 8.25!, System.Drawing.FontStyle.Bold)
+        Me.lbUsuarioLogin.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.lbUsuarioLogin.Location = New System.Drawing.Point(6, 23)
+        Me.lbUsuarioLogin.Name = "lbUsuarioLogin"
+        Me.lbUsuarioLogin.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lbUsuarioLogin.Size = New System.Drawing.Size(42, 13)
+        Me.lbUsuarioLogin.TabIndex = 7
+        Me.lbUsuarioLogin.Text = "Usuario"
+        Me.lbUsuarioLogin.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'tbPassword1
         '
@@ -645,7 +645,7 @@ Partial Class frmUsuariosMod
     Friend WithEvents tbPassword2 As System.Windows.Forms.TextBox
     Friend WithEvents lbConfirmar As System.Windows.Forms.Label
     Friend WithEvents lbPassword As System.Windows.Forms.Label
-    Friend WithEvents lbIdAdmin As System.Windows.Forms.Label
+    Friend WithEvents lbUsuarioLogin As System.Windows.Forms.Label
     Friend WithEvents tbSUserId As System.Windows.Forms.TextBox
     Friend WithEvents pbFecha As System.Windows.Forms.PictureBox
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip

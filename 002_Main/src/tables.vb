@@ -176,16 +176,16 @@ Public Class myADO
 
         'Define variables to return Max
         Dim cmd As SqlCommand
-        Dim sRet
+        Dim resultado
         Dim sSQL As String
 
         Try
             If bConexionPermanente = False Then AbrirConexion()
             sSQL = "SELECT MAX(" & campo & ") FROM " & tabla
             cmd = New SqlCommand(sSQL, sqlConex)
-            sRet = cmd.ExecuteScalar()
+            resultado = cmd.ExecuteScalar()
             If bConexionPermanente = False Then CerrarConexion()
-            Return sRet
+            Return resultado
         Catch ex As Exception
             sMsgError = ex.Message
             If bConexionPermanente = False Then CerrarConexion()

@@ -1,19 +1,8 @@
 ' Data-bound controls of the record forms: each names its column (BDCampo) and type (BDTipo); Main's BDInterfazLink reads and writes them.
 Public Class All
-    ' Every text name is 0 (the designers also write CType(0, tBDTipo) for text columns).
     Public Enum tBDTipo
-        tTexto = 0
         tBTexto = 0
-        tTextoSimple = 0
-        tText = 0
-        Texto = 0
-        tbString = 0
-        CADENA_O_NADA = 0
-        tNumero = 1
         tBNumero = 1
-        tInteger = 1
-        tbNumber = 1
-        tNumerico = 1
         tBBoolean = 2
         tPrimaryKey = 3
     End Enum
