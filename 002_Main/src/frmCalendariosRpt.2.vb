@@ -3,7 +3,6 @@ Imports System.Threading
 
 
 Partial Public Class frmCalendariosRpt
-    Inherits System.Windows.Forms.Form
 
     Dim diccColores As New Dictionary(Of String, String)
 
@@ -91,7 +90,7 @@ Partial Public Class frmCalendariosRpt
 
         ' Level 1 sees only users of its own department for the selected year; any other level
         ' sees the full user list.
-        If (sNivel = 1) Then
+        If (sNivel = eNivelOrg.DEPT) Then
             'Responsable  
             CargarGridUsuarios(Convert.ToInt32(idDeptPK))
         Else
@@ -146,7 +145,7 @@ Partial Public Class frmCalendariosRpt
             Case Modo.Editar
 
                 Select Case sNivel
-                    Case 1
+                    Case eNivelOrg.DEPT
                         'Nivel Responsable: Cargamos el combo con su nombre y dejamos Editable
                         Dim dtDep As DataTable = Departamentos.CargarNombrePorPK(idDeptPK)
                         If dtDep.Rows.Count > 0 Then
@@ -156,7 +155,7 @@ Partial Public Class frmCalendariosRpt
                             cmbDepartamento.Text = GetTextoLang("sMsgTodos")
                         End If
 
-                    Case 2
+                    Case eNivelOrg.USER
                         'Nivel Empleado: Cargamos el combo con el nombre de su Departamento (Después lo dejamos deshabilitado)
                         Dim dtUser As DataTable = Usuarios.CargarNombreUsuarioPorPK(idUserPK)
                         ' A department id of -1 means the user has none, so the combo shows the
@@ -195,7 +194,7 @@ Partial Public Class frmCalendariosRpt
 
         '******************************************************
         Select Case sNivel
-            Case 2 'Empleado
+            Case eNivelOrg.USER 'Empleado
                 Dim dt As DataTable = Usuarios.CargarNombreUsuarioPorPK(idUserPK)
                 If dt.Rows.Count > 0 Then
                     'Relleno tbUsuario con su NombreUsuario

@@ -1,5 +1,4 @@
 Partial Public Class frmCalendariosRpt
-    Inherits System.Windows.Forms.Form
 
 
     'M: Crea la Hoja Excel con el calendarioT de Calendarios 2.0
@@ -15,8 +14,8 @@ Partial Public Class frmCalendariosRpt
 
         sheet.Range("Z1").Value = LANG.GetTextoLang("sMsgImpresion")
 
-        Dim sColor, sColorFuente, sLetraVacaciones, sMensaje, sCelda, sLetra As String
-        Dim indiceMes, nVueltas, nFin, nIndice, _
+        Dim sRojo, sVerde, sAzul, sMensaje, sCelda, sLetra As String
+        Dim indiceMes, nInicio, nFin, nIndice, _
          nFilaIni, nColIni, nFila4, nFilaAbs, nFilasTurnosFin As Integer
         Dim primeraVueltaTurnosFan, primeraVueltaTurnosAbs As Boolean
 
@@ -24,15 +23,15 @@ Partial Public Class frmCalendariosRpt
             nIndice = 1
 
             ' Each month takes 42 slots (six weeks of seven days), 126 characters in all. For
-            ' March, nVueltas = 2*126 = 252 and nFin = 378.
-            nVueltas = (indiceMes - 1) * 42 * 3
-            nFin = nVueltas + 126
+            ' March, nInicio = 2*126 = 252 and nFin = 378.
+            nInicio = (indiceMes - 1) * 42 * 3
+            nFin = nInicio + 126
 
             nFilaIni = getFilaIni(indiceMes)
             nColIni = getColIni(indiceMes)
 
             'BUCLE PARA RECORRER LA CADENA DE LABORABLES POR VALORES DE 3 POSICIONES
-            For x As Integer = nVueltas To nFin - 1 Step 3
+            For x As Integer = nInicio To nFin - 1 Step 3
                 sLetra = sCadLab.Substring(x, 3)
 
                 'BUSCAMOS LA LETRA EN EL DICCIONARIO DE COLORES
@@ -42,15 +41,15 @@ Partial Public Class frmCalendariosRpt
                 If sLetra <> "000" Then
                     ' The entry is split on "|" and its three parts go to RGB as red, green and
                     ' blue. An entry with fewer than three parts throws.
-                    sColor = diccColores(sLetra).Split("|")(0)
-                    sColorFuente = diccColores(sLetra).Split("|")(1)
-                    sLetraVacaciones = diccColores(sLetra).Split("|")(2)
+                    sRojo = diccColores(sLetra).Split("|")(0)
+                    sVerde = diccColores(sLetra).Split("|")(1)
+                    sAzul = diccColores(sLetra).Split("|")(2)
 
                     sheet.Range(sCelda).Value = nIndice
                     nIndice += 1
 
                     ''MARCAMOS EL LABORABLE CON SU COLOR ASOCIADO
-                    sheet.Range(sCelda).Interior.Color = RGB(sColor, sColorFuente, sLetraVacaciones)
+                    sheet.Range(sCelda).Interior.Color = RGB(sRojo, sVerde, sAzul)
                 End If
 
                 'RECOLOCAMOS LA COLUMNA FILA EN EL CALENDARIO
@@ -73,14 +72,14 @@ Partial Public Class frmCalendariosRpt
 
             ' sNivel must be "0", "1" or "2". Any other value leaves dtTurnos unassigned before
             ' the loops below. The day counts are those of the report's year.
-            Case 0 'CALENDARIO DE ADMINISTRADORES
+            Case eNivelOrg.GENERAL 'CALENDARIO DE ADMINISTRADORES
                 dtTurnos = Turnos.CargarGridTurnosCalendario(Convert.ToInt32(nudAnyo.Text), sNivel)
 
 
-            Case 1 'CALENDARIO DE RESPONSABLES
+            Case eNivelOrg.DEPT 'CALENDARIO DE RESPONSABLES
                 dtTurnos = Turnos.CargarGridTurnosCalendario(Convert.ToInt32(nudAnyo.Text), sNivel, idDeptPK)
 
-            Case 2 'CALENDARIO DE EMPLEADOS
+            Case eNivelOrg.USER 'CALENDARIO DE EMPLEADOS
                 dtTurnos = Turnos.CargarGridTurnosCalendario(Convert.ToInt32(nudAnyo.Text), sNivel, , idUserPK)
 
         End Select
@@ -112,11 +111,11 @@ Partial Public Class frmCalendariosRpt
             ' handled in the second loop.
             If Not TypeOf dr(6) Is DBNull Then
                 'Color de Fondo
-                sColor = dr(3).ToString.Split("|")(0)
-                sColorFuente = dr(3).ToString.Split("|")(1)
-                sLetraVacaciones = dr(3).ToString.Split("|")(2)
+                sRojo = dr(3).ToString.Split("|")(0)
+                sVerde = dr(3).ToString.Split("|")(1)
+                sAzul = dr(3).ToString.Split("|")(2)
 
-                sheet.Range("B" & nFila4).Interior.Color = RGB(sColor, sColorFuente, sLetraVacaciones)
+                sheet.Range("B" & nFila4).Interior.Color = RGB(sRojo, sVerde, sAzul)
 
                 sheet.Range("C" & (nFila4)).Value = dr(2)
                 sheet.Range("M" & (nFila4)).Value = dr(5)
@@ -157,11 +156,11 @@ Partial Public Class frmCalendariosRpt
                     sheet.Range("O" & (nFila4)).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeLeft).ColorIndex = Microsoft.Office.Interop.Excel.XlColorIndex.xlColorIndexAutomatic
 
                     'Color de Fondo
-                    sColor = dr(3).ToString.Split("|")(0)
-                    sColorFuente = dr(3).ToString.Split("|")(1)
-                    sLetraVacaciones = dr(3).ToString.Split("|")(2)
+                    sRojo = dr(3).ToString.Split("|")(0)
+                    sVerde = dr(3).ToString.Split("|")(1)
+                    sAzul = dr(3).ToString.Split("|")(2)
 
-                    sheet.Range("B" & nFila4).Interior.Color = RGB(sColor, sColorFuente, sLetraVacaciones)
+                    sheet.Range("B" & nFila4).Interior.Color = RGB(sRojo, sVerde, sAzul)
 
                     sheet.Range("C" & (nFila4)).Value = dr(2)
                     sheet.Range("M" & (nFila4)).Value = dr(5)
@@ -210,11 +209,11 @@ Partial Public Class frmCalendariosRpt
                     End If
 
                     'Color de Fondo
-                    sColor = dr(3).ToString.Split("|")(0)
-                    sColorFuente = dr(3).ToString.Split("|")(1)
-                    sLetraVacaciones = dr(3).ToString.Split("|")(2)
+                    sRojo = dr(3).ToString.Split("|")(0)
+                    sVerde = dr(3).ToString.Split("|")(1)
+                    sAzul = dr(3).ToString.Split("|")(2)
 
-                    sheet.Range("B" & nFilaAbs).Interior.Color = RGB(sColor, sColorFuente, sLetraVacaciones)
+                    sheet.Range("B" & nFilaAbs).Interior.Color = RGB(sRojo, sVerde, sAzul)
 
                     sheet.Range("C" & nFilaAbs).Value = dr(2)
                     sheet.Range("M" & nFilaAbs).Value = dr(5)

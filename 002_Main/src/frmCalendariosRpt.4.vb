@@ -3,7 +3,6 @@ Option Explicit On
 Imports Microsoft.Office.Interop
 
 Partial Public Class frmCalendariosRpt
-	Inherits System.Windows.Forms.Form
 	
 	''' <summary>
 	''' Turns a 1-based column number into its Excel letters, but only for columns 1 to 52 (A to Z,

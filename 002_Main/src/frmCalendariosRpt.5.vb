@@ -4,7 +4,6 @@ Option Explicit On
 Imports XL = Microsoft.Office.Interop.Excel
 
 Partial Public Class frmCalendariosRpt
-	Inherits System.Windows.Forms.Form
 
 #Region "Horarios"
     '*************************************************************************************
@@ -18,7 +17,7 @@ Partial Public Class frmCalendariosRpt
         Dim iAuxFilaDest, iAuxFilaOri As Integer
         Dim sDescTurnoSalida As String
         Dim wsHorariosEmp As XL.Worksheet
-        Dim sDescHorarioEntrada, sDescHorarioSalida As String
+        Dim sDescHorarioEntrada, sDescHorquilla As String
         Dim bMasDe3Turnos As Boolean = False
         Dim sTituloHoja, sNomHoja As String
         Dim dttTurnos As DataTable
@@ -38,11 +37,11 @@ Partial Public Class frmCalendariosRpt
 
         'TURNOS
         'Tramo 1 (horario de Invierno)
-        wsHorariosEmp.Range("D3").Value = LANG.GetTextoLang("sMsgTramo") & " " & 1.ToString
-        wsHorariosEmp.Range("H3").Value = LANG.GetTextoLang("sMsgTramo") & " " & 2.ToString
+        wsHorariosEmp.Range("D3").Value = LANG.GetTextoLang("sMsgTramo") & " 1"
+        wsHorariosEmp.Range("H3").Value = LANG.GetTextoLang("sMsgTramo") & " 2"
         'Tramo 2 (Agosto y Diciembre)
-        wsHorariosEmp.Range("D21").Value = LANG.GetTextoLang("sMsgTramo") & " " & 3.ToString
-        wsHorariosEmp.Range("H21").Value = LANG.GetTextoLang("sMsgTramo") & " " & 4.ToString
+        wsHorariosEmp.Range("D21").Value = LANG.GetTextoLang("sMsgTramo") & " 3"
+        wsHorariosEmp.Range("H21").Value = LANG.GetTextoLang("sMsgTramo") & " 4"
 
         'Turno
         wsHorariosEmp.Range("A4").Value = LANG.GetTextoLang("sMsgTurno")
@@ -54,7 +53,7 @@ Partial Public Class frmCalendariosRpt
 
 
         sDescHorarioEntrada = LANG.GetTextoLang("sMsgEntrada") 'Entrada
-        sDescHorarioSalida = LANG.GetTextoLang("sMsgHorquilla") 'Horquilla
+        sDescHorquilla = LANG.GetTextoLang("sMsgHorquilla") 'Horquilla
         sDescTurnoSalida = LANG.GetTextoLang("sMsgSalida") 'Salida
 
         wsHorariosEmp.Range("D4").Value = sDescHorarioEntrada
@@ -69,15 +68,15 @@ Partial Public Class frmCalendariosRpt
         wsHorariosEmp.Range("F22").Value = sDescTurnoSalida
         wsHorariosEmp.Range("J22").Value = sDescTurnoSalida
 
-        wsHorariosEmp.Range("E4").Value = sDescHorarioSalida
-        wsHorariosEmp.Range("G4").Value = sDescHorarioSalida
-        wsHorariosEmp.Range("I4").Value = sDescHorarioSalida
-        wsHorariosEmp.Range("K4").Value = sDescHorarioSalida
+        wsHorariosEmp.Range("E4").Value = sDescHorquilla
+        wsHorariosEmp.Range("G4").Value = sDescHorquilla
+        wsHorariosEmp.Range("I4").Value = sDescHorquilla
+        wsHorariosEmp.Range("K4").Value = sDescHorquilla
 
-        wsHorariosEmp.Range("E22").Value = sDescHorarioSalida
-        wsHorariosEmp.Range("G22").Value = sDescHorarioSalida
-        wsHorariosEmp.Range("I22").Value = sDescHorarioSalida
-        wsHorariosEmp.Range("K22").Value = sDescHorarioSalida
+        wsHorariosEmp.Range("E22").Value = sDescHorquilla
+        wsHorariosEmp.Range("G22").Value = sDescHorquilla
+        wsHorariosEmp.Range("I22").Value = sDescHorquilla
+        wsHorariosEmp.Range("K22").Value = sDescHorquilla
 
 
         dttTurnos = Turnos.CargarTodoTurnos

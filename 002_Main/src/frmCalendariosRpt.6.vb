@@ -3,7 +3,6 @@ Imports IxbeRen.cCalendarios
 Imports IxbeRen.Plantillas
 
 Partial Public Class frmCalendariosRpt
-    Inherits System.Windows.Forms.Form
 
     Private Sub tsbAbrir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbAbrir.Click
         AbrirConSistema(Aplicacion.CarpetaEjecutable & "\InformesExcel")
@@ -12,7 +11,7 @@ Partial Public Class frmCalendariosRpt
         Dim frmConfigMailTemplateCal As frmConfigMailTemplate
         ' Role 3 (employee) gets the mail template read-only (Calendarios); every other role edits it (Vacaciones).
         Select Case Aplicacion.Rol
-            Case 3
+            Case Aplicacion.roles.empleado
                 frmConfigMailTemplateCal = New frmConfigMailTemplate(TipoInforme.Calendarios)
             Case Else
                 frmConfigMailTemplateCal = New frmConfigMailTemplate(TipoInforme.Vacaciones)

@@ -1,5 +1,4 @@
 Partial Public Class frmCalendariosRpt
-    Inherits System.Windows.Forms.Form
 
     '*****************************************************************
     '*****************************************************************
@@ -8,13 +7,13 @@ Partial Public Class frmCalendariosRpt
         'Check nada más empezar
         If filtradoCorrecto() = False Then Exit Sub
 
-        ' These settings are declared once for the whole run; the loops clear the template before
+        ' These settings are declared once for the whole run; the loops clear sCadLab before
         ' each lookup, so a calendar without usable settings is skipped, not built from the last one.
-        Dim salarioBruto As Integer
-        Dim dietas As Double
-        Dim horasSemanales As Double
-        Dim indefinido As Integer
-        Dim a4Dias As Integer
+        Dim nDiasVac As Integer
+        Dim nDiasVacDisfrutadas As Double
+        Dim nDiasVacPendientes As Double
+        Dim nHorasConv As Integer
+        Dim nHorasConvAsignadas As Integer
         Dim nombreEmpl As String
 
         ' The instance is kept in a field so it can stay alive after this method when one report
@@ -42,8 +41,8 @@ Partial Public Class frmCalendariosRpt
         Dim dtPlantilla As DataTable
         Dim asunto As String
         Dim mensaje As String
-        Dim carpeta As String
-        Dim plantillaTurnos As String
+        Dim rutaAdjunto As String
+        Dim sCadLab As String
         ' Names whose report was not written in this run: they are neither mailed nor opened below.
         Dim listaSinInforme As List(Of String) = New List(Of String)
 
@@ -61,15 +60,15 @@ Partial Public Class frmCalendariosRpt
             Else
                 dtAux = Calendarios.cargarCalendarioGeneralPorPK(Convert.ToInt32(nudAnyo.Text)) 'IF FALLO DEVUELVE 1 SOLO CAMP ID_YEAR=0
 
-                ' A DBNull template column means the year row holds no usable settings. The fields
+                ' A DBNull CadLab column means the year row holds no usable settings. The fields
                 ' then keep whatever they held before.
                 If Not (TypeOf dtAux.Rows(0)(1) Is DBNull) Then
-                    plantillaTurnos = dtAux.Rows(0)(1)
-                    salarioBruto = dtAux.Rows(0)(2)
-                    dietas = dtAux.Rows(0)(3)
-                    horasSemanales = dtAux.Rows(0)(4)
-                    indefinido = dtAux.Rows(0)(5)
-                    a4Dias = dtAux.Rows(0)(6)
+                    sCadLab = dtAux.Rows(0)(1)
+                    nDiasVac = dtAux.Rows(0)(2)
+                    nDiasVacDisfrutadas = dtAux.Rows(0)(3)
+                    nDiasVacPendientes = dtAux.Rows(0)(4)
+                    nHorasConv = dtAux.Rows(0)(5)
+                    nHorasConvAsignadas = dtAux.Rows(0)(6)
                 Else
                     MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
@@ -78,7 +77,7 @@ Partial Public Class frmCalendariosRpt
             Me.Cursor = Cursors.WaitCursor
 
             nombreEmpl = "GENERAL"
-            crearCalendarioEmpleado(Libro, nombreEmpl, plantillaTurnos, salarioBruto, dietas, horasSemanales, indefinido, a4Dias)
+            crearCalendarioEmpleado(Libro, nombreEmpl, sCadLab, nDiasVac, nDiasVacDisfrutadas, nDiasVacPendientes, nHorasConv, nHorasConvAsignadas)
 
             If chkIncluirTurnos.Checked = True Then
                 crearHorarioTurnos(Libro, nombreEmpl)
@@ -126,22 +125,22 @@ Partial Public Class frmCalendariosRpt
 
                 'Filtro según ID DEPARTAMENTO
                 stbEstado.Items.Item(0).Text = LANG.GetTextoLang("sMsgCreandoRpt") & " " & CalendarioCounter.ToString & "/" & listaDepartamentos.Count.ToString & " ..."
-                plantillaTurnos = Nothing
+                sCadLab = Nothing
 
                 'Cargando datos para el BUCLE de cada USUARIO
-                '1.calendario2.bruto3.dietas4.horas5.indef
+                '1.calendario2.diasVac3.disfrutadas4.pendientes5.horasConv6.asignadas
                 If Calendarios.ExisteCalendarioDept(Convert.ToInt32(nudAnyo.Text), idDept) = False Then
                     If Calendarios.ExisteCalendarioAño(Convert.ToInt32(nudAnyo.Text)) = False Then
                         MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Else
                         dtAux = Calendarios.cargarCalendarioGeneralPorPK(Convert.ToInt32(nudAnyo.Text)) 'IF FALLO DEVUELVE 1 SOLO CAMP ID_YEAR=0
                         If Not (TypeOf dtAux.Rows(0)(1) Is DBNull) Then
-                            plantillaTurnos = dtAux.Rows(0)(1)
-                            salarioBruto = dtAux.Rows(0)(2)
-                            dietas = dtAux.Rows(0)(3)
-                            horasSemanales = dtAux.Rows(0)(4)
-                            indefinido = dtAux.Rows(0)(5)
-                            a4Dias = dtAux.Rows(0)(6)
+                            sCadLab = dtAux.Rows(0)(1)
+                            nDiasVac = dtAux.Rows(0)(2)
+                            nDiasVacDisfrutadas = dtAux.Rows(0)(3)
+                            nDiasVacPendientes = dtAux.Rows(0)(4)
+                            nHorasConv = dtAux.Rows(0)(5)
+                            nHorasConvAsignadas = dtAux.Rows(0)(6)
                         Else
                             MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         End If
@@ -150,15 +149,15 @@ Partial Public Class frmCalendariosRpt
                 Else
                     dtAux = Calendarios.cargarCalendarioDeptPorPK(Convert.ToInt32(nudAnyo.Text), idDept)
                     ' Department and user calendar tables carry the settings one column further on
-                    ' than the year table: template at 2, then gross salary, allowances, weekly
-                    ' hours, permanent flag and 4-day flag at 3 to 7.
+                    ' than the year table: day string (CadLab) at 2, then vacation days, days taken,
+                    ' days pending, agreement hours and assigned hours at 3 to 7.
                     If Not (TypeOf dtAux.Rows(0)(2) Is DBNull) Then
-                        plantillaTurnos = dtAux.Rows(0)(2)
-                        salarioBruto = dtAux.Rows(0)(3)
-                        dietas = dtAux.Rows(0)(4)
-                        horasSemanales = dtAux.Rows(0)(5)
-                        indefinido = dtAux.Rows(0)(6)
-                        a4Dias = dtAux.Rows(0)(7)
+                        sCadLab = dtAux.Rows(0)(2)
+                        nDiasVac = dtAux.Rows(0)(3)
+                        nDiasVacDisfrutadas = dtAux.Rows(0)(4)
+                        nDiasVacPendientes = dtAux.Rows(0)(5)
+                        nHorasConv = dtAux.Rows(0)(6)
+                        nHorasConvAsignadas = dtAux.Rows(0)(7)
                     Else
                         MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
@@ -169,9 +168,9 @@ Partial Public Class frmCalendariosRpt
                 Me.Cursor = Cursors.WaitCursor
                 nombreEmpl = Departamentos.ObtenerNombrePorPK(idDept)
                 ' Without usable settings the warning above was shown: no report for this one.
-                If plantillaTurnos Is Nothing Then listaSinInforme.Add(nombreEmpl) : Continue For
+                If sCadLab Is Nothing Then listaSinInforme.Add(nombreEmpl) : Continue For
 
-                crearCalendarioEmpleado(Libro, nombreEmpl, plantillaTurnos, salarioBruto, dietas, horasSemanales, indefinido, a4Dias)
+                crearCalendarioEmpleado(Libro, nombreEmpl, sCadLab, nDiasVac, nDiasVacDisfrutadas, nDiasVacPendientes, nHorasConv, nHorasConvAsignadas)
 
                 If chkIncluirTurnos.Checked = True Then
                     crearHorarioTurnos(Libro, nombreEmpl)
@@ -213,10 +212,10 @@ Partial Public Class frmCalendariosRpt
                 'Sacamos el nombre para la plantilla
                 nombreEmpl = rowUser.Cells(1).Value
                 idUser = rowUser.Cells(0).Value
-                plantillaTurnos = Nothing
+                sCadLab = Nothing
 
                 'Cargando datos para el BUCLE de cada USUARIO
-                '1.calendario2.bruto3.dietas4.horas5.indef
+                '1.calendario2.diasVac3.disfrutadas4.pendientes5.horasConv6.asignadas
                 If Calendarios.ExisteCalendarioUser(Convert.ToInt32(nudAnyo.Text), idUser) = False Then
                     'Si Calendarios.ExistecalendarioUser.FALSE miro si existe departamental
                     If Usuarios.TieneDepartamentoAsociado(idUser) = True Then
@@ -232,12 +231,12 @@ Partial Public Class frmCalendariosRpt
                             Else
                                 dtAux = Calendarios.cargarCalendarioGeneralPorPK(Convert.ToInt32(nudAnyo.Text)) 'IF FALLO DEVUELVE 1 SOLO CAMP ID_YEAR=0
                                 If Not (TypeOf dtAux.Rows(0)(1) Is DBNull) Then
-                                    plantillaTurnos = dtAux.Rows(0)(1)
-                                    salarioBruto = dtAux.Rows(0)(2)
-                                    dietas = dtAux.Rows(0)(3)
-                                    horasSemanales = dtAux.Rows(0)(4)
-                                    indefinido = dtAux.Rows(0)(5)
-                                    a4Dias = dtAux.Rows(0)(6)
+                                    sCadLab = dtAux.Rows(0)(1)
+                                    nDiasVac = dtAux.Rows(0)(2)
+                                    nDiasVacDisfrutadas = dtAux.Rows(0)(3)
+                                    nDiasVacPendientes = dtAux.Rows(0)(4)
+                                    nHorasConv = dtAux.Rows(0)(5)
+                                    nHorasConvAsignadas = dtAux.Rows(0)(6)
                                 Else
                                     MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 End If
@@ -245,12 +244,12 @@ Partial Public Class frmCalendariosRpt
                         Else 'Existe el dept
                             dtAux = Calendarios.cargarCalendarioDeptPorPK(Convert.ToInt32(nudAnyo.Text), idDept)
                             If Not (TypeOf dtAux.Rows(0)(2) Is DBNull) Then
-                                plantillaTurnos = dtAux.Rows(0)(2)
-                                salarioBruto = dtAux.Rows(0)(3)
-                                dietas = dtAux.Rows(0)(4)
-                                horasSemanales = dtAux.Rows(0)(5)
-                                indefinido = dtAux.Rows(0)(6)
-                                a4Dias = dtAux.Rows(0)(7)
+                                sCadLab = dtAux.Rows(0)(2)
+                                nDiasVac = dtAux.Rows(0)(3)
+                                nDiasVacDisfrutadas = dtAux.Rows(0)(4)
+                                nDiasVacPendientes = dtAux.Rows(0)(5)
+                                nHorasConv = dtAux.Rows(0)(6)
+                                nHorasConvAsignadas = dtAux.Rows(0)(7)
                             Else
                                 MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             End If
@@ -260,12 +259,12 @@ Partial Public Class frmCalendariosRpt
                         ' the ExisteCalendarioAño check used in the other branches.
                         dtAux = Calendarios.cargarCalendarioGeneralPorPK(Convert.ToInt32(nudAnyo.Text)) 'IF FALLO DEVUELVE 1 SOLO CAMP ID_YEAR=0
                         If Not (TypeOf dtAux.Rows(0)(1) Is DBNull) Then
-                            plantillaTurnos = dtAux.Rows(0)(1)
-                            salarioBruto = dtAux.Rows(0)(2)
-                            dietas = dtAux.Rows(0)(3)
-                            horasSemanales = dtAux.Rows(0)(4)
-                            indefinido = dtAux.Rows(0)(5)
-                            a4Dias = dtAux.Rows(0)(6)
+                            sCadLab = dtAux.Rows(0)(1)
+                            nDiasVac = dtAux.Rows(0)(2)
+                            nDiasVacDisfrutadas = dtAux.Rows(0)(3)
+                            nDiasVacPendientes = dtAux.Rows(0)(4)
+                            nHorasConv = dtAux.Rows(0)(5)
+                            nHorasConvAsignadas = dtAux.Rows(0)(6)
                         Else
                             MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         End If
@@ -274,23 +273,23 @@ Partial Public Class frmCalendariosRpt
                 Else 'EXISTE CALENDARIO-USER
                     dtAux = Calendarios.cargarCalendarioUserPorPK(Convert.ToInt32(nudAnyo.Text), idUser)
                     If Not (TypeOf dtAux.Rows(0)(2) Is DBNull) Then
-                        plantillaTurnos = dtAux.Rows(0)(2)
-                        salarioBruto = dtAux.Rows(0)(3)
-                        dietas = dtAux.Rows(0)(4)
-                        horasSemanales = dtAux.Rows(0)(5)
-                        indefinido = dtAux.Rows(0)(6)
-                        a4Dias = dtAux.Rows(0)(7)
+                        sCadLab = dtAux.Rows(0)(2)
+                        nDiasVac = dtAux.Rows(0)(3)
+                        nDiasVacDisfrutadas = dtAux.Rows(0)(4)
+                        nDiasVacPendientes = dtAux.Rows(0)(5)
+                        nHorasConv = dtAux.Rows(0)(6)
+                        nHorasConvAsignadas = dtAux.Rows(0)(7)
                     Else
                         MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
                 End If 'ANYO COMPLETO CAL DISPONIBLE
 
                 ' Without usable settings the warning above was shown: no report for this one.
-                If plantillaTurnos Is Nothing Then listaSinInforme.Add(nombreEmpl) : Continue For
+                If sCadLab Is Nothing Then listaSinInforme.Add(nombreEmpl) : Continue For
 
                 Me.Cursor = Cursors.WaitCursor
 
-                crearCalendarioEmpleado(Libro, nombreEmpl, plantillaTurnos, salarioBruto, dietas, horasSemanales, indefinido, a4Dias)
+                crearCalendarioEmpleado(Libro, nombreEmpl, sCadLab, nDiasVac, nDiasVacDisfrutadas, nDiasVacPendientes, nHorasConv, nHorasConvAsignadas)
 
                 If chkIncluirTurnos.Checked = True Then
                     crearHorarioTurnos(Libro, nombreEmpl)
@@ -355,11 +354,11 @@ Partial Public Class frmCalendariosRpt
                     mensaje = mensaje.Replace("[empleado]", nombreEmpl)
                     ' The attachment path repeats the SaveAs pattern "year - name" with ".xls"
                     ' added. For example, 2024 and "Ana" give "2024 - Ana.xls".
-                    carpeta = Aplicacion.CarpetaEjecutable & "/InformesExcel/" & nudAnyo.Text & " - " & tools.reemplazaCaracteresNoValidos(nombreEmpl, "") & ".xls"
+                    rutaAdjunto = Aplicacion.CarpetaEjecutable & "/InformesExcel/" & nudAnyo.Text & " - " & tools.reemplazaCaracteresNoValidos(nombreEmpl, "") & ".xls"
 
                     ' Column 3 of the first mail configuration row is passed as the first argument
                     ' to EnviarMail.
-                    If mail.EnviarMail(dtConfCorreo.Rows(0)(3), dtCorreoEmpl.Rows(0)(0), asunto, mensaje, carpeta, False) Then
+                    If mail.EnviarMail(dtConfCorreo.Rows(0)(3), dtCorreoEmpl.Rows(0)(0), asunto, mensaje, rutaAdjunto, False) Then
                         totalMails = totalMails + 1
                     Else
                         MessageBox.Show(mail.sMessage, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)

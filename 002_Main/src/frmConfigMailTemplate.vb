@@ -73,8 +73,8 @@ Public Class frmConfigMailTemplate
 
     Private Sub btCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCancelar.Click
         If gModificado And Not gGuardado Then
-            Dim frs As DialogResult = MessageBox.Show(LANG.GetTextoLang("sMsgCambios"), Aplicacion.APPName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
-            If frs = Windows.Forms.DialogResult.OK Then Guardar()
+            Dim respuesta As DialogResult = MessageBox.Show(LANG.GetTextoLang("sMsgCambios"), Aplicacion.APPName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
+            If respuesta = Windows.Forms.DialogResult.OK Then Guardar()
             ' Answered here, so FormClosing does not ask a second time.
             gModificado = False
         End If
@@ -90,8 +90,8 @@ Public Class frmConfigMailTemplate
 
     Private Sub frmConfigMailTemplate_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If gModificado And Not gGuardado Then
-            Dim frs As DialogResult = MessageBox.Show(LANG.GetTextoLang("sMsgCambios"), Aplicacion.APPName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
-            If frs = Windows.Forms.DialogResult.OK Then Guardar()
+            Dim respuesta As DialogResult = MessageBox.Show(LANG.GetTextoLang("sMsgCambios"), Aplicacion.APPName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
+            If respuesta = Windows.Forms.DialogResult.OK Then Guardar()
         End If
     End Sub
 

@@ -209,7 +209,7 @@ Public Class frmGraficoTurnos
             Return False
         Else
             dt = Calendarios.cargarCalendarioGeneralPorPK(Convert.ToInt32(nudAnyo.Text))
-            If TypeOf dt.Rows(0)(1) Is DBNull Then
+            If TypeOf dt.Rows(0)(calendarioGeneralCols.CadLab) Is DBNull Then
                 MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return False
             Else
@@ -226,7 +226,7 @@ Public Class frmGraficoTurnos
             ' form the calendar string uses for each day. Values are column 3 of the shift row
             ' (turnoCols.color), a "|"-separated string of three numbers. A repeated id makes Add
             ' throw.
-            Me.diccColores.Add(Format(Convert.ToInt32(drTurno.Item(0)), "000"), drTurno.Item(3))
+            Me.diccColores.Add(Format(Convert.ToInt32(drTurno.Item(turnoCols.idTurno)), "000"), drTurno.Item(turnoCols.color))
         Next
     End Sub
 
@@ -254,7 +254,7 @@ Public Class frmGraficoTurnos
     ''' </summary>
     Private Sub crearGrafico()
         Dim lstDeptIDs As New List(Of Integer)
-        Dim nombreDepartamento As Integer = -1
+        Dim idDeptAnterior As Integer = -1
 
         If Not validarForm() Then
             Exit Sub
@@ -311,14 +311,14 @@ Public Class frmGraficoTurnos
         Dim nUsers As Integer = dtNombreUsuarios.Rows.Count
         Dim nDoneUsers As Integer = 0
 
-        Dim tiempoCal As String
+        Dim sCadLab As String
         Dim nombreEmpleado As String
-        Dim añoProcesado As Boolean
-        Dim cadLab As String
-        Dim cadenaTemp As String
-        Dim cod As String
-        Dim sHorquilla As String
-        Dim sBackGround As String
+        Dim usuarioAlcanzado As Boolean
+        Dim sCodDia As String
+        Dim sCelda As String
+        Dim sAzul As String
+        Dim sRojo As String
+        Dim sVerde As String
         Dim xAuxCol As String
         Dim inicio As Integer
         Dim final As Integer
@@ -326,12 +326,12 @@ Public Class frmGraficoTurnos
         Dim filaUsuario As Integer
 
         For Each dr As DataRow In dtNombreUsuarios.Rows
-            nombreEmpleado = dr.Item(1)
-            nUser = dr.Item(0)
-            nDept = Usuarios.ObtenerDepartamentoUsuario(dr.Item(0))
+            nombreEmpleado = dr.Item(usuarioCols.Nombre)
+            nUser = dr.Item(usuarioCols.idUsuario)
+            nDept = Usuarios.ObtenerDepartamentoUsuario(dr.Item(usuarioCols.idUsuario))
             ' Nothing until this user's calendar is found: without one the warning below is shown and
             ' the user's row stays uncoloured.
-            tiempoCal = Nothing
+            sCadLab = Nothing
 
             ' Calendar precedence: user calendar, else department calendar if the user has one,
             ' else general calendar. CadLab is the per-day shift string.
@@ -347,7 +347,7 @@ Public Class frmGraficoTurnos
                         Else
                             dt = Calendarios.cargarCalendarioGeneralPorPK(Convert.ToInt32(nudAnyo.Text))
                             If Not TypeOf dt.Rows(0)(calendarioGeneralCols.CadLab) Is DBNull Then
-                                tiempoCal = dt.Rows(0)(calendarioGeneralCols.CadLab)
+                                sCadLab = dt.Rows(0)(calendarioGeneralCols.CadLab)
                             Else
                                 MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             End If
@@ -356,7 +356,7 @@ Public Class frmGraficoTurnos
                         'Coger el calendario del departamento
                         dt = Calendarios.cargarCalendarioDeptPorPK(Convert.ToInt32(nudAnyo.Text), nDept)
                         If Not TypeOf dt.Rows(0)(CalendarioCols.cadLab) Is DBNull Then
-                            tiempoCal = dt.Rows(0)(CalendarioCols.cadLab)
+                            sCadLab = dt.Rows(0)(CalendarioCols.cadLab)
                         Else
                             MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         End If
@@ -365,7 +365,7 @@ Public Class frmGraficoTurnos
                     'Coger el calendario general
                     dt = Calendarios.cargarCalendarioGeneralPorPK(Convert.ToInt32(nudAnyo.Text))
                     If Not TypeOf dt.Rows(0)(calendarioGeneralCols.CadLab) Is DBNull Then
-                        tiempoCal = dt.Rows(0)(calendarioGeneralCols.CadLab)
+                        sCadLab = dt.Rows(0)(calendarioGeneralCols.CadLab)
                     Else
                         MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
@@ -374,7 +374,7 @@ Public Class frmGraficoTurnos
                 'Coger el calendario del usuario
                 dt = Calendarios.cargarCalendarioUserPorPK(Convert.ToInt32(nudAnyo.Text), nUser)
                 If Not TypeOf dt.Rows(0)(CalendarioCols.cadLab) Is DBNull Then
-                    tiempoCal = dt.Rows(0)(CalendarioCols.cadLab)
+                    sCadLab = dt.Rows(0)(CalendarioCols.cadLab)
                 Else
                     MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
@@ -415,16 +415,16 @@ Public Class frmGraficoTurnos
 
                     Me.sheet.Range("E" & fila, Type.Missing).Value = nudAnyo.Text & " " & mes(nMes)
                     aux = 0
-                    nombreDepartamento = -1
-                    añoProcesado = False
+                    idDeptAnterior = -1
+                    usuarioAlcanzado = False
 
                     ' Every user's block redraws all department headers and names for each month.
                     ' Only the current user's shift row is coloured.
                     For Each dr2 As DataRow In dtNombreUsuarios.Rows
                         'Cargar el departamento del usuario
-                        nDept = Usuarios.ObtenerDepartamentoUsuario(dr2.Item(0))
+                        nDept = Usuarios.ObtenerDepartamentoUsuario(dr2.Item(usuarioCols.idUsuario))
 
-                        If nDept <> nombreDepartamento Then
+                        If nDept <> idDeptAnterior Then
                             Me.sheet.Range("A" & fila1 + aux).Value = Departamentos.ObtenerNombrePorPK(nDept)
                             Me.sheet.Range("A" & fila1 + aux).Font.Bold = True
                             Me.sheet.Range("A" & fila1 + aux).Font.Size = 8
@@ -439,27 +439,27 @@ Public Class frmGraficoTurnos
                             Me.sheet.Range("A" & fila1 + aux & ":" & "AF" & fila1 + aux).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeRight).Weight = 3
 
                             Me.sheet.Range("A" & fila1 + aux & ":" & "AF" & fila1 + aux).Interior.Color = RGB(255, 255, 255)
-                            nombreDepartamento = nDept
+                            idDeptAnterior = nDept
                             aux = aux + 1
 
                             ' Each department header placed before the current user pushes that
                             ' user's row down by one. Example: users U1 and U2 in one department
                             ' give header row 3, U1 row 4, U2 row 5. For U2 this is 3 + 1 + 1.
-                            If Not añoProcesado Then filaUsuario = filaUsuario + 1
+                            If Not usuarioAlcanzado Then filaUsuario = filaUsuario + 1
                         End If
 
                         ' Once the current user is reached, later headers no longer move
                         ' filaUsuario.
-                        If dr2.Item(0) = dr.Item(0) And Not añoProcesado Then
-                            añoProcesado = True
+                        If dr2.Item(usuarioCols.idUsuario) = dr.Item(usuarioCols.idUsuario) And Not usuarioAlcanzado Then
+                            usuarioAlcanzado = True
                         End If
 
                         'Poner el nombre de empleado
-                        Me.sheet.Range("A" & fila1 + aux).Value = dr2.Item(1)
+                        Me.sheet.Range("A" & fila1 + aux).Value = dr2.Item(usuarioCols.Nombre)
                         aux = aux + 1
                     Next
 
-                    nombreDepartamento = -1
+                    idDeptAnterior = -1
 
                     ' Block height is users plus department headers plus the two header rows.
                     ' fila1 stays two rows below fila.
@@ -470,20 +470,20 @@ Public Class frmGraficoTurnos
 
                     'UNA LINEA HORIZONTAL
                     For m As Integer = inicio To final - 1 Step 3
-                        If tiempoCal Is Nothing Then Exit For
-                        cadLab = tiempoCal.Substring(m, 3)
+                        If sCadLab Is Nothing Then Exit For
+                        sCodDia = sCadLab.Substring(m, 3)
                         'Cada día poner 3 filas de horas
-                        cadenaTemp = xAuxCol & filaUsuario.ToString
+                        sCelda = xAuxCol & filaUsuario.ToString
                         ' "000" slots are skipped and do not advance the column, so consecutive
                         ' shift days land in adjacent cells.
-                        If cadLab <> "000" Then
+                        If sCodDia <> "000" Then
                             ' The three parts are passed to RGB as red, green and blue, so each
                             ' must be a number from 0 to 255. A code not in diccColores throws.
-                            sHorquilla = Me.diccColores(cadLab).Split("|"c)(0)
-                            sBackGround = Me.diccColores(cadLab).Split("|"c)(1)
-                            cod = Me.diccColores(cadLab).Split("|"c)(2)
+                            sRojo = Me.diccColores(sCodDia).Split("|"c)(0)
+                            sVerde = Me.diccColores(sCodDia).Split("|"c)(1)
+                            sAzul = Me.diccColores(sCodDia).Split("|"c)(2)
 
-                            Me.sheet.Range(cadenaTemp, Type.Missing).Interior.Color = RGB(sHorquilla, sBackGround, cod)
+                            Me.sheet.Range(sCelda, Type.Missing).Interior.Color = RGB(sRojo, sVerde, sAzul)
                             xAuxCol = siguienteColumnaCalendario(xAuxCol)
                         End If
                     Next
@@ -507,7 +507,7 @@ Public Class frmGraficoTurnos
                 ' A header row is written only when the department differs from the previous
                 ' user's. Users of one department must come consecutively, or their header
                 ' repeats.
-                If nDept <> nombreDepartamento Then
+                If nDept <> idDeptAnterior Then
                     Me.sheet.Range("A" & 3 + nDoneUsers, Type.Missing).Value = Departamentos.ObtenerNombrePorPK(nDept)
                     Me.sheet.Range("A" & 3 + nDoneUsers, Type.Missing).Font.Bold = True
                     Me.sheet.Range("A" & 3 + nDoneUsers, Type.Missing).Font.Size = 8
@@ -524,7 +524,7 @@ Public Class frmGraficoTurnos
                     Me.sheet.Range("A" & 3 + nDoneUsers & ":" & "AF" & 3 + nDoneUsers).Interior.Color = RGB(255, 255, 255)
                     ' The header takes a row of its own, so the row counter advances for it too.
                     nDoneUsers = nDoneUsers + 1
-                    nombreDepartamento = nDept
+                    idDeptAnterior = nDept
                 End If
 
                 'Poner el nombre de empleado
@@ -539,19 +539,19 @@ Public Class frmGraficoTurnos
 
                 'UNA LINEA HORIZONTAL
                 For m As Integer = inicio To final - 1 Step 3
-                    If tiempoCal Is Nothing Then Exit For
-                    cadLab = tiempoCal.Substring(m, 3)
+                    If sCadLab Is Nothing Then Exit For
+                    sCodDia = sCadLab.Substring(m, 3)
 
                     'Cada día poner 3 filas de horas
-                    cadenaTemp = xAuxCol & filaUsuario.ToString
+                    sCelda = xAuxCol & filaUsuario.ToString
 
                     'Pintar cada hora de color (si no es 000)
-                    If cadLab <> "000" Then
-                        sHorquilla = Me.diccColores(cadLab).Split("|"c)(0)
-                        sBackGround = Me.diccColores(cadLab).Split("|"c)(1)
-                        cod = Me.diccColores(cadLab).Split("|"c)(2)
+                    If sCodDia <> "000" Then
+                        sRojo = Me.diccColores(sCodDia).Split("|"c)(0)
+                        sVerde = Me.diccColores(sCodDia).Split("|"c)(1)
+                        sAzul = Me.diccColores(sCodDia).Split("|"c)(2)
 
-                        Me.sheet.Range(cadenaTemp, Type.Missing).Interior.Color = RGB(sHorquilla, sBackGround, cod)
+                        Me.sheet.Range(sCelda, Type.Missing).Interior.Color = RGB(sRojo, sVerde, sAzul)
                         xAuxCol = siguienteColumnaCalendario(xAuxCol)
                     End If
                 Next
@@ -570,10 +570,10 @@ Public Class frmGraficoTurnos
 
         Dim columna As String
         Dim columnaAux As String
-        Dim dia As Integer
+        Dim nTurnosEnFila As Integer
         Dim row As Integer
 
-        dia = 0
+        nTurnosEnFila = 0
         columna = "B"
         ' The legend starts 5 + NumDepts rows below the last row used. Monthly with 10 users in 2
         ' departments: names fill rows 3-14 and the legend starts at row 5 + 2 + 10 = 17.
@@ -581,32 +581,32 @@ Public Class frmGraficoTurnos
 
         'TURNOS
         For Each dr As DataRow In dtHorarios.Rows
-            dia = dia + 1
-            sHorquilla = dr.Item(3).ToString.Split("|"c)(0)
-            sBackGround = dr.Item(3).ToString.Split("|"c)(1)
-            cod = dr.Item(3).ToString.Split("|"c)(2)
+            nTurnosEnFila = nTurnosEnFila + 1
+            sRojo = dr.Item(turnoCols.color).ToString.Split("|"c)(0)
+            sVerde = dr.Item(turnoCols.color).ToString.Split("|"c)(1)
+            sAzul = dr.Item(turnoCols.color).ToString.Split("|"c)(2)
             If Me.chkTodoAnyo.Checked Then
-                Me.sheet.Range(columna & row + fila1, Type.Missing).Interior.Color = RGB(sHorquilla, sBackGround, cod)
+                Me.sheet.Range(columna & row + fila1, Type.Missing).Interior.Color = RGB(sRojo, sVerde, sAzul)
             Else
-                Me.sheet.Range(columna & row + nUsers, Type.Missing).Interior.Color = RGB(sHorquilla, sBackGround, cod)
+                Me.sheet.Range(columna & row + nUsers, Type.Missing).Interior.Color = RGB(sRojo, sVerde, sAzul)
             End If
 
             'Codigo
             columnaAux = siguienteColumnaTurnos(columna)
 
             If Me.chkTodoAnyo.Checked Then
-                Me.sheet.Range(columnaAux & row + fila1).Value = dr.Item(2)
+                Me.sheet.Range(columnaAux & row + fila1).Value = dr.Item(turnoCols.nombre)
             Else
-                Me.sheet.Range(columnaAux & row + nUsers).Value = dr.Item(2)
+                Me.sheet.Range(columnaAux & row + nUsers).Value = dr.Item(turnoCols.nombre)
             End If
 
             columna = siguienteColumnaTurnos(columnaAux)
 
             ' Four shifts per legend row, matching the four colour/name pairs of
             ' siguienteColumnaTurnos.
-            If (dia = 4) Then
+            If (nTurnosEnFila = 4) Then
                 row = row + 1
-                dia = 0
+                nTurnosEnFila = 0
             End If
         Next
 
