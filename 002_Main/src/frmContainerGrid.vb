@@ -33,22 +33,22 @@ Public Class frmContainerGrid
 
         Dim sFiltro As String = ""
 
-        For Each clave As KeyValuePair(Of String, stCampoFiltro) In diccFiltroGrid
+        For Each entrada As KeyValuePair(Of String, stCampoFiltro) In diccFiltroGrid
 
             ' Conditions are joined with OR, so a row stays visible if any configured column
             ' matches.
             If sFiltro <> "" Then sFiltro &= " OR "
 
-            Select Case clave.Value.TipoCampo
+            Select Case entrada.Value.TipoCampo
 
                 Case myADO.tBDTipo.Numérico
-                    sFiltro &= "CONVERT(" & clave.Value.NombreCampo & ", 'System.String') LIKE '*" & sTextoFiltro & "*'"
+                    sFiltro &= "CONVERT(" & entrada.Value.NombreCampo & ", 'System.String') LIKE '*" & sTextoFiltro & "*'"
 
                 Case myADO.tBDTipo.Fecha
-                    sFiltro &= clave.Value.NombreCampo & " LIKE '*" & sTextoFiltro & "*'"
+                    sFiltro &= entrada.Value.NombreCampo & " LIKE '*" & sTextoFiltro & "*'"
 
                 Case myADO.tBDTipo.Texto
-                    sFiltro &= clave.Value.NombreCampo & " LIKE '*" & sTextoFiltro & "*'"
+                    sFiltro &= entrada.Value.NombreCampo & " LIKE '*" & sTextoFiltro & "*'"
 
             End Select
 

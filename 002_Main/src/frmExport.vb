@@ -450,27 +450,27 @@ Public Class frmExport
     ''' <remarks></remarks>
     Private Function convertirCSV(ByVal separador As String, ByVal elemento As String) As String
 
-        Dim necesitaParentesis As Boolean
+        Dim necesitaComillas As Boolean
         Dim textoFinal As String = String.Empty
         Dim caracter As Char = ChrW(0)
 
         '''''''''''''''''''''''''''''''''''''''
         ' Valores para la ejecución del bucle '
         '''''''''''''''''''''''''''''''''''''''
-        ' Miramos si necesita paréntesis
-        necesitaParentesis = False          ' Miramos á valores especiales
+        ' Miramos si necesita comillas
+        necesitaComillas = False          ' Miramos á valores especiales
 
         '''''''''''''''''''''''''''''''''''
         ' Proceso de conversión de texto  '
         '''''''''''''''''''''''''''''''''''
 
-        necesitaParentesis = False      ' Si es una cadena de texto, por defecto la ponemos entre paréntesis
+        necesitaComillas = False      ' Si es una cadena de texto, por defecto la ponemos entre comillas
 
         ' Caracteres especiales
         If (elemento.IndexOf(separador) <> -1) Then     ' Miramos si hay el token dentro de la cadena
             ' The separator is exactly one character by the time this runs, because validaForm
             ' rejects any other length.
-            necesitaParentesis = True
+            necesitaComillas = True
         End If
         ' Each double quote is doubled and the value is then forced into quotes. Example: 5" disk
         ' becomes 5"" disk, then "5"" disk".
@@ -489,26 +489,26 @@ Public Class frmExport
             ' El texto final es el nuevo
             elemento = textoFinal
 
-            necesitaParentesis = True
+            necesitaComillas = True
         End If
 
-        ' Keys.LineFeed (10) and Keys.Return (13) are used as code points. ConvertFromUtf32
-        ' returns a one-character string, and assigning it to the Char keeps that character.
-        caracter = Char.ConvertFromUtf32(Keys.LineFeed)
+        ' vbLf (10) and vbCr (13) are one-character strings, and assigning one to the Char
+        ' keeps that character.
+        caracter = vbLf
         If (elemento.IndexOf(caracter) <> -1) Then        ' Caracter: LF
-            necesitaParentesis = True
+            necesitaComillas = True
         End If
-        caracter = Char.ConvertFromUtf32(Keys.Return)
+        caracter = vbCr
         If (elemento.IndexOf(caracter) <> -1) Then        ' Caracter: CR
-            necesitaParentesis = True
+            necesitaComillas = True
         End If
         ' A plain space also forces quoting, so any multi-word text is written between quotes.
         If (elemento.IndexOf(" "c) <> -1) Then        ' Caracter: espacio
-            necesitaParentesis = True
+            necesitaComillas = True
         End If
 
-        ' necesita paréntesis
-        If necesitaParentesis Then
+        ' necesita comillas
+        If necesitaComillas Then
             elemento = """" & elemento & """"
         End If
 
@@ -648,7 +648,7 @@ Public Class frmExport
         ' Declaración var '
         '''''''''''''''''''''
         Dim TablaDatos As DataTable
-        Dim sFileCarpetaTemp As String = ""
+        Dim sRutaArchivo As String = ""
         Dim TextoLinea As String = ""
         Dim sTextoMsg As String
         Dim campo As String
@@ -668,7 +668,7 @@ Public Class frmExport
 
         Try
             ' Nombramos y creamos el directorio y nombre del archivo a crear
-            sFileCarpetaTemp = checkFinalSlash(Me.tbDirectorio.Text) & Me.tbNombre.Text
+            sRutaArchivo = checkFinalSlash(Me.tbDirectorio.Text) & Me.tbNombre.Text
 
             '''''''''''''''''''''''''''''''''''''''
             ' Cargamos los datos a exportar '
@@ -676,16 +676,16 @@ Public Class frmExport
             TablaDatos = Me.cargarTablaExport(_TABLA)
 
             ' Si existe antes de continuar tenemos que borrar el archivo
-            If System.IO.File.Exists(sFileCarpetaTemp) Then
+            If System.IO.File.Exists(sRutaArchivo) Then
                 ' Si el archivo ya existe lo borramos
-                System.IO.File.Delete(sFileCarpetaTemp)
+                System.IO.File.Delete(sRutaArchivo)
             End If
 
             '''''''''''''''''''''''''''''''''''''''
-            ' Guardamos el archivo temporar '
+            ' Guardamos el archivo '
             '''''''''''''''''''''''''''''''''''''''
             ' Creamos el archivo
-            Using Writer As New System.IO.StreamWriter(sFileCarpetaTemp)
+            Using Writer As New System.IO.StreamWriter(sRutaArchivo)
 
                 '''''''''''''''''''''''''''''
                 ' Guardamos la cabecera   '

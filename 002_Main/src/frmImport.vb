@@ -126,11 +126,11 @@ Public Class frmImport
                 row(1) = dgvImport.Item(iColumnasCampos, 0).Value
 
                 If tbConfiguracion.Text = "" Then
-                    Dim drsDrives As DataRow() = dtListaCampos.Select("COLUMN_NAME = '" & dgvImport.Columns(iColumnasCampos).Name.Replace("'", "''") & "'")
-                    bEsCampoValido = drsDrives.Length <> 0
+                    Dim drsColumnas As DataRow() = dtListaCampos.Select("COLUMN_NAME = '" & dgvImport.Columns(iColumnasCampos).Name.Replace("'", "''") & "'")
+                    bEsCampoValido = drsColumnas.Length <> 0
                     If bEsCampoValido Then
                         row(2) = dgvImport.Columns(iColumnasCampos).Name
-                        dtListaCampos.Rows.Remove(drsDrives(0))
+                        dtListaCampos.Rows.Remove(drsColumnas(0))
                     Else
                         row(2) = LANG.GetTextoLang("dgrNoUsar")
                     End If
@@ -152,8 +152,7 @@ Public Class frmImport
         fdOFD.Title = LANG.GetTextoLang("sMsgSelectRutaCSV")
         fdOFD.Filter = "Archivos CSV (*.csv)|*.csv|Archivos TXT (*.txt)|*.txt"
         fdOFD.DefaultExt = "csv"
-        Dim fResult As DialogResult = fdOFD.ShowDialog
-        If Not fResult = DialogResult.OK Then
+        If fdOFD.ShowDialog() <> DialogResult.OK Then
             Exit Sub
         End If
         tbRutaCSV.Text = fdOFD.FileName
@@ -199,11 +198,11 @@ Public Class frmImport
             Dim sColumnaActual, sColumnaSeleccionada As String
             sColumnaActual = dgvCampos.Item(e.ColumnIndex, e.RowIndex).Value
             If sColumnaActual = LANG.GetTextoLang("dgrNoUsar") Then sColumnaActual = ""
-            Dim sfsCampos As New frmImportSelectColumna(dtListaCampos, sColumnaActual)
+            Dim frmSelColumna As New frmImportSelectColumna(dtListaCampos, sColumnaActual)
             Dim row As DataRow
-            Dim drsDrives As DataRow()
-            sfsCampos.ShowDialog()
-            sColumnaSeleccionada = sfsCampos.sColumna
+            Dim drsColumnas As DataRow()
+            frmSelColumna.ShowDialog()
+            sColumnaSeleccionada = frmSelColumna.sColumna
 
             If sColumnaSeleccionada <> sColumnaActual Then
                 If sColumnaActual <> "" Then
@@ -212,15 +211,15 @@ Public Class frmImport
                     dtListaCampos.Rows.Add(row)
                 End If
                 If sColumnaSeleccionada <> "" Then
-                    drsDrives = dtListaCampos.Select("COLUMN_NAME = '" & sColumnaSeleccionada & "'")
-                    If drsDrives IsNot Nothing AndAlso drsDrives.Length > 0 Then
-                        dtListaCampos.Rows.Remove(drsDrives(0))
+                    drsColumnas = dtListaCampos.Select("COLUMN_NAME = '" & sColumnaSeleccionada & "'")
+                    If drsColumnas IsNot Nothing AndAlso drsColumnas.Length > 0 Then
+                        dtListaCampos.Rows.Remove(drsColumnas(0))
                     End If
                 End If
-                dgvCampos.Item(e.ColumnIndex, e.RowIndex).Value = sfsCampos.sColumna
-                If sfsCampos.sColumna = "" Then dgvCampos.Item(e.ColumnIndex, e.RowIndex).Value = LANG.GetTextoLang("dgrNoUsar")
+                dgvCampos.Item(e.ColumnIndex, e.RowIndex).Value = frmSelColumna.sColumna
+                If frmSelColumna.sColumna = "" Then dgvCampos.Item(e.ColumnIndex, e.RowIndex).Value = LANG.GetTextoLang("dgrNoUsar")
             End If
-            sfsCampos.Dispose()
+            frmSelColumna.Dispose()
         End If
 
     End Sub
@@ -249,7 +248,7 @@ Public Class frmImport
             Dim sSeparator As String = ""
             Dim dccCampos As New Dictionary(Of String, String)
             Dim bResult As Boolean
-            Dim bRes As Boolean = True
+            Dim bTodoOK As Boolean = True
 
             For iRow = 0 To dgvCampos.RowCount - 1
                 If dgvCampos.Item(2, iRow).Value <> LANG.GetTextoLang("dgrNoUsar") Then
@@ -269,19 +268,18 @@ Public Class frmImport
                 Next
                 sSQLValue = sSQLValue & ")"
 
-                Dim sSQLIns As String = sSQL & sSQLValue
-                bResult = myADO.RunSQL(sSQLIns)
+                bResult = myADO.RunSQL(sSQL & sSQLValue)
                 If Not bResult Then
                     rtbLog.AppendText(Now.ToString & "   " & LANG.GetTextoLang("sMsgImportError") & " " & (iRow + 1) & vbCrLf)
                     rtbLog.ScrollToCaret()
                 End If
-                bRes = bRes And bResult
+                bTodoOK = bTodoOK And bResult
                 pgbBarraProgreso.Value = iRow
                 NumRegistros = NumRegistros + 1
                 If NumRegistros >= NumMaximoRegistros Then Exit For
             Next
             rtbLog.AppendText(Now.ToString & "   " & LANG.GetTextoLang("sMsgImportFin") & vbCrLf)
-            If bRes Then
+            If bTodoOK Then
                 MessageBox.Show(LANG.GetTextoLang("sMsgImportOK"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Me.btnImportarTbp3.Enabled = False
             Else
@@ -425,8 +423,8 @@ Public Class frmImport
             If row(2) = "" Then
                 row(2) = LANG.GetTextoLang("dgrNoUsar")
             Else
-                Dim drsDrives As DataRow() = dtListaCampos.Select("COLUMN_NAME = '" & row(2) & "'")
-                If drsDrives.Length <> 0 Then dtListaCampos.Rows.Remove(drsDrives(0))
+                Dim drsColumnas As DataRow() = dtListaCampos.Select("COLUMN_NAME = '" & row(2) & "'")
+                If drsColumnas.Length <> 0 Then dtListaCampos.Rows.Remove(drsColumnas(0))
             End If
             dtTable2.Rows.Add(row)
 
@@ -546,16 +544,14 @@ Public Class frmImport
         Dim sSQL As String = "SELECT DATA_TYPE"
         sSQL = sSQL & " FROM INFORMATION_SCHEMA.COLUMNS"
         sSQL = sSQL & " WHERE table_name = '" & tabla.Replace("'", "''") & "' AND COLUMN_NAME = '" & columna.Replace("'", "''") & "'"
-        Dim dtTipo As DataTable = myADO.getSQL(sSQL)
-        Return dtTipo.Rows(0)(0)
+        Return myADO.getSQL(sSQL).Rows(0)(0)
     End Function
 
     Public Function existeNombreConfig(ByVal tabla As String, ByVal nombre As String) As Boolean
         Dim sSQL As String = "SELECT *"
         sSQL = sSQL & " FROM TB_IMPORT"
         sSQL = sSQL & " WHERE sTable = '" & tabla.Replace("'", "''") & "' AND sImportName = '" & nombre.Replace("'", "''") & "'"
-        Dim dtConfiguracion As DataTable = myADO.getSQL(sSQL)
-        Return (dtConfiguracion.Rows.Count > 0)
+        Return (myADO.getSQL(sSQL).Rows.Count > 0)
     End Function
 
 

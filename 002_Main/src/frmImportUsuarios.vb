@@ -79,11 +79,11 @@ Public Class frmImportUsuarios
         Dim dtImportConfiguraciones As DataTable
         dtImportConfiguraciones = cargarConfiguracionesImport(_TABLA)
 
-        Dim dvNuevaConf As DataRow
-        dvNuevaConf = dtImportConfiguraciones.NewRow
-        dvNuevaConf(0) = "-1"
-        dvNuevaConf(1) = ""
-        dtImportConfiguraciones.Rows.Add(dvNuevaConf)
+        Dim drNuevaConf As DataRow
+        drNuevaConf = dtImportConfiguraciones.NewRow
+        drNuevaConf(0) = "-1"
+        drNuevaConf(1) = ""
+        dtImportConfiguraciones.Rows.Add(drNuevaConf)
 
         Dim dv As DataView
         dv = New DataView(dtImportConfiguraciones, "", "sImportName ASC", DataViewRowState.CurrentRows)
@@ -123,10 +123,7 @@ Public Class frmImportUsuarios
 
     Private Sub cargarGridTbp2()
 
-        Dim bCorrecto As Boolean
-        bCorrecto = validaForm()
-
-        If bCorrecto Then
+        If validaForm() Then
             Dim dtCampos As New DataTable
 
             dtListaCampos = cargarColumnasTabla(_TABLA)
@@ -186,9 +183,7 @@ Public Class frmImportUsuarios
         openRuta.Filter = "Archivos CSV (*.csv)|*.csv"
         openRuta.DefaultExt = "csv"
 
-        Dim result As DialogResult = openRuta.ShowDialog()
-
-        If result <> Windows.Forms.DialogResult.OK Then
+        If openRuta.ShowDialog() <> Windows.Forms.DialogResult.OK Then
 
         Else
 
@@ -295,8 +290,8 @@ Public Class frmImportUsuarios
     End Sub
 
     Private Sub btImportarTbp3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImportarTbp3.Click
-        Dim sResult As String = ""
-        Dim iContainer As New Dictionary(Of String, String)
+        Dim sSeparador As String = ""
+        Dim dcCampos As New Dictionary(Of String, String)
         'Vamos a realizar la importación
         'Comprobamos que el form es correcto
         Dim bImportOK As Boolean = True
@@ -312,11 +307,11 @@ Public Class frmImportUsuarios
             For X As Integer = 0 To dgvCampos.RowCount - 1
                 If dgvCampos(2, X).Value <> LANG.GetTextoLang("dgrNoUsar") Then
 
-                    sSqlInsert = sSqlInsert & sResult & frmImport.GetNombreCampoEnTablaUser(dgvCampos(2, X).Value)
+                    sSqlInsert = sSqlInsert & sSeparador & frmImport.GetNombreCampoEnTablaUser(dgvCampos(2, X).Value)
 
-                    If sResult = "" Then sResult = ", "
+                    If sSeparador = "" Then sSeparador = ", "
 
-                    iContainer.Add(dgvCampos(0, X).Value, obtenerTipo(_TABLA, frmImport.GetNombreCampoEnTablaUser(dgvCampos(2, X).Value))) 'Añadimos los campos que vamos a importar
+                    dcCampos.Add(dgvCampos(0, X).Value, obtenerTipo(_TABLA, frmImport.GetNombreCampoEnTablaUser(dgvCampos(2, X).Value))) 'Añadimos los campos que vamos a importar
 
                 End If
 
@@ -324,26 +319,24 @@ Public Class frmImportUsuarios
 
             sSqlInsert = sSqlInsert & " )"
 
-            Dim sInsert As String
             Dim sValue As String
-            Dim sSqlHack As String
+            Dim sSqlOperador As String
             Dim sSqlLang As String
             For X As Integer = 0 To dgvImport.RowCount - 1
 
                 sValue = " VALUES ( "
-                sResult = ""
-                For Each col As String In iContainer.Keys
+                sSeparador = ""
+                For Each col As String In dcCampos.Keys
 
-                    sValue = sValue & sResult & obtenerValorSQL(dgvImport(col, X).Value, iContainer(col))
+                    sValue = sValue & sSeparador & obtenerValorSQL(dgvImport(col, X).Value, dcCampos(col))
 
-                    If sResult = "" Then sResult = ", "
+                    If sSeparador = "" Then sSeparador = ", "
 
                 Next
 
                 sValue = sValue & ")"
-                sInsert = sSqlInsert & sValue
 
-                bImportFila = myADO.RunSQL(sInsert)
+                bImportFila = myADO.RunSQL(sSqlInsert & sValue)
                 If bImportFila Then
 
                     Dim user_id As Integer = Val(Usuarios.ObtenerUltimoId)
@@ -355,18 +348,18 @@ Public Class frmImportUsuarios
                         i = i + 1
                     Loop
 
-                    sSqlHack = "INSERT INTO TB_OPERATOR (sUserId, sPassword, nUserIdn, nPrivilegeIdn)"
-                    sSqlHack += " VALUES ('" & loginName.Replace("'", "''") & "'"
-                    sSqlHack += ", '" & Admin.getMD5(loginName) & "'"
-                    sSqlHack += ", " & user_id
-                    sSqlHack += ", 3 )"
+                    sSqlOperador = "INSERT INTO TB_OPERATOR (sUserId, sPassword, nUserIdn, nPrivilegeIdn)"
+                    sSqlOperador += " VALUES ('" & loginName.Replace("'", "''") & "'"
+                    sSqlOperador += ", '" & Admin.getMD5(loginName) & "'"
+                    sSqlOperador += ", " & user_id
+                    sSqlOperador += ", 3 )"
 
-                    bImportFila = myADO.RunSQL(sSqlHack)
+                    bImportFila = myADO.RunSQL(sSqlOperador)
 
-                    sSqlHack = "UPDATE TB_USER SET sUserId = '" & loginName.Replace("'", "''") & "'"
-                    sSqlHack += " WHERE nUserIdn = " & user_id
+                    sSqlOperador = "UPDATE TB_USER SET sUserId = '" & loginName.Replace("'", "''") & "'"
+                    sSqlOperador += " WHERE nUserIdn = " & user_id
 
-                    bImportFila = myADO.RunSQL(sSqlHack) And bImportFila
+                    bImportFila = myADO.RunSQL(sSqlOperador) And bImportFila
 
                     sSqlLang = "INSERT INTO TB_USER_LANG (Usuario, CodLang)"
                     sSqlLang += " VALUES ('" & loginName.Replace("'", "''") & "', 'ES')"
@@ -401,7 +394,7 @@ Public Class frmImportUsuarios
         ModalGuardarConf = New frmImportGuardarConfig(_TABLA, tbConfiguracion.Text)
 
         Dim bGuardado As Boolean = True
-        Dim sResultado As String = ""
+        Dim sSeparador As String = ""
 
         If validaImport() Then
             ModalGuardarConf.ShowDialog()
@@ -411,16 +404,16 @@ Public Class frmImportUsuarios
                 Dim sNombre As String
                 sNombre = ModalGuardarConf.sNombre
 
-                Dim sqlInsert As String
+                Dim sSQL As String
                 If existeNombreConfig(_TABLA, sNombre) Then
-                    sqlInsert = "UPDATE TB_IMPORT SET "
-                    sqlInsert = sqlInsert & "sCsvPath = " & obtenerValorSQL(tbRutaCSV.Text, "nvarchar")
-                    sqlInsert = sqlInsert & ", sSplitter = " & obtenerValorSQL(tbSeparador.Text, "nvarchar")
+                    sSQL = "UPDATE TB_IMPORT SET "
+                    sSQL = sSQL & "sCsvPath = " & obtenerValorSQL(tbRutaCSV.Text, "nvarchar")
+                    sSQL = sSQL & ", sSplitter = " & obtenerValorSQL(tbSeparador.Text, "nvarchar")
 
                     If chkCampos.CheckState = CheckState.Checked Then
-                        sqlInsert = sqlInsert & ", bFirstLine = 1"
+                        sSQL = sSQL & ", bFirstLine = 1"
                     Else
-                        sqlInsert = sqlInsert & ", bFirstLine = 0"
+                        sSQL = sSQL & ", bFirstLine = 0"
                     End If
 
                     Dim sCampoSQL As String
@@ -431,31 +424,31 @@ Public Class frmImportUsuarios
                         If sCampoSQL = LANG.GetTextoLang("dgrNoUsar") Then sCampoSQL = ""
 
                         sRelation = sRelation _
-                                  & sResultado _
+                                  & sSeparador _
                                   & dgvCampos(0, x).Value & ";" _
                                   & sCampoSQL
 
-                        If sResultado = "" Then sResultado = "|"
+                        If sSeparador = "" Then sSeparador = "|"
 
                     Next
 
-                    sqlInsert = sqlInsert & ", sRelation = " & obtenerValorSQL(sRelation, "nvarchar")
-                    sqlInsert = sqlInsert & " WHERE sTable = " & obtenerValorSQL(_TABLA, "nvarchar")
-                    sqlInsert = sqlInsert & " AND sImportName = " & obtenerValorSQL(sNombre, "nvarchar")
+                    sSQL = sSQL & ", sRelation = " & obtenerValorSQL(sRelation, "nvarchar")
+                    sSQL = sSQL & " WHERE sTable = " & obtenerValorSQL(_TABLA, "nvarchar")
+                    sSQL = sSQL & " AND sImportName = " & obtenerValorSQL(sNombre, "nvarchar")
 
-                    bGuardado = myADO.RunSQL(sqlInsert)
+                    bGuardado = myADO.RunSQL(sSQL)
                 Else
-                    sqlInsert = "INSERT INTO TB_IMPORT "
-                    sqlInsert = sqlInsert & " (sTable, sImportName, sCsvPath, sSplitter, bFirstLine, sRelation)"
-                    sqlInsert = sqlInsert & " VALUES ("
-                    sqlInsert = sqlInsert & obtenerValorSQL(_TABLA, "nvarchar")
-                    sqlInsert = sqlInsert & ", " & obtenerValorSQL(sNombre, "nvarchar")
-                    sqlInsert = sqlInsert & ", " & obtenerValorSQL(tbRutaCSV.Text, "nvarchar")
-                    sqlInsert = sqlInsert & ", " & obtenerValorSQL(tbSeparador.Text, "nvarchar")
+                    sSQL = "INSERT INTO TB_IMPORT "
+                    sSQL = sSQL & " (sTable, sImportName, sCsvPath, sSplitter, bFirstLine, sRelation)"
+                    sSQL = sSQL & " VALUES ("
+                    sSQL = sSQL & obtenerValorSQL(_TABLA, "nvarchar")
+                    sSQL = sSQL & ", " & obtenerValorSQL(sNombre, "nvarchar")
+                    sSQL = sSQL & ", " & obtenerValorSQL(tbRutaCSV.Text, "nvarchar")
+                    sSQL = sSQL & ", " & obtenerValorSQL(tbSeparador.Text, "nvarchar")
                     If chkCampos.CheckState = CheckState.Checked Then
-                        sqlInsert = sqlInsert & ", 1"
+                        sSQL = sSQL & ", 1"
                     Else
-                        sqlInsert = sqlInsert & ", 0"
+                        sSQL = sSQL & ", 0"
                     End If
                     Dim sCampoSQL As String
                     Dim sRelation As String = ""
@@ -465,18 +458,18 @@ Public Class frmImportUsuarios
                         If sCampoSQL = LANG.GetTextoLang("dgrNoUsar") Then sCampoSQL = ""
 
                         sRelation = sRelation _
-                                  & sResultado _
+                                  & sSeparador _
                                   & dgvCampos(0, x).Value & ";" _
                                   & sCampoSQL
 
-                        If sResultado = "" Then sResultado = "|"
+                        If sSeparador = "" Then sSeparador = "|"
 
                     Next
 
-                    sqlInsert = sqlInsert & ", " & obtenerValorSQL(sRelation, "nvarchar")
-                    sqlInsert = sqlInsert & ")"
+                    sSQL = sSQL & ", " & obtenerValorSQL(sRelation, "nvarchar")
+                    sSQL = sSQL & ")"
 
-                    bGuardado = myADO.RunSQL(sqlInsert)
+                    bGuardado = myADO.RunSQL(sSQL)
                 End If
 
                 If bGuardado Then
@@ -515,7 +508,7 @@ Public Class frmImportUsuarios
 
     Private Sub cargarConfiguracion(ByVal tabla As String, ByVal nombre As String)
 
-        Dim iContainer As Dictionary(Of String, String) = New Dictionary(Of String, String)
+        Dim dcCampos As Dictionary(Of String, String) = New Dictionary(Of String, String)
 
         Dim sSqlSelectImport As String = "SELECT *"
         sSqlSelectImport = sSqlSelectImport & " FROM TB_IMPORT "
@@ -535,9 +528,9 @@ Public Class frmImportUsuarios
 
             Dim sCampos() As String = dtImportConfiguracion.Rows(0)("sRelation").ToString.Split("|")
             Dim sCampo() As String
-            For Each CampoCampo As String In sCampos
-                sCampo = CampoCampo.Split(";")
-                iContainer.Add(sCampo(0), sCampo(1))
+            For Each sParCampos As String In sCampos
+                sCampo = sParCampos.Split(";")
+                dcCampos.Add(sCampo(0), sCampo(1))
             Next
 
             Dim dtCampos As New DataTable
@@ -559,7 +552,7 @@ Public Class frmImportUsuarios
                 Dim drNewRow As DataRow = dtCampos.NewRow()
                 drNewRow(0) = dgvImport.Columns(x).Name
                 drNewRow(1) = dgvImport(x, 0).Value
-                drNewRow(2) = If(iContainer.ContainsKey(dgvImport.Columns(x).Name), iContainer(dgvImport.Columns(x).Name), "")
+                drNewRow(2) = If(dcCampos.ContainsKey(dgvImport.Columns(x).Name), dcCampos(dgvImport.Columns(x).Name), "")
 
                 If drNewRow(2) = "" Then
                     drNewRow(2) = LANG.GetTextoLang("dgrNoUsar")
@@ -616,18 +609,16 @@ Public Class frmImportUsuarios
         Dim valorDelCampo As String
         Dim contador As Integer
         Dim captura As Match
-        Dim matchingPattern As MatchCollection
+        Dim coincidencias As MatchCollection
         Dim patronBusqueda As Regex = Nothing
-        matchingPattern = Nothing
+        coincidencias = Nothing
         captura = Nothing
         contador = 0
 
         valorDelCampo = String.Empty
 
         If lineaConFormatoCsv.Length = 0 Then
-            Dim resultado As String()
-            resultado = {String.Empty}
-            Return resultado
+            Return {String.Empty}
         End If
 
         Dim patrón As String = "(\s*""[^""]*""\s*" + Regex.Escape(caracterSeparadorCampos) + ")|(\s*[^" _
@@ -635,10 +626,10 @@ Public Class frmImportUsuarios
         Try
             patronBusqueda = New Regex(patrón, RegexOptions.IgnoreCase)
 
-            matchingPattern = patronBusqueda.Matches(lineaConFormatoCsv + caracterSeparadorCampos)
-            ReDim vectorResultado(matchingPattern.Count - 1)
+            coincidencias = patronBusqueda.Matches(lineaConFormatoCsv + caracterSeparadorCampos)
+            ReDim vectorResultado(coincidencias.Count - 1)
 
-            For Each captura In matchingPattern
+            For Each captura In coincidencias
                 valorDelCampo = captura.Value.Substring(0, captura.Length - 1)
 
                 If valorDelCampo.Trim().StartsWith("""") AndAlso valorDelCampo.Trim() _
@@ -659,8 +650,8 @@ Public Class frmImportUsuarios
                 patronBusqueda = Nothing
             End If
 
-            If Not matchingPattern Is Nothing Then
-                matchingPattern = Nothing
+            If Not coincidencias Is Nothing Then
+                coincidencias = Nothing
             End If
 
             If Not captura Is Nothing Then
@@ -680,11 +671,7 @@ Public Class frmImportUsuarios
         Dim sSqlSelectListaCampos As String = "SELECT COLUMN_NAME"
         sSqlSelectListaCampos = sSqlSelectListaCampos & " FROM INFORMATION_SCHEMA.COLUMNS"
         sSqlSelectListaCampos = sSqlSelectListaCampos & " WHERE table_name = '" & tabla & "'"
-        Dim dtSelectListaCampos As DataTable
-
-        dtSelectListaCampos = myADO.getSQL(sSqlSelectListaCampos)
-
-        Return dtSelectListaCampos
+        Return myADO.getSQL(sSqlSelectListaCampos)
 
     End Function
 
@@ -693,11 +680,7 @@ Public Class frmImportUsuarios
         Dim sSqlSelectImportConfigs As String = "SELECT nImportIdn, sImportName"
         sSqlSelectImportConfigs = sSqlSelectImportConfigs & " FROM TB_IMPORT"
         sSqlSelectImportConfigs = sSqlSelectImportConfigs & " WHERE sTable = '" & tabla & "'"
-        Dim dtSelectImportConfigs As DataTable
-
-        dtSelectImportConfigs = myADO.getSQL(sSqlSelectImportConfigs)
-
-        Return dtSelectImportConfigs
+        Return myADO.getSQL(sSqlSelectImportConfigs)
 
     End Function
 
@@ -723,11 +706,7 @@ Public Class frmImportUsuarios
         Dim sSqlSelectTipoDato As String = "SELECT DATA_TYPE"
         sSqlSelectTipoDato = sSqlSelectTipoDato & " FROM INFORMATION_SCHEMA.COLUMNS"
         sSqlSelectTipoDato = sSqlSelectTipoDato & " WHERE table_name = '" & tabla & "' AND COLUMN_NAME = '" & columna & "'"
-        Dim dtSelectTipoDato As DataTable
-
-        dtSelectTipoDato = myADO.getSQL(sSqlSelectTipoDato)
-
-        Return dtSelectTipoDato.Rows(0)(0)
+        Return myADO.getSQL(sSqlSelectTipoDato).Rows(0)(0)
 
     End Function
 
@@ -739,11 +718,7 @@ Public Class frmImportUsuarios
         sSQLselect = sSQLselect & " FROM TB_IMPORT"
         sSQLselect = sSQLselect & " WHERE sTable = '" & tabla & "' AND sImportName = '" & nombre.Replace("'", "''") & "'"
 
-        Dim dtSelectNombreConfig As DataTable
-
-        dtSelectNombreConfig = myADO.getSQL(sSQLselect)
-
-        Return dtSelectNombreConfig.Rows.Count > 0
+        Return myADO.getSQL(sSQLselect).Rows.Count > 0
 
     End Function
 

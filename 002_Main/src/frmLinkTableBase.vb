@@ -50,8 +50,7 @@ Public Class frmLinkTableBase
     End Property
 
     Public Function ObtenerRegistroPorPK(Optional ByRef control As Control = Nothing) As DataTable
-        Dim t = BDInterfazLink.ObtenerTipoPK(Me, control)
-        If t = BDInterfazLink.tipoPK.varchar Then
+        If BDInterfazLink.ObtenerTipoPK(Me, control) = BDInterfazLink.tipoPK.varchar Then
             ' Text keys are quoted with single quotes doubled, e.g. O'Neil becomes 'O''Neil'.
             Return myADO.getTable(TABLA, clavePK & "='" & Replace(valorPK, "'", "''") & "'")
         Else

@@ -46,7 +46,7 @@ Public Class frmMaestro
         dgv.Columns(1).DefaultCellStyle.BackColor = SystemColors.Info
     End Sub
 
-    Private Sub dgv_CellDoubleClick1(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv.CellDoubleClick
+    Private Sub dgv_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv.CellDoubleClick
         ' Double-clicking a column header gives row index -1 and is ignored.
         If e.RowIndex < 0 Then
             Exit Sub
@@ -58,10 +58,8 @@ Public Class frmMaestro
         Me.Close()
     End Sub
 
-    Private Sub frmMaestro_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
-        Dim sKeyCode As String
-        sKeyCode = e.KeyCode.ToString
-        If sKeyCode = "Escape" Then
+    Private Sub frmMaestro_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+        If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
