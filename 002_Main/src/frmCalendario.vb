@@ -21,7 +21,7 @@ Public Class frmCalendario
         If Calendarios.ExisteCalendarioAño(ConfigApp.AñoDefault) = False Then
             MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-            Dim frm As New frmCalendarioMod(2, -1, ConfigApp.AñoDefault, 0)
+            Dim frm As New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.nuevo, -1, ConfigApp.AñoDefault, eNivelOrg.GENERAL)
 
             frm.ShowDialog()
 
@@ -125,10 +125,10 @@ Public Class frmCalendario
     End Sub
 
     Private Sub cargarGrid(ByVal anyo As Integer, Optional ByVal nDeptId As Integer = -1, Optional ByVal nUserId As Integer = -1)
-        Dim addLogCol As New DataGridViewImageColumn
+        Dim colImagen As DataGridViewImageColumn
         ' Static, so the image column is inserted only on the first call. Inserting it again would
         ' add a second column and shift every gCols index.
-        Static bUserRol As Boolean = True
+        Static bPrimeraCarga As Boolean = True
 
         ' A year without a calendar falls back to the first cell of the first row of the general
         ' calendar table.
@@ -145,15 +145,15 @@ Public Class frmCalendario
         dvGrid = Calendarios.CargarGridCalendarios(anyo, nDeptId, nUserId).DefaultView
         dgvCalendario.DataSource = dvGrid
 
-        addLogCol = New DataGridViewImageColumn
-        addLogCol.Image = My.Resources.calendar_disabled_2
-        If bUserRol Then
-            dgvCalendario.Columns.Insert(0, addLogCol)
+        colImagen = New DataGridViewImageColumn
+        colImagen.Image = My.Resources.calendar_disabled_2
+        If bPrimeraCarga Then
+            dgvCalendario.Columns.Insert(0, colImagen)
         End If
 
         dvGrid.RowFilter = sFiltroGrid
         bBindingGrid = False
-        bUserRol = False
+        bPrimeraCarga = False
     End Sub
 
     ''' <summary>
@@ -164,7 +164,7 @@ Public Class frmCalendario
         dgvCalendario.ColumnHeadersDefaultCellStyle.BackColor = Constantes.colorCabeceraGrid
 
         dgvCalendario.Columns(gCols.Imagen).HeaderText = ""
-        dgvCalendario.Columns(gCols.Imagen).Width = "25"
+        dgvCalendario.Columns(gCols.Imagen).Width = 25
 
         dgvCalendario.Columns(gCols.Calendario).HeaderText = LANG.GetTextoLang("gvcCalendario")
         dgvCalendario.Columns(gCols.Calendario).Width = 300
@@ -198,19 +198,19 @@ Public Class frmCalendario
     Private Sub habilitarBotonesMenuContextual()
         'añadir'
         If Aplicacion.Rol = Aplicacion.roles.empleado Then
-            cmsGrid.Items(0).Enabled = False
+            cmsGrid.Items(itemsCmsGrid.Añadir).Enabled = False
         Else
-            cmsGrid.Items(0).Enabled = True
+            cmsGrid.Items(itemsCmsGrid.Añadir).Enabled = True
         End If
 
         'editar'
-        cmsGrid.Items(1).Enabled = True
+        cmsGrid.Items(itemsCmsGrid.Editar).Enabled = True
 
         'Borrar'
         If Aplicacion.Rol = Aplicacion.roles.empleado Then
-            cmsGrid.Items(2).Enabled = False
+            cmsGrid.Items(itemsCmsGrid.Borrar).Enabled = False
         Else
-            cmsGrid.Items(2).Enabled = True
+            cmsGrid.Items(itemsCmsGrid.Borrar).Enabled = True
         End If
     End Sub
 
@@ -237,21 +237,21 @@ Public Class frmCalendario
                 ' value passed with each.
                 Case "0" 'Anyo'
                     If PK2 = -1 Then
-                        frm = New frmCalendarioMod(2, -1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|")(1)), eNivelOrg.GENERAL)
+                        frm = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.nuevo, -1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|")(1)), eNivelOrg.GENERAL)
                     Else
-                        frm = New frmCalendarioMod(2, -1, PK2, eNivelOrg.GENERAL)
+                        frm = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.nuevo, -1, PK2, eNivelOrg.GENERAL)
                     End If
                 Case "1"
                     If PK2 = -1 Then
-                        frm = New frmCalendarioMod(2, PK1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|")(1)), eNivelOrg.DEPT)
+                        frm = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.nuevo, PK1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|")(1)), eNivelOrg.DEPT)
                     Else
-                        frm = New frmCalendarioMod(2, PK1, PK2, eNivelOrg.DEPT)
+                        frm = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.nuevo, PK1, PK2, eNivelOrg.DEPT)
                     End If
                 Case "2"
                     If PK2 = -1 Then
-                        frm = New frmCalendarioMod(2, PK1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|")(1)), eNivelOrg.USER)
+                        frm = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.nuevo, PK1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|")(1)), eNivelOrg.USER)
                     Else
-                        frm = New frmCalendarioMod(2, PK1, PK2, eNivelOrg.USER)
+                        frm = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.nuevo, PK1, PK2, eNivelOrg.USER)
                     End If
             End Select
 
@@ -284,15 +284,15 @@ Public Class frmCalendario
             'verificar si existe calendario para poder crear vacaciones personales
             If PK2 = -1 Then
                 If Aplicacion.Rol = Aplicacion.roles.empleado Then
-                    frm = New frmCalendarioMod(0, PK1, dgvCalendario.Tag.ToString.Split("|")(1), IdNivel)
+                    frm = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.consulta, PK1, dgvCalendario.Tag.ToString.Split("|")(1), IdNivel)
                 Else
-                    frm = New frmCalendarioMod(2, PK1, dgvCalendario.Tag.ToString.Split("|")(1), IdNivel)
+                    frm = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.nuevo, PK1, dgvCalendario.Tag.ToString.Split("|")(1), IdNivel)
                 End If
             Else
                 If Aplicacion.Rol = Aplicacion.roles.empleado Then
-                    frm = New frmCalendarioMod(0, PK1, PK2, IdNivel)
+                    frm = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.consulta, PK1, PK2, IdNivel)
                 Else
-                    frm = New frmCalendarioMod(1, PK1, PK2, IdNivel)
+                    frm = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.edicion, PK1, PK2, IdNivel)
                 End If
             End If
 
@@ -308,11 +308,11 @@ Public Class frmCalendario
     End Sub
 
     ''' <summary>
-    ''' PK here is only the text shown in the confirmation: the year for level "0", or the
+    ''' sTextoBorrar here is only the text shown in the confirmation: the year for level "0", or the
     ''' department or user name followed by the year, such as "&lt;name&gt; 2024".
     ''' </summary>
     Private Sub tsmiBorrarGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiBorrarGrid.Click
-        Dim PK As String
+        Dim sTextoBorrar As String
         Dim PK2 As String
 
         If TypeOf dgvCalendario.Rows(selectedRow).Cells(gCols.PK2).Value Is DBNull Then
@@ -328,9 +328,9 @@ Public Class frmCalendario
         Select Case IdNivel
             Case "0"
                 If PK2 = -1 Then
-                    PK = dgvCalendario.Tag.ToString.Split("|")(1)
+                    sTextoBorrar = dgvCalendario.Tag.ToString.Split("|")(1)
                 Else
-                    PK = dgvCalendario.Rows(selectedRow).Cells(gCols.PK2).Value.ToString
+                    sTextoBorrar = dgvCalendario.Rows(selectedRow).Cells(gCols.PK2).Value.ToString
                 End If
             Case "1"
                 Dim Dept As String
@@ -339,9 +339,9 @@ Public Class frmCalendario
                 Dept = DT.Rows(0)(0)
 
                 If PK2 = -1 Then
-                    PK = Dept & " " & dgvCalendario.Tag.ToString.Split("|")(1)
+                    sTextoBorrar = Dept & " " & dgvCalendario.Tag.ToString.Split("|")(1)
                 Else
-                    PK = Dept & " " & dgvCalendario.Rows(selectedRow).Cells(gCols.PK2).Value.ToString
+                    sTextoBorrar = Dept & " " & dgvCalendario.Rows(selectedRow).Cells(gCols.PK2).Value.ToString
                 End If
             Case "2"
                 Dim Usuario As String
@@ -350,16 +350,16 @@ Public Class frmCalendario
                 Usuario = DT.Rows(0)(0)
 
                 If PK2 = -1 Then
-                    PK = Usuario & " " & dgvCalendario.Tag.ToString.Split("|")(1)
+                    sTextoBorrar = Usuario & " " & dgvCalendario.Tag.ToString.Split("|")(1)
                 Else
-                    PK = Usuario & " " & dgvCalendario.Rows(selectedRow).Cells(gCols.PK2).Value.ToString
+                    sTextoBorrar = Usuario & " " & dgvCalendario.Rows(selectedRow).Cells(gCols.PK2).Value.ToString
                 End If
         End Select
 
         ' This form is never shown. It is created only to call borrarRegistro.
-        Dim frm As New frmCalendarioMod(2)
+        Dim frm As New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.nuevo)
 
-        If MessageBox.Show(LANG.GetTextoLang("sMsgBorrar") & " " & PK & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+        If MessageBox.Show(LANG.GetTextoLang("sMsgBorrar") & " " & sTextoBorrar & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             Select Case dgvCalendario.Rows(selectedRow).Cells(gCols.Nivel).Value
                 ' The general calendar is refused only after the user has confirmed.
                 Case "0"
@@ -421,16 +421,16 @@ Public Class frmCalendario
                         MsgBox("No puede visualizar su calendario, el administrador debe crearlo antes.", MsgBoxStyle.Information, Aplicacion.APPName)
                         Exit Sub
                     Case Else
-                        frm = New frmCalendarioMod(2, PK1, dgvCalendario.Tag.ToString.Split("|")(1), IdNivel)
+                        frm = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.nuevo, PK1, dgvCalendario.Tag.ToString.Split("|")(1), IdNivel)
                 End Select
             Else
-                ' NORMAL and CONSULTA_CARGO open an existing calendar in mode 0, and other roles
-                ' in mode 1.
+                ' NORMAL and CONSULTA_CARGO open an existing calendar in consulta mode, and other
+                ' roles in edicion mode.
                 Select Case Aplicacion.Rol
                     Case Aplicacion.roles.empleado, Aplicacion.roles.jefeDept
-                        frm = New frmCalendarioMod(0, PK1, PK2, IdNivel)
+                        frm = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.consulta, PK1, PK2, IdNivel)
                     Case Else
-                        frm = New frmCalendarioMod(1, PK1, PK2, IdNivel)
+                        frm = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.edicion, PK1, PK2, IdNivel)
                 End Select
             End If
 

@@ -52,7 +52,7 @@ Public Class frmDepartamento
 
         dgvDepartamento.Columns(gridDept.id).HeaderText = LANG.GetTextoLang("gvcIdDept")
 
-        dgvDepartamento.Columns(gridDept.id).Width = "50"
+        dgvDepartamento.Columns(gridDept.id).Width = 50
 
         dgvDepartamento.Columns(gridDept.nombre).HeaderText = LANG.GetTextoLang("gvcNombreDept")
 

@@ -29,17 +29,17 @@ Public Class frmDepartamentoMod
         BDInterfazLink.CargarTextoControles(Me, LANG.diccLANG, Nothing)
         cargarComboBox()
         Select Case modoForm
-            Case 1
+            Case BDInterfazLink.Modo.Edicion
                 Text = LANG.GetTextoLang("titModificarDept") '"Modificar departamento"
                 BDInterfazLink.ShowRegistroBD(Me, Me.ObtenerRegistroPorPK(Nothing), Nothing)
-            Case 2
+            Case BDInterfazLink.Modo.Insercion
                 Text = LANG.GetTextoLang("titAnyadirDept") '"Nuevo departamento"
         End Select
     End Sub
 
     Private Sub cargarComboBox()
         Dim dtUsers As DataTable
-        If modoForm = 2 Then
+        If modoForm = BDInterfazLink.Modo.Insercion Then
             dtUsers = Usuarios.CargarComboUsuarios(-1)
         Else
             dtUsers = Usuarios.CargarComboUsuarios(CInt(Val(valorPK)))
@@ -58,7 +58,7 @@ Public Class frmDepartamentoMod
             Return False
         Else
             Dim vPK As String
-            If modoForm = 2 Then
+            If modoForm = BDInterfazLink.Modo.Insercion Then
                 vPK = "-1"
             Else
                 vPK = tbPK.Text
@@ -86,7 +86,7 @@ Public Class frmDepartamentoMod
         If validaForm() Then
             Dim idUser As String
             Select Case modoForm
-                Case 1
+                Case BDInterfazLink.Modo.Edicion
                     ' The previous manager is demoted before the selected one is promoted, so
                     ' choosing the same user again still leaves them as manager.
                     idUser = Departamentos.ObtenerResposableDepartamento(tbPK.Text)
@@ -102,7 +102,7 @@ Public Class frmDepartamentoMod
                     Me.ActualizarRegistroPorPK(Nothing)
                     MessageBox.Show(LANG.GetTextoLang("sMsgRegAct"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me.Close()
-                Case 2
+                Case BDInterfazLink.Modo.Insercion
                     Me.InsertarRegistro(Nothing)
                     ' The new key is looked up by name. validaForm has just rejected duplicate
                     ' names, so this finds the row that was inserted.
@@ -123,15 +123,15 @@ Public Class frmDepartamentoMod
 
     Private Sub btnAyuda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAyuda.Click
         Dim fAyuda As New frmAyuda
-        Dim sAyudaProcA, sAyudaProcB As Int32
-        sAyudaProcA = Aplicacion.seccionAyuda
-        sAyudaProcB = Aplicacion.subSeccionAyuda
-        Aplicacion.seccionAyuda = 1
-        Aplicacion.subSeccionAyuda = 4
+        Dim nSeccionAyudaPrevia, nSubSeccionAyudaPrevia As Int32
+        nSeccionAyudaPrevia = Aplicacion.seccionAyuda
+        nSubSeccionAyudaPrevia = Aplicacion.subSeccionAyuda
+        Aplicacion.seccionAyuda = seccionesAyuda.configuracion
+        Aplicacion.subSeccionAyuda = subSeccionesAyuda.configuracion_administracion
         ' Show returns without waiting, so the previous help section is restored as soon as the
         ' help form opens.
         fAyuda.Show()
-        Aplicacion.seccionAyuda = sAyudaProcA
-        Aplicacion.subSeccionAyuda = sAyudaProcB
+        Aplicacion.seccionAyuda = nSeccionAyudaPrevia
+        Aplicacion.subSeccionAyuda = nSubSeccionAyudaPrevia
     End Sub
 End Class

@@ -194,29 +194,29 @@ Public Class frmTurnos
     End Sub
 
     Private Sub tsmiAñadirGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAñadirGrid.Click, tsbNuevo.Click
-        Dim frmTurnosMod As frmTurnosMod
+        Dim frm As frmTurnosMod
         Dim frmM As Main.frmMain
-        frmTurnosMod = New frmTurnosMod(BDInterfazLink.Modo.Insercion)
-        frmTurnosMod.ShowDialog()
+        frm = New frmTurnosMod(BDInterfazLink.Modo.Insercion)
+        frm.ShowDialog()
         cargarGrid()
         frmM = CType(Me.ParentForm, frmMain)
     End Sub
 
     Private Sub tsmiEditarGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiEditarGrid.Click, tsbEdit.Click
         Dim IdTurno As String
-        Dim frmTurnosMod As frmTurnosMod
+        Dim frm As frmTurnosMod
         Dim frmM As Main.frmMain
         ' After a reload the grid can have fewer rows than when selectedRow was set.
         If selectedRow >= dgvTurnos.Rows.Count Then Exit Sub
         IdTurno = dgvTurnos.Rows(selectedRow).Cells(gCols.IdTurno).Value
         If IdTurno <> "" Then
             If Aplicacion.Rol = Aplicacion.roles.empleado Then
-                frmTurnosMod = New frmTurnosMod(BDInterfazLink.Modo.Consulta, IdTurno)
+                frm = New frmTurnosMod(BDInterfazLink.Modo.Consulta, IdTurno)
             Else
-                frmTurnosMod = New frmTurnosMod(BDInterfazLink.Modo.Edicion, IdTurno)
+                frm = New frmTurnosMod(BDInterfazLink.Modo.Edicion, IdTurno)
             End If
-            Me.Cursor = Cursors.WaitCursor : frmTurnosMod.ShowDialog() : Me.Cursor = Cursors.Default
-            If frmTurnosMod.DialogResult <> Windows.Forms.DialogResult.Cancel Then
+            Me.Cursor = Cursors.WaitCursor : frm.ShowDialog() : Me.Cursor = Cursors.Default
+            If frm.DialogResult <> Windows.Forms.DialogResult.Cancel Then
                 cargarGrid()
                 frmM = CType(Me.ParentForm, frmMain)
             End If
@@ -227,7 +227,7 @@ Public Class frmTurnos
         Dim textoMens As String
         Dim nombre As String
         Dim id As String
-        Dim frmTurnosMod As frmTurnosMod
+        Dim frm As frmTurnosMod
         Dim frmM As Main.frmMain
         ' Checked before anything else, so the demo edition shows this message even when no row
         ' exists.
@@ -241,12 +241,12 @@ Public Class frmTurnos
         id = dgvTurnos.Rows(selectedRow).Cells(gCols.IdTurno).Value.ToString
         nombre = dgvTurnos.Rows(selectedRow).Cells(gCols.Nombre).Value.ToString
         ' This instance is only used to reach BorrarRegistroPorPK and is never shown.
-        frmTurnosMod = New frmTurnosMod(BDInterfazLink.Modo.Insercion)
+        frm = New frmTurnosMod(BDInterfazLink.Modo.Insercion)
         ' The id must convert to Integer, or CType throws. When puedoBorrarTurno returns False the
         ' record is not deleted.
         If Turnos.puedoBorrarTurno(CType(id, Integer)) Then
             If MessageBox.Show("Borrar " & nombre & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                frmTurnosMod.BorrarRegistroPorPK(id, Nothing)
+                frm.BorrarRegistroPorPK(id, Nothing)
             End If
         Else
             MessageBox.Show(LANG.GetTextoLang("sMsgNoBorrarTurno"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)

@@ -1,5 +1,4 @@
 Partial Public Class frmTurnosMod
-    Inherits frmLinkTableBase
 
 #Region "Método propios"
     ''' <summary>
@@ -10,9 +9,9 @@ Partial Public Class frmTurnosMod
         'Habilita o deshabilita los tramos en función del número de ellos
         Dim nuevo As Boolean
         Dim dt As DataTable
-        ' Modes 0 and 1 work on an existing record, so its stored row is read. Any other mode
-        ' counts as new, and dt is then left unset and must not be read.
-        If ModoForm = 1 Or ModoForm = 0 Then
+        ' Consulta and Edicion modes work on an existing record, so its stored row is read. Any
+        ' other mode counts as new, and dt is then left unset and must not be read.
+        If ModoForm = BDInterfazLink.Modo.Edicion Or ModoForm = BDInterfazLink.Modo.Consulta Then
             dt = ObtenerRegistroPorPK(Nothing)
             nuevo = False
         Else
@@ -26,8 +25,8 @@ Partial Public Class frmTurnosMod
 
         Select Case nudNTramos.Value
             Case 1
-                ' In mode 0 the values are still filled in, but the fields stay disabled.
-                If ModoForm <> 0 Then
+                ' In Consulta mode the values are still filled in, but the fields stay disabled.
+                If ModoForm <> BDInterfazLink.Modo.Consulta Then
                     habilitaTramo1()
                 End If
                 ' One-period defaults run 7:30 to 15:30, which is the 8:00 total set in the hours
@@ -66,7 +65,7 @@ Partial Public Class frmTurnosMod
                     End If
                 End If
             Case 2
-                If ModoForm <> 0 Then
+                If ModoForm <> BDInterfazLink.Modo.Consulta Then
                     habilitaTramo1()
                     habilitaTramo2()
                 End If
@@ -220,18 +219,19 @@ Partial Public Class frmTurnosMod
         If validaForm() = True And guardaTramos() = True And guardaNumericUD() = True Then
             ' Hacemos la sql para insertar 
             Select Case ModoForm
-                Case 1
+                Case BDInterfazLink.Modo.Edicion
                     ActualizarRegistroPorPK(Nothing)
                     cod = "sMsgRegAct"
                     MessageBox.Show(LANG.GetTextoLang(cod), APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                Case 2
+                Case BDInterfazLink.Modo.Insercion
                     cod = "sMsgRegAdd"
                     InsertarRegistro(Nothing)
                     MessageBox.Show(LANG.GetTextoLang(cod), APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End Select
 
             ' Set before Close so the FormClosing handler sees the record as saved and does not
-            ' ask again. In mode 0 nothing is written, but this still runs and closes the form.
+            ' ask again. In Consulta mode nothing is written, but this still runs and closes the
+            ' form.
             gGuardado = True
             Close()
             Return True
@@ -244,11 +244,11 @@ Partial Public Class frmTurnosMod
         If ColorDialog1.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
             ' Stored as "R|G|B" decimal components, for example "255|128|0" for an orange.
             tbColor.Text = ColorDialog1.Color.R.ToString & "|" & ColorDialog1.Color.G.ToString & "|" & ColorDialog1.Color.B.ToString
-            ' New records (mode 2) pass True and existing ones False.
+            ' New records (Insercion mode) pass True and existing ones False.
             Select Case ModoForm
-                Case 0, 1
+                Case BDInterfazLink.Modo.Consulta, BDInterfazLink.Modo.Edicion
                     cargaColor(False)
-                Case 2
+                Case BDInterfazLink.Modo.Insercion
                     cargaColor(True)
             End Select
             gModificado = True
@@ -332,8 +332,8 @@ Partial Public Class frmTurnosMod
     Private Sub frmTurnosMod_FormClosing(ByVal sender As Object, ByVal e As Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim dr As DialogResult
         Dim cod As String = "sMsgCambios"
-        ' Role 3 closes without any unsaved-changes prompt.
-        If Rol = 3 Then
+        ' The empleado role closes without any unsaved-changes prompt.
+        If Rol = Aplicacion.roles.empleado Then
 
         Else
 

@@ -1,5 +1,4 @@
 Partial Public Class frmTurnosMod
-    Inherits frmLinkTableBase
 
 #Region " Declaraciones Windows "
     '----------------------------------------------------------------------------
@@ -135,7 +134,7 @@ Partial Public Class frmTurnosMod
         Next
     End Sub
     '----------------------------------------------------------------------------
-    Private Sub cargaColor(Optional ByVal tag As Boolean = False)
+    Private Sub cargaColor(Optional ByVal bMantenerColor As Boolean = False)
 
         Dim R As Integer
         Dim V As Integer
@@ -148,9 +147,9 @@ Partial Public Class frmTurnosMod
                 V = Integer.Parse(Me.tbColor.Text.Split("|"c)(1))
                 A = Integer.Parse(Me.tbColor.Text.Split("|"c)(2))
             Case BDInterfazLink.Modo.Insercion
-                ' With tag True, a new shift keeps the colour already in tbColor instead of
-                ' resetting it to the default.
-                If tag Then
+                ' With bMantenerColor True, a new shift keeps the colour already in tbColor
+                ' instead of resetting it to the default.
+                If bMantenerColor Then
                     R = Integer.Parse(Me.tbColor.Text.Split("|"c)(0))
                     V = Integer.Parse(Me.tbColor.Text.Split("|"c)(1))
                     A = Integer.Parse(Me.tbColor.Text.Split("|"c)(2))
@@ -176,12 +175,12 @@ Partial Public Class frmTurnosMod
 
             Case BDInterfazLink.Modo.Insercion
                 'Value por defecto
-                nudHorasHora.Text = CStr(8)
-                nudHorasMin.Text = CStr(0)
+                nudHorasHora.Text = "8"
+                nudHorasMin.Text = "0"
                 Me.tbHoras.Text = "8:0"
 
                 nudNTramos.Value = 2
-                Me.tbTramos.Text = CStr(2)
+                Me.tbTramos.Text = "2"
 
             Case Else
         End Select
@@ -204,29 +203,29 @@ Partial Public Class frmTurnosMod
             Case BDInterfazLink.Modo.Insercion
                 ' Defaults for a new shift: segment 1 enters 8:00 to 9:00 and leaves 13:30 to
                 ' 14:30. Segment 2 enters 15:00 to 16:00 and leaves 18:00 to 19:00.
-                nudT1HoraEHora.Text = CStr(8)
-                nudT1HoraEMin.Text = CStr(0)
+                nudT1HoraEHora.Text = "8"
+                nudT1HoraEMin.Text = "0"
 
-                nudT1HorqEHora.Text = CStr(9)
-                nudT1HorqEMin.Text = CStr(0)
+                nudT1HorqEHora.Text = "9"
+                nudT1HorqEMin.Text = "0"
 
-                nudT1HoraSHora.Text = CStr(13)
-                nudT1HoraSMin.Text = CStr(30)
+                nudT1HoraSHora.Text = "13"
+                nudT1HoraSMin.Text = "30"
 
-                nudT1HorqSHora.Text = CStr(14)
-                nudT1HorqSMin.Text = CStr(30)
+                nudT1HorqSHora.Text = "14"
+                nudT1HorqSMin.Text = "30"
 
-                nudT2HoraEHora.Text = CStr(15)
-                nudT2HoraEMin.Text = CStr(0)
+                nudT2HoraEHora.Text = "15"
+                nudT2HoraEMin.Text = "0"
 
-                nudT2HorqEHora.Text = CStr(16)
-                nudT2HorqEMin.Text = CStr(0)
+                nudT2HorqEHora.Text = "16"
+                nudT2HorqEMin.Text = "0"
 
-                nudT2HoraSHora.Text = CStr(18)
-                nudT2HoraSMin.Text = CStr(0)
+                nudT2HoraSHora.Text = "18"
+                nudT2HoraSMin.Text = "0"
 
-                nudT2HorqSHora.Text = CStr(19)
-                nudT2HorqSMin.Text = CStr(0)
+                nudT2HorqSHora.Text = "19"
+                nudT2HorqSMin.Text = "0"
             Case Else
         End Select
 

@@ -49,7 +49,7 @@ Public Class frmUsuarios
             If selectedRow >= dgvUsuarios.Rows.Count Then
                 Return 0
             End If
-            Return CInt(dgvUsuarios.Rows(selectedRow).Cells(0).Value)
+            Return CInt(dgvUsuarios.Rows(selectedRow).Cells(gCols.IdUsuario).Value)
         End Get
     End Property
 
@@ -76,7 +76,7 @@ Public Class frmUsuarios
         ' The working row follows its employee to its place in the reloaded grid; once that employee is
         ' gone, no row is the working one until another is clicked.
         Dim sIDUser As String = ""
-        If selectedRow < dgvUsuarios.Rows.Count Then sIDUser = CStr(dgvUsuarios.Rows(selectedRow).Cells(0).Value)
+        If selectedRow < dgvUsuarios.Rows.Count Then sIDUser = CStr(dgvUsuarios.Rows(selectedRow).Cells(gCols.IdUsuario).Value)
         Me.dvGrid = Usuarios.CargarGridUsuarios(tipo).DefaultView
         dgvUsuarios.DataSource = dvGrid
         ' The current filter is reapplied on every reload, so reloading after add, edit or delete
@@ -127,24 +127,24 @@ Public Class frmUsuarios
     End Sub
 
     Private Sub cargarMenuContextual()
-        cmsGrid.Items(CInt(itemsCmsGrid.Añadir)).Text = "Añadir"
-        cmsGrid.Items(CInt(itemsCmsGrid.Editar)).Text = "Modificar"
-        cmsGrid.Items(CInt(itemsCmsGrid.Borrar)).Text = "Borrar"
+        cmsGrid.Items(itemsCmsGrid.Añadir).Text = "Añadir"
+        cmsGrid.Items(itemsCmsGrid.Editar).Text = "Modificar"
+        cmsGrid.Items(itemsCmsGrid.Borrar).Text = "Borrar"
     End Sub
 
     Private Sub selectIniItem()
         ' On an empty grid the previous selection values are kept.
         If dgvUsuarios.Rows.Count = 0 Then Exit Sub
-        Dim sIDUser As String = dgvUsuarios.Rows(0).Cells(0).Value.ToString
-        Dim sNameUser As String = dgvUsuarios.Rows(0).Cells(1).Value.ToString
+        Dim sIDUser As String = dgvUsuarios.Rows(0).Cells(gCols.IdUsuario).Value.ToString
+        Dim sNameUser As String = dgvUsuarios.Rows(0).Cells(gCols.Nombre).Value.ToString
         selectedItem = sIDUser & "|" & sNameUser
         selectedRow = 0
     End Sub
 
     Private Sub habilitarBotonesMenuContextual()
-        cmsGrid.Items(CInt(itemsCmsGrid.Añadir)).Enabled = True
-        cmsGrid.Items(CInt(itemsCmsGrid.Editar)).Enabled = True
-        cmsGrid.Items(CInt(itemsCmsGrid.Borrar)).Enabled = True
+        cmsGrid.Items(itemsCmsGrid.Añadir).Enabled = True
+        cmsGrid.Items(itemsCmsGrid.Editar).Enabled = True
+        cmsGrid.Items(itemsCmsGrid.Borrar).Enabled = True
     End Sub
 
     Private Sub dgvUsuarios_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvUsuarios.CellDoubleClick
@@ -168,23 +168,23 @@ Public Class frmUsuarios
             dgvUsuarios.Rows(e.RowIndex).Selected = True
         End If
         If e.Button = MouseButtons.Right Then
-            cmsGrid.Items(CInt(itemsCmsGrid.Añadir)).Enabled = True
-            cmsGrid.Items(CInt(itemsCmsGrid.Editar)).Enabled = True
-            cmsGrid.Items(CInt(itemsCmsGrid.Borrar)).Enabled = True
+            cmsGrid.Items(itemsCmsGrid.Añadir).Enabled = True
+            cmsGrid.Items(itemsCmsGrid.Editar).Enabled = True
+            cmsGrid.Items(itemsCmsGrid.Borrar).Enabled = True
 
-            ' Roles 3 and 4 may only edit from the context menu. Adding and deleting are disabled
-            ' for them.
+            ' The empleado and jefeDept roles may only edit from the context menu. Adding and
+            ' deleting are disabled for them.
             Select Case Aplicacion.Rol
-                Case 3
-                    cmsGrid.Items(CInt(itemsCmsGrid.Añadir)).Enabled = False
-                    cmsGrid.Items(CInt(itemsCmsGrid.Borrar)).Enabled = False
-                Case 4
-                    cmsGrid.Items(CInt(itemsCmsGrid.Añadir)).Enabled = False
-                    cmsGrid.Items(CInt(itemsCmsGrid.Borrar)).Enabled = False
+                Case Aplicacion.roles.empleado
+                    cmsGrid.Items(itemsCmsGrid.Añadir).Enabled = False
+                    cmsGrid.Items(itemsCmsGrid.Borrar).Enabled = False
+                Case Aplicacion.roles.jefeDept
+                    cmsGrid.Items(itemsCmsGrid.Añadir).Enabled = False
+                    cmsGrid.Items(itemsCmsGrid.Borrar).Enabled = False
             End Select
         End If
-        sIDUser = dgvUsuarios.Rows(e.RowIndex).Cells(0).Value.ToString
-        sNameUser = dgvUsuarios.Rows(e.RowIndex).Cells(1).Value.ToString
+        sIDUser = dgvUsuarios.Rows(e.RowIndex).Cells(gCols.IdUsuario).Value.ToString
+        sNameUser = dgvUsuarios.Rows(e.RowIndex).Cells(gCols.Nombre).Value.ToString
         selectedItem = sIDUser & "|" & sNameUser
     End Sub
 
@@ -202,12 +202,12 @@ Public Class frmUsuarios
         ' A filter can leave selectedRow past the last row, and a reload does once its employee is gone.
         If selectedRow >= dgvUsuarios.Rows.Count Then Exit Sub
         Dim sIDUser As String
-        sIDUser = CStr(dgvUsuarios.Rows(selectedRow).Cells(0).Value)
+        sIDUser = CStr(dgvUsuarios.Rows(selectedRow).Cells(gCols.IdUsuario).Value)
         If sIDUser = "" Then Exit Sub
 
-        ' Roles 3 and 4 open the editor in view mode. All other roles open it in
+        ' The empleado and jefeDept roles open the editor in view mode. All other roles open it in
         ' edit mode.
-        If Aplicacion.Rol = 3 Or Aplicacion.Rol = 4 Then
+        If Aplicacion.Rol = Aplicacion.roles.empleado Or Aplicacion.Rol = Aplicacion.roles.jefeDept Then
             frmUs = New frmUsuariosMod(BDInterfazLink.Modo.Consulta, sIDUser)
         Else
             frmUs = New frmUsuariosMod(BDInterfazLink.Modo.Edicion, sIDUser)
@@ -232,8 +232,8 @@ Public Class frmUsuarios
             MessageBox.Show(sMsg, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
             If selectedRow >= dgvUsuarios.Rows.Count Then Exit Sub
-            sIDUser = dgvUsuarios.Rows(selectedRow).Cells(0).Value.ToString
-            sNameUser = dgvUsuarios.Rows(selectedRow).Cells(1).Value.ToString
+            sIDUser = dgvUsuarios.Rows(selectedRow).Cells(gCols.IdUsuario).Value.ToString
+            sNameUser = dgvUsuarios.Rows(selectedRow).Cells(gCols.Nombre).Value.ToString
             frmUs = New frmUsuariosMod(BDInterfazLink.Modo.Insercion)
             ' The record, then its language entry, then the user are removed, and only after the
             ' user answers Yes. The grid is reloaded either way.
@@ -254,7 +254,7 @@ Public Class frmUsuarios
             MessageBox.Show("No hay ningún empleado seleccionado.", "No se puede abrir el calendario", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
             Me.Cursor = Cursors.WaitCursor
-            Dim frmCal As New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.consulta, CStr(IdUserSelected), CStr(ConfigApp.AñoDefault), "2")
+            Dim frmCal As New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.consulta, IdUserSelected, ConfigApp.AñoDefault, eNivelOrg.USER)
             frmCal.ShowDialog()
             Me.Cursor = Cursors.Default
         End If

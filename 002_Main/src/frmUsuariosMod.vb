@@ -1,7 +1,5 @@
 Public Class frmUsuariosMod
 
-    Dim valorComboBox As Integer
-
     '************************************************************************************************
     'NOMBRE:  New
     'PARAMS:  modo
@@ -68,7 +66,7 @@ Public Class frmUsuariosMod
         Else
             'Presentar datos de la fila seleccionada del grid o inicializar controles
             Select Case Me.modoForm
-                Case 0
+                Case BDInterfazLink.Modo.Consulta
                     'Mostrar datos del item seleccionado
                     Call BDInterfazLink.ShowRegistroBD(Me, Me.ObtenerRegistroPorPK(Nothing), Nothing)
                     Call BDInterfazLink.ControlesReadOnly(Me, True, Nothing)
@@ -82,7 +80,7 @@ Public Class frmUsuariosMod
                     If Not Me.tbEndDate.Text = "" Then Me.dtpFechaBaja.Value = CDate(Me.tbEndDate.Text) : Me.dtpFechaBaja.Checked = True
                     Me.Text = LANG.GetTextoLang("titUsuariosModVista")
                     Me.cargarUserAdmin()
-                Case 1
+                Case BDInterfazLink.Modo.Edicion
                     'Mostrar datos del item seleccionado
                     Call BDInterfazLink.ShowRegistroBD(Me, Me.ObtenerRegistroPorPK(Nothing), Nothing)
                     'Un empleado importado sin fecha de alta la tiene vacía
@@ -95,7 +93,7 @@ Public Class frmUsuariosMod
                     Me.Text = LANG.GetTextoLang("titUsuariosModEdicion")
                     'Cargar usuario administrador asociado a este usuario
                     Me.cargarUserAdmin()
-                Case 2
+                Case BDInterfazLink.Modo.Insercion
                     Me.Text = LANG.GetTextoLang("titUsuariosModNuevo")
                     'Valores por defecto 
                     Me.dtpFechaAlta.Value = New Date(Date.Today.Year, 1, 1)
@@ -122,7 +120,7 @@ Public Class frmUsuariosMod
         Else
             'si no se encuentra, entonces la base de datos esta corrupta y se tendra que generar un nuevo usuario administrador
             Select Case Me.modoForm
-                Case 0
+                Case BDInterfazLink.Modo.Consulta
                     Exit Sub
                 Case Else
                     'Insertar un id por defecto
@@ -139,7 +137,7 @@ Public Class frmUsuariosMod
     'PROPÓSITO:  En el alta, cuando se modifica el campo del nombre entonces por defecto el usuario es el nombre
     '************************************************************************************************
     Private Sub tbNombre_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbNombre.Validated
-        If tools.NZ(Me.tbNombre.Text) = "" Or Me.modoForm = 0 Then
+        If tools.NZ(Me.tbNombre.Text) = "" Or Me.modoForm = BDInterfazLink.Modo.Consulta Then
             Exit Sub
         End If
         If Not Me.tbSUserId.Text = "" Then
@@ -175,7 +173,7 @@ Public Class frmUsuariosMod
     '************************************************************************************************
     Private Sub cargarValorComboBox()
         'comprobar que no se ha seleccionado un alta
-        If (Me.modoForm = 2) Then
+        If (Me.modoForm = BDInterfazLink.Modo.Insercion) Then
             Exit Sub
         End If
         'recuperar el valor del registro
@@ -243,7 +241,7 @@ Public Class frmUsuariosMod
 
         If Me.validaForm() Then
 
-            If Me.modoForm = 1 Then
+            If Me.modoForm = BDInterfazLink.Modo.Edicion Then
                 If Not Me.tbStartDate.Text = "" And (Not Me.tbStartDate.Text = Me.dtpFechaAlta.Value.ToString) Then
                     'En este caso la fecha de alta cambió, entonces se tiene que comprobar el calendario asociado al año y recalcular los días libres
                     blCambiodeProrrata = True
@@ -275,14 +273,14 @@ Public Class frmUsuariosMod
             End If
 
             Select Case Me.modoForm
-                Case 1
+                Case BDInterfazLink.Modo.Edicion
                     'Comprobar si el nuevo valor del combo coincide con el valor inicial
                     Dim sDeptIdOLD As String = Usuarios.ObtenerDepartamentoUsuario(CInt(Me.tbPK.Text))
                     If Me.cmbDepartamento.SelectedValue <> sDeptIdOLD Then
                         'Mirar si el que se va es el responsable del departamento
                         If Departamentos.ObtenerResposableDepartamento(sDeptIdOLD) = Me.tbPK.Text Then
                             'Poner valor por defecto 0 no vacío
-                            Usuarios.asignarRolUsuario(CInt(Me.tbPK.Text), 3)
+                            Usuarios.asignarRolUsuario(CInt(Me.tbPK.Text), Aplicacion.roles.empleado)
                             Departamentos.asignarResponsableDepartamento(sDeptIdOLD, "0")
                         End If
                     End If
@@ -311,13 +309,13 @@ Public Class frmUsuariosMod
                     End If
                     'Sólo actualizar el usuario administrador si no existe. Para los nuevos usuarios
                     If Not Admin.ExisteUsuarioAdmin(Me.tbPK.Text) Then
-                        Admin.AñadirUsuarioAdmin(Me.tbSUserId.Text, Admin.getMD5(Me.tbPassword1.Text), Me.tbPK.Text, 3)
+                        Admin.AñadirUsuarioAdmin(Me.tbSUserId.Text, Admin.getMD5(Me.tbPassword1.Text), Me.tbPK.Text, Aplicacion.roles.empleado)
                         Idioma.insertarRegistro(Me.tbSUserId.Text, LANG.LangApp)
                     End If
 
-                Case 2
+                Case BDInterfazLink.Modo.Insercion
                     Me.InsertarRegistro(Nothing)
-                    Admin.AñadirUsuarioAdmin(Me.tbSUserId.Text, Admin.getMD5(Me.tbPassword1.Text), CStr(myADO.DMax("nUserIdn", "tb_user")), 3)
+                    Admin.AñadirUsuarioAdmin(Me.tbSUserId.Text, Admin.getMD5(Me.tbPassword1.Text), CStr(myADO.DMax("nUserIdn", "tb_user")), Aplicacion.roles.empleado)
                     Idioma.insertarRegistro(Me.tbSUserId.Text, LANG.LangApp)
             End Select
             Me.Close()
