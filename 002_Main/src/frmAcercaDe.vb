@@ -8,15 +8,15 @@ Public Class frmAcercaDe
         ' Runs before the assignments below, so any text it loads into the title or these text
         ' boxes is overwritten by them.
         BDInterfazLink.CargarTextoControles(Me, LANG.diccLANG, Nothing)
-        Dim aplication_title As String
+        Dim tituloAplicacion As String
         ' An empty assembly title falls back to the assembly name, cut at its last dot, so
         ' "Club.Reservas" shows as "Club".
         If My.Application.Info.Title <> "" Then
-            aplication_title = My.Application.Info.Title
+            tituloAplicacion = My.Application.Info.Title
         Else
-            aplication_title = System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
+            tituloAplicacion = System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
         End If
-        Me.Text = String.Format("Acerca de {0}", aplication_title)
+        Me.Text = String.Format("Acerca de {0}", tituloAplicacion)
         Me.tbNombreProducto.Text = My.Application.Info.ProductName
         Me.tbVersion.Text = String.Format("Versión {0}", My.Application.Info.Version.ToString)
         Me.tbCopyright.Text = My.Application.Info.Copyright

@@ -48,14 +48,14 @@ Public Class frmAdministracionMod
 
     Private Sub frmAdministracionMod_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Select Case Me.modoForm
-            Case 1
+            Case BDInterfazLink.Modo.Edicion
                 Me.Text = LANG.GetTextoLang("sMsgModificarAdmin")
                 BDInterfazLink.ShowRegistroBD(Me, Me.ObtenerRegistroPorPK(Nothing), Nothing)
 
                 Me.tbPK.ReadOnly = True
                 Me.tbPassword.Text = ""
                 Me.tbPassword.Focus()
-            Case 2
+            Case BDInterfazLink.Modo.Insercion
                 Me.Text = LANG.GetTextoLang("sMsgAnyadirAdmin")
         End Select
         Me.cargarCombobox()
@@ -64,7 +64,6 @@ Public Class frmAdministracionMod
     Private Sub cargarCombobox()
         Dim valorEnum As Object
         Dim descripcion As String
-        Dim valueDescriptionArray(1) As Object
         Dim dt As DataTable = Admin.CargarComboAdmin()
 
         For Each dr As DataRow In dt.Rows
@@ -74,7 +73,7 @@ Public Class frmAdministracionMod
         Next
 
         Select Case modoForm
-            Case 2
+            Case BDInterfazLink.Modo.Insercion
                 cmbNivelAdmin.SelectedIndex = 0
             Case Else
                 cmbNivelAdmin.SelectedIndex = tbPrivilege.Text - 1
@@ -85,7 +84,7 @@ Public Class frmAdministracionMod
     Private Function validaForm() As Boolean
         Dim texto As String
 
-        If modoForm = 2 Then
+        If modoForm = BDInterfazLink.Modo.Insercion Then
             If cmbNivelAdmin.SelectedIndex > 1 Then
                 texto = "Solo puede añadir usuarios administradores o gestores." + vbCrLf
                 texto += "Para añadir empleados o jefes de departamento, agreguelos como empleados."
@@ -96,7 +95,7 @@ Public Class frmAdministracionMod
         End If
 
         ' A new account needs a password; an edited one left blank keeps its stored one.
-        If tbPK.Text = "" Or cmbNivelAdmin.Text = "" Or (modoForm = 2 And tbPassword.Text = "") Then
+        If tbPK.Text = "" Or cmbNivelAdmin.Text = "" Or (modoForm = BDInterfazLink.Modo.Insercion And tbPassword.Text = "") Then
             texto = LANG.GetTextoLang("sMsgCampoVacio")
             MessageBox.Show(texto, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
@@ -126,12 +125,12 @@ Public Class frmAdministracionMod
             End If
 
             Select Case modoForm
-                Case 1
+                Case BDInterfazLink.Modo.Edicion
                     Me.ActualizarRegistroPorPK(Nothing)
                     texto = LANG.GetTextoLang("sMsgRegAct")
                     MessageBox.Show(texto, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me.Close()
-                Case 2
+                Case BDInterfazLink.Modo.Insercion
                     ' A login the table already holds is refused there: its error is shown, not success.
                     If Not Me.InsertarRegistro(Nothing) Then
                         MessageBox.Show(myADO.sMsgError, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)

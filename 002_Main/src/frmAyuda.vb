@@ -47,22 +47,22 @@ Public Class frmAyuda
         ' Clearing first lets this run again without duplicate-key errors.
         diccAyuda.Clear()
         With diccAyuda
-            .Add(0, "Borrar")
-            .Add(1, "Edicion")
-            .Add(2, "Nuevo")
-            .Add(3, "Turnos")
-            .Add(4, "Administracion")
-            .Add(5, "Conexion")
-            .Add(6, "Correo")
-            .Add(7, "General")
-            .Add(12, "Horas")
-            .Add(11, "HExtra")
-            .Add(13, "Horquilla")
-            .Add(14, "Nuevo")
-            .Add(15, "Tramos")
-            .Add(8, "Edicion")
-            .Add(9, "Exportar")
-            .Add(10, "Importar")
+            .Add(subSeccionesAyuda.calendario_borrar, "Borrar")
+            .Add(subSeccionesAyuda.calendario_edicion, "Edicion")
+            .Add(subSeccionesAyuda.calendario_nuevo, "Nuevo")
+            .Add(subSeccionesAyuda.calendario_turnos, "Turnos")
+            .Add(subSeccionesAyuda.configuracion_administracion, "Administracion")
+            .Add(subSeccionesAyuda.configuracion_conexion, "Conexion")
+            .Add(subSeccionesAyuda.configuracion_correo, "Correo")
+            .Add(subSeccionesAyuda.configuracion_general, "General")
+            .Add(subSeccionesAyuda.turnos_horas, "Horas")
+            .Add(subSeccionesAyuda.turnos_horasExtra, "HExtra")
+            .Add(subSeccionesAyuda.turnos_horquilla, "Horquilla")
+            .Add(subSeccionesAyuda.turnos_nuevo, "Nuevo")
+            .Add(subSeccionesAyuda.turnos_tramos, "Tramos")
+            .Add(subSeccionesAyuda.trabajador_edicion, "Edicion")
+            .Add(subSeccionesAyuda.trabajador_exportar, "Exportar")
+            .Add(subSeccionesAyuda.trabajador_importar, "Importar")
         End With
     End Sub
 #End Region
@@ -72,7 +72,6 @@ Public Class frmAyuda
         Dim codigo As Object
         Dim secciones As String
 
-        Dim args(1) As Object
         Dim dt As DataTable
         dt = Ayuda.cargarCombobox
 

@@ -16,7 +16,7 @@ Public Class frmBootStrap
         ChecksWS()
         bwLoad.ReportProgress(75, "inicializando...")
         bwLoad.ReportProgress(100, "arrancando la aplicación...")
-        Threading.Thread.Sleep("500")
+        Threading.Thread.Sleep(500)
     End Sub
 
     Private Sub loadConfig()
@@ -78,11 +78,11 @@ Public Class frmBootStrap
         If ConfigApp.OmitirMensajeNuevaVersionAlIniciar = True Then Exit Sub
         ' CHECK VERSION NUMBER
         If info.Version <> APPVersion Then
-            Dim Version As System.Version = My.Application.Info.Version
-            If Version.Major = 6 Then Exit Sub
+            Dim versionApp As System.Version = My.Application.Info.Version
+            If versionApp.Major = 6 Then Exit Sub
             Dim msg
             ' NEW MAJOR OR MINOR VERSION ?
-            If info.Major <> Version.Major Or info.Minor <> Version.Minor Then
+            If info.Major <> versionApp.Major Or info.Minor <> versionApp.Minor Then
 
                 ' Ha pasado un tiempo desde la última vez que se mostró el aviso..
                 Dim cur As Date = Date.Today
@@ -103,7 +103,7 @@ Public Class frmBootStrap
                         ConfigApp.FechaNuevaVersion = Date.Today
                     End If
                 End If
-            ElseIf info.MajorRevision <> Version.Build Then
+            ElseIf info.MajorRevision <> versionApp.Build Then
                 ' There is a build update 
                 msg = "Existe una actualización urgente para Vacacional Premium que debe descargar para seguir utilizando el programa."
                 msg &= " ¿Desea descargarla ahora?"

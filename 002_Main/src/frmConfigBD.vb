@@ -12,7 +12,7 @@ Public Class frmConfigBD
         Me.bIdioma = idioma
     End Sub
 
-    Private Sub frmConfigINI_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmConfigBD_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The timer defers the server lookup until Load has returned, so the dialog paints before
         ' the blocking network scan.
         TimerInstanciasSQL.Interval = 100
@@ -26,7 +26,7 @@ Public Class frmConfigBD
         Else
             Me.Text = "CONFIGURACIÓN SERVIDOR BASE DE DATOS"
         End If
-        If Aplicacion.Rol = 3 Then BDInterfazLink.ControlesReadOnly(Me, True, Nothing)
+        If Aplicacion.Rol = Aplicacion.roles.empleado Then BDInterfazLink.ControlesReadOnly(Me, True, Nothing)
 
         Dim sRutaBD As String = ConfigBD.RutaBD
         ' Empty settings are replaced by defaults and written back to ConfigBD at once.
@@ -42,8 +42,8 @@ Public Class frmConfigBD
         tbUsuario.Text = ConfigBD.Usuario
         tbPassword.Text = ConfigBD.Password
 
-        Aplicacion.seccionAyuda = 1
-        Aplicacion.subSeccionAyuda = 5
+        Aplicacion.seccionAyuda = seccionesAyuda.configuracion
+        Aplicacion.subSeccionAyuda = subSeccionesAyuda.configuracion_conexion
     End Sub
 
     Private Sub cargarCmbAutenticacion()
@@ -136,7 +136,7 @@ Public Class frmConfigBD
             End If
             Me.tbEstadoConexion.Text = "Conectado al servidor " & ConfigBD.RutaBD
             ' Role 3 never gets Ok enabled, which matches the read-only mode set in Load.
-            If Aplicacion.Rol <> 3 Then Me.btnOK.Enabled = True
+            If Aplicacion.Rol <> Aplicacion.roles.empleado Then Me.btnOK.Enabled = True
         Else
             ConfigBD.BDConfig = anterior(0) : ConfigBD.Autenticacion = anterior(1) : ConfigBD.RutaBD = anterior(2)
             ConfigBD.NombreBD = anterior(3) : ConfigBD.Usuario = anterior(4) : ConfigBD.Password = anterior(5)
@@ -159,8 +159,8 @@ Public Class frmConfigBD
     Private Sub cmbAutenticacion_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAutenticacion.SelectedIndexChanged
         tbUsuario.Text = ""
         tbPassword.Text = ""
-        tbUsuario.Enabled = Me.cmbAutenticacion.SelectedIndex = 0
-        tbPassword.Enabled = Me.cmbAutenticacion.SelectedIndex = 0
+        tbUsuario.Enabled = Me.cmbAutenticacion.SelectedIndex = ConfigBD.tipoAutenticacion.SQL
+        tbPassword.Enabled = Me.cmbAutenticacion.SelectedIndex = ConfigBD.tipoAutenticacion.SQL
         btnOK.Enabled = False
     End Sub
 

@@ -33,9 +33,9 @@ Public Class frmConfigMail
 
     Private Sub cargarDatos()
         Select Case modoForm
-            Case 1
+            Case BDInterfazLink.Modo.Edicion
                 BDInterfazLink.ShowRegistroBD(Me, ObtenerRegistroPorPK(Nothing), Nothing)
-            Case 0
+            Case BDInterfazLink.Modo.Consulta
                 BDInterfazLink.ShowRegistroBD(Me, ObtenerRegistroPorPK(Nothing), Nothing)
                 BDInterfazLink.ControlesReadOnly(Me, True, Nothing)
                 btGuardar.Enabled = False
@@ -47,7 +47,7 @@ Public Class frmConfigMail
             Select Case modoForm
                 ' Only mode 1 writes the record; in mode 0 the form is read-only and Guardar is
                 ' disabled.
-                Case 1
+                Case BDInterfazLink.Modo.Edicion
                     ActualizarRegistroPorPK(Nothing)
                     If Not gTest Then MessageBox.Show(LANG.GetTextoLang("sMsgRegAct"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End Select

@@ -80,7 +80,7 @@ Public Class frmConfiguracion
         End Select
     End Sub
 
-    Private Sub btCambiar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAplicar.Click
+    Private Sub btAplicar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAplicar.Click
         Dim sIdioma As String
         Select Case Me.cmbIdioma.SelectedIndex
             Case idiomas.catalan
@@ -167,26 +167,26 @@ Public Class frmConfiguracion
     End Sub
     Private Sub estiloGridAdmin()
         ' Column indexes follow the gridAdmin order.
-        dgvAdmin.Columns(0).HeaderText = LANG.GetTextoLang("gvcIdAdmin")
-        dgvAdmin.Columns(1).Visible = False
-        dgvAdmin.Columns(2).HeaderText = LANG.GetTextoLang("gvcNivelAdmin")
-        dgvAdmin.Columns(3).Visible = False
+        dgvAdmin.Columns(gridAdmin.userId).HeaderText = LANG.GetTextoLang("gvcIdAdmin")
+        dgvAdmin.Columns(gridAdmin.password).Visible = False
+        dgvAdmin.Columns(gridAdmin.privilege).HeaderText = LANG.GetTextoLang("gvcNivelAdmin")
+        dgvAdmin.Columns(gridAdmin.especial).Visible = False
     End Sub
     Private Sub btAnyadir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAnyadir.Click
-        Dim addAdmin As New frmAdministracionMod(2)
+        Dim addAdmin As New frmAdministracionMod(BDInterfazLink.Modo.Insercion)
         addAdmin.ShowDialog()
         ' The grid is reloaded after the dialog closes, whatever the dialog's result.
         cargarGridAdmin()
     End Sub
 
     Private Sub btModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btModificar.Click
-        Dim addAdmin As New frmAdministracionMod(1, sPK)
+        Dim addAdmin As New frmAdministracionMod(BDInterfazLink.Modo.Edicion, sPK)
         addAdmin.ShowDialog()
         cargarGridAdmin()
     End Sub
 
     Private Sub btBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btBorrar.Click
-        Dim delAdmin As New frmAdministracionMod(1, sPK)
+        Dim delAdmin As New frmAdministracionMod(BDInterfazLink.Modo.Edicion, sPK)
         For Each dr As DataGridViewRow In dgvAdmin.Rows
             If dr.Cells(gridAdmin.userId).Value = sPK Then
                 ' The especial cell may hold DBNull, which cannot be compared with a string, so it
@@ -215,7 +215,7 @@ Public Class frmConfiguracion
     Private Sub dgvAdmin_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvAdmin.RowEnter
         Dim dgv As DataGridView = sender
         ' sPK holds the userId of the last entered row. Modify and delete both act on this value.
-        sPK = dgv.Rows(e.RowIndex).Cells(0).Value.ToString
+        sPK = dgv.Rows(e.RowIndex).Cells(gridAdmin.userId).Value.ToString
     End Sub
 
     Private Sub dgvAdmin_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvAdmin.CellDoubleClick
@@ -225,7 +225,7 @@ Public Class frmConfiguracion
     End Sub
 #End Region
 
-    Private Sub frmAdministracion_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
+    Private Sub frmConfiguracion_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Dim frmAyuda As New frmAyuda ' Instantiate your Help Form
         frmAyuda.Show() 'Display your Help Form
     End Sub
@@ -308,7 +308,7 @@ Public Class frmConfiguracion
             Exit Sub
         End If
         Dim sMensaje As String
-        Dim subjetMsg As String
+        Dim sAsunto As String
         ' Every exit path after this point restores Cursors.Default before showing its message.
         Cursor = Cursors.WaitCursor
         Dim DESTINATARIO As String = tbDestinatario.Text
@@ -318,13 +318,13 @@ Public Class frmConfiguracion
             MessageBox.Show(LANG.GetTextoLang(sMensaje), Main.APPName, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             Exit Sub
         End If
-        subjetMsg = LANG.GetTextoLang("sMsgSubject") 'Mensaje de test de la cuenta de correo
+        sAsunto = LANG.GetTextoLang("sMsgSubject") 'Mensaje de test de la cuenta de correo
         sMensaje = LANG.GetTextoLang("sMsgBody") 'Si recibes este correo, es que tu configuración de envio de mail en la aplicación funciona correctamente.
         ' The form is stored before the test mail is sent. gTest is set first so that Guardar
         ' shows no message of its own, and it is cleared again once the send finishes.
         gTest = True
         Guardar()
-        If mail.EnviarMail(tbEmail.Text, DESTINATARIO, subjetMsg, sMensaje, "", False) Then
+        If mail.EnviarMail(tbEmail.Text, DESTINATARIO, sAsunto, sMensaje, "", False) Then
             sMensaje = "sMsgEnvioMailOk" 'Correo electrónico enviado correctamente
             MessageBox.Show(LANG.GetTextoLang(sMensaje), Main.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Cursor = Cursors.Default

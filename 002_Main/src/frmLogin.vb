@@ -14,7 +14,7 @@ Public Class frmLogin
         'Pongo título al programa
         '************************************
 
-        Me.Text = Aplicacion.APPName + " - " + Aplicacion.APPVersion.Split(CChar("."))(0) + "." + Aplicacion.APPVersion.Split(CChar("."))(1)
+        Me.Text = Aplicacion.APPName + " - " + Aplicacion.APPVersion.Split("."c)(0) + "." + Aplicacion.APPVersion.Split("."c)(1)
 
         If ConfigApp.ModoEjecucion = ConfigApp.ModosEjecucion.Local Then
             Me.Text = Me.Text + " (Local)"
@@ -124,7 +124,7 @@ Public Class frmLogin
     End Sub
     
     Private Sub tbPassword_KeyUp(sender As Object, e As KeyEventArgs) Handles tbPassword.KeyUp
-        If e.KeyValue = 13 Then
+        If e.KeyValue = Keys.Enter Then
             AbrirApp()
         End If
     End Sub
@@ -140,7 +140,7 @@ Public Class frmLogin
         If Admin.ComprobarLoginPass(tbIdUsuario.Text, Admin.getMD5(tbPassword.Text)) Then
             Aplicacion.Rol = Admin.CargarRol(tbIdUsuario.Text)
             Aplicacion.IdUsuario = Admin.CargarIdUsuario(tbIdUsuario.Text)
-            If Aplicacion.Rol <> 1 And Aplicacion.Rol <> 2 Then
+            If Aplicacion.Rol <> Aplicacion.roles.administrador And Aplicacion.Rol <> Aplicacion.roles.operador Then
                 Aplicacion.IdDepartamento = CInt(Departamentos.CargarIdDepartamentoDeUsuario(CStr(Aplicacion.IdUsuario)))
             End If
             Aplicacion.usuarioSesion = tbIdUsuario.Text
@@ -191,7 +191,7 @@ Public Class frmLogin
     End Sub
 
     ' FormClosing, not FormClosed: Mono's Application.Exit (Cerrar, Restart) raises only FormClosing.
-    Private Sub frmLogin_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmLogin_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Config.SaveConfig()
     End Sub
 

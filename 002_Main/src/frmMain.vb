@@ -25,7 +25,7 @@ Public Class frmMain
     Public fGraficoTurnos As frmGraficoTurnos
     Public fCalendariosRpt As frmCalendariosRpt
     Public fConfiguracion As frmConfiguracion
-    Private cierreOblitagorio As Boolean
+    Private cierreObligatorio As Boolean
     ''' <summary>
     ''' Shared, so every caller reads the same plan value. ShowTips only goes on when this is
     ''' zero or less.
@@ -239,9 +239,9 @@ Public Class frmMain
         Dim formCalendario As frmCalendarioMod
 
         Select Case Aplicacion.Rol
-            Case 3, 4  'auxiliar, operador
+            Case Aplicacion.roles.empleado, Aplicacion.roles.jefeDept  'empleado, jefeDept
 
-                formCalendario = New frmCalendarioMod(0, Aplicacion.IdUsuario, Now.Year.ToString, 2)
+                formCalendario = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.consulta, Aplicacion.IdUsuario, Now.Year, eNivelOrg.USER)
                 formCalendario.ShowDialog()
                 If fCalendario IsNot Nothing Then fCalendario.CargarGridPorRol(Now.Year, -1, -1)
 
@@ -256,7 +256,7 @@ Public Class frmMain
         Me.tsmiBorrarArbol.Text = LANG.GetTextoLang("tsmiBorrar")
 
         Select Case Aplicacion.Rol
-            Case 3, 4  'auxiliar, operador
+            Case Aplicacion.roles.empleado, Aplicacion.roles.jefeDept  'empleado, jefeDept
                 ' Disables the whole context menu for these roles, not single items.
                 Me.cmsArbol.Enabled = False
         End Select
@@ -269,13 +269,13 @@ Public Class frmMain
         cargarTextoToolBar()
 
         Select Case Aplicacion.Rol
-            Case 1
+            Case Aplicacion.roles.administrador
                 Me.tsbConfiguracion.Enabled = True
-            Case 2
+            Case Aplicacion.roles.operador
                 Me.tsbConfiguracion.Enabled = False
             ' Roles outside 1 to 4 fall through and keep these buttons enabled as the designer
             ' left them.
-            Case 3, 4
+            Case Aplicacion.roles.empleado, Aplicacion.roles.jefeDept
                 Me.tsbConfiguracion.Enabled = False
                 Me.tsbAyuda.Enabled = False
         End Select
@@ -294,7 +294,7 @@ Public Class frmMain
     Private Sub tsbCalendario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCalendario.Click
 
         Me.Cursor = Cursors.WaitCursor
-        Dim frmc = New frmCalendarioMod(1, "-1", ConfigApp.AñoDefault, "0")
+        Dim frmc = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.edicion, -1, ConfigApp.AñoDefault, eNivelOrg.GENERAL)
         ' ShowDialog blocks, so the wait cursor stays on the main window until the calendar
         ' closes.
         frmc.ShowDialog()
@@ -403,17 +403,17 @@ Public Class frmMain
 
         Select Case seccionActiva
             Case Secciones.Usuario
-                Dim frmu = New frmUsuariosMod(2)
+                Dim frmu = New frmUsuariosMod(BDInterfazLink.Modo.Insercion)
                 frmu.ShowDialog()
-                fUsuarios.cargarGrid(0)
+                fUsuarios.cargarGrid(tipoUsu.Todos)
 
             Case Secciones.Turno
-                Dim frmt = New frmTurnosMod(2)
+                Dim frmt = New frmTurnosMod(BDInterfazLink.Modo.Insercion)
                 frmt.ShowDialog()
                 fTurnos.cargarGrid()
 
             Case Secciones.Calendario
-                frmc = New frmCalendarioMod(2, -1, Now.Year, eNivelOrg.GENERAL)
+                frmc = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.nuevo, -1, Now.Year, eNivelOrg.GENERAL)
                 frmc.ShowDialog()
                 If fCalendario IsNot Nothing Then fCalendario.CargarGridPorRol(Now.Year, -1, -1)
         End Select
@@ -427,24 +427,24 @@ Public Class frmMain
 
         Select Case seccionActiva
             Case Secciones.Usuario
-                If Aplicacion.Rol = 3 Then
-                    Dim frmu = New frmUsuariosMod(0, codId)
+                If Aplicacion.Rol = Aplicacion.roles.empleado Then
+                    Dim frmu = New frmUsuariosMod(BDInterfazLink.Modo.Consulta, codId)
                     frmu.ShowDialog()
                 Else
-                    Dim frmu = New frmUsuariosMod(1, codId)
+                    Dim frmu = New frmUsuariosMod(BDInterfazLink.Modo.Edicion, codId)
                     frmu.ShowDialog()
                 End If
 
-                fUsuarios.cargarGrid(0)
+                fUsuarios.cargarGrid(tipoUsu.Todos)
 
             Case Secciones.Turno
-                If Aplicacion.Rol = 3 Then
-                    Dim frmt = New frmTurnosMod(0, codId)
+                If Aplicacion.Rol = Aplicacion.roles.empleado Then
+                    Dim frmt = New frmTurnosMod(BDInterfazLink.Modo.Consulta, codId)
                     Me.Cursor = Cursors.WaitCursor
                     frmt.ShowDialog()
                     Me.Cursor = Cursors.Default
                 Else
-                    Dim frmt = New frmTurnosMod(1, codId)
+                    Dim frmt = New frmTurnosMod(BDInterfazLink.Modo.Edicion, codId)
                     Me.Cursor = Cursors.WaitCursor
                     frmt.ShowDialog()
                     Me.Cursor = Cursors.Default
@@ -456,7 +456,7 @@ Public Class frmMain
                 ' The calendar is the row last pressed in fCalendario, whose Tag holds "PK1|PK2|IdNivel".
                 If fCalendario Is Nothing Then Exit Sub
                 Dim sTag() As String = fCalendario.dgvCalendario.Tag.ToString.Split("|")
-                fCal = New frmCalendarioMod(1, sTag(0), sTag(1), sTag(2))
+                fCal = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.edicion, sTag(0), sTag(1), sTag(2))
 
                 Me.Cursor = Cursors.WaitCursor
                 fCal.ShowDialog()
@@ -474,15 +474,14 @@ Public Class frmMain
 
     Private Sub tsmiBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiBorrarArbol.Click
 
-        Dim idLinea As Integer
+        Dim anyo As Integer
         Dim codId As String
         Dim tipoCalendario As String
         Dim idRegistro As String
-        Dim idTurno, idDepto As Integer
         Select Case seccionActiva
             Case Secciones.Usuario
 
-                Dim frmu = New frmUsuariosMod(2)
+                Dim frmu = New frmUsuariosMod(BDInterfazLink.Modo.Insercion)
 
                 If MessageBox.Show(LANG.GetTextoLang("sMsgBorrar") + " " + codId + "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     frmu.BorrarRegistroPorPK(idRegistro, Nothing)
@@ -491,7 +490,7 @@ Public Class frmMain
                     Call Usuarios.EliminarUserLang(u)
                     Admin.eliminarUser(CInt(Val(idRegistro)))
                 End If
-                fUsuarios.cargarGrid(0)
+                fUsuarios.cargarGrid(tipoUsu.Todos)
             Case Secciones.Turno
                 ' The demo database blocks shift deletion before any form or lookup is
                 ' created.
@@ -501,7 +500,7 @@ Public Class frmMain
                     msg += " sobre como obtener una base de datos privada visite nuestra web en www.turnosweb.example"
                     MessageBox.Show(msg, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
-                    Dim frmt = New frmTurnosMod(2)
+                    Dim frmt = New frmTurnosMod(BDInterfazLink.Modo.Insercion)
 
                     ' This is checked before asking, so a shift that cannot be deleted never
                     ' reaches the confirmation prompt.
@@ -516,12 +515,12 @@ Public Class frmMain
                 End If
             Case Secciones.Calendario
 
-                Dim frmc = New frmCalendarioMod(2)
+                Dim frmc = New frmCalendarioMod(frmCalendarioMod.ModalidadPantalla.nuevo)
 
                 ' The calendar is the row last pressed in fCalendario, whose Tag holds "PK1|PK2|IdNivel".
                 If fCalendario Is Nothing Then Exit Sub
                 Dim sTag() As String = fCalendario.dgvCalendario.Tag.ToString.Split("|")
-                idRegistro = sTag(0) : idLinea = CInt(sTag(1)) : tipoCalendario = sTag(2)
+                idRegistro = sTag(0) : anyo = CInt(sTag(1)) : tipoCalendario = sTag(2)
                 codId = sTag(1)
                 If tipoCalendario = "1" Then codId = Departamentos.ObtenerNombrePorPK(idRegistro) & " " & codId
                 If tipoCalendario = "2" Then codId = Usuarios.CargarNombreUsuarioPorPK(idRegistro).Rows(0)(0) & " " & codId
@@ -531,20 +530,20 @@ Public Class frmMain
                     Select Case tipoCalendario 'borrado en grupos
                         Case "0"
 
-                            frmc.borrarRegistro(idLinea, -1, -1, 0)
+                            frmc.borrarRegistro(anyo, -1, -1, eNivelOrg.GENERAL)
 
                         Case "1"
 
-                            frmc.borrarRegistro(idLinea, CInt(idRegistro), -1, 1)
+                            frmc.borrarRegistro(anyo, CInt(idRegistro), -1, eNivelOrg.DEPT)
 
                         Case "2"
 
-                            frmc.borrarRegistro(idLinea, -1, CInt(idRegistro), 2)
+                            frmc.borrarRegistro(anyo, -1, CInt(idRegistro), eNivelOrg.USER)
 
                     End Select
 
                 End If
-                fCalendario.CargarGridPorRol(idLinea, -1, -1)
+                fCalendario.CargarGridPorRol(anyo, -1, -1)
         End Select
 
     End Sub
@@ -561,8 +560,8 @@ Public Class frmMain
     End Function
 
     Private Sub frmMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' When cierreOblitagorio is True, the window closes without the confirmation prompt.
-        If cierreOblitagorio Then
+        ' When cierreObligatorio is True, the window closes without the confirmation prompt.
+        If cierreObligatorio Then
 
         Else
             If MessageBox.Show(LANG.GetTextoLang("sMsgCerrarApp"), Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then

@@ -7,7 +7,7 @@ Public Class frmTips
     Private Sub frmTips_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Random.Next excludes its upper bound, so the opening tip is 0 to 8; tip 9 is reached
         ' only through the next button.
-        CURRENT = GetRandom(0, 9)
+        CURRENT = GetRandom(MIN, MAX)
         LoadUrl(CURRENT)
     End Sub
 
@@ -18,7 +18,7 @@ Public Class frmTips
     Private Sub btSiguiente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSiguiente.Click
         CURRENT = CURRENT + 1
         ' Wraps past MAX back to 0, so clicks cycle 8, 9, 0, 1.
-        If CURRENT > MAX Then CURRENT = 0
+        If CURRENT > MAX Then CURRENT = MIN
         LoadUrl(CURRENT)
     End Sub
 
