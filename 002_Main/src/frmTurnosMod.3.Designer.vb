@@ -1,4 +1,0 @@
-Partial Class frmTurnosMod
-    Inherits Main.frmLinkTableBase
-
-End Class
