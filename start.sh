@@ -1,7 +1,7 @@
 #!/bin/bash
 # Starts the stand-ins (stubs/start.sh) and then Main.exe under Mono. Builds first when Main.exe is missing.
 cd "$(dirname "$0")"
-exe=002_Main/src/bin/Debug/net48/Main.exe
+exe=Main/bin/Debug/net48/Main.exe
 [ -f $exe ] || dotnet build TeltaVik.slnx -nologo -v q || exit 1
 bash stubs/start.sh || exit 1
 export MONO_IOMAP=all PATH="$PWD/stubs:$PATH"

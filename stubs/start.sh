@@ -1,6 +1,6 @@
 #!/bin/bash
 # Starts the stand-ins on 127.0.0.1 in the background, or stops them (--stop):
-#   SQL Server stand-in (port 1433; --fresh: a new database from 002_Main/src/BD), the TeltaVik web
+#   SQL Server stand-in (port 1433; --fresh: a new database from Main/BD), the TeltaVik web
 #   service stand-in (port 8085, accounts from $RUN/accounts.xml), and Debian's aiosmtpd (port 25,
 #   mail into $RUN/mailbox). xdg-open is stubs/xdg-open: put stubs/ first on PATH.
 cd "$(dirname "$0")"

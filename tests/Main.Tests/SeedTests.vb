@@ -10,11 +10,11 @@ Public Class SeedTests
     <Fact>
     Public Sub EveryLiteralKeyTheCodeAsksForIsInLang()
         Dim src As String = Path.GetDirectoryName(GetType(SeedTests).Assembly.Location)
-        Do Until Directory.Exists(Path.Combine(src, "002_Main"))
+        Do Until File.Exists(Path.Combine(src, "Main", "Main.vbproj"))
             src = Path.GetDirectoryName(src.TrimEnd("/"c))
         Loop
         Dim claves As New SortedSet(Of String)
-        For Each f In Directory.GetFiles(Path.Combine(src, "002_Main", "src"), "*.vb")
+        For Each f In Directory.GetFiles(Path.Combine(src, "Main"), "*.vb")
             For Each m As Match In Regex.Matches(File.ReadAllText(f), "GetTextoLang\(""([^""]+)""\)")
                 claves.Add(m.Groups(1).Value)
             Next
