@@ -492,13 +492,11 @@ Public Class frmExport
             necesitaComillas = True
         End If
 
-        ' vbLf (10) and vbCr (13) are one-character strings, and assigning one to the Char
-        ' keeps that character.
-        caracter = vbLf
+        caracter = ControlChars.Lf
         If (elemento.IndexOf(caracter) <> -1) Then        ' Caracter: LF
             necesitaComillas = True
         End If
-        caracter = vbCr
+        caracter = ControlChars.Cr
         If (elemento.IndexOf(caracter) <> -1) Then        ' Caracter: CR
             necesitaComillas = True
         End If
